@@ -1277,7 +1277,9 @@ Public Module mdlFuncs
 		Try
 			If Peysanj4_CNN.State <> ConnectionState.Open Then Peysanj4_CNN.Open()
 			Dim comm As New OleDbCommand(strCommand, Peysanj4_CNN)
-			Return comm.ExecuteScalar
+			' Every caller asks MAX(ProjectID)+1 for a new ID; an empty table gives Null, so the first ID is 1.
+			Dim v As Object = comm.ExecuteScalar
+			Return IIf(IsDBNull(v), 1, v)
 		Catch ex As Exception : MsgBox(ex.Message, MsgBoxStyle.Exclamation, "DB_GetRecords")
 		End Try
 	End Function
@@ -1312,8 +1314,8 @@ Public Module mdlFuncs
 				' saved, and the default below is used.
 				If Not System.IO.File.Exists(strAccessPath) Then
 					System.IO.File.Copy(Application.StartupPath & "\peysanj4.mdb", strAccessPath)
-					System.IO.File.Copy(Application.StartupPath & "\config.txt", My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\config.txt")
-					System.IO.File.Copy(Application.StartupPath & "\custom.txt", My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\custom.txt")
+					System.IO.File.Copy(Application.StartupPath & "\config.txt", My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Config.txt")
+					System.IO.File.Copy(Application.StartupPath & "\custom.txt", My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Custom.txt")
 					SaveSetting(strSoftwareName, "CP", "Access_FilePath", strAccessPath)
 				End If
 			Catch ex As Exception : MsgBox(ex.Message, MsgBoxStyle.Exclamation, "GetConnectionString")
