@@ -1,0 +1,100 @@
+Imports System.Data.OleDb
+
+' The database the program ships (peysanj4.mdb, SQLite) reached through the program's own DB functions.
+Public Class DatabaseTests
+
+    Private ReadOnly dbFile As String
+
+    ' Each test gets a fresh copy of the built database where GetConnectionString looks for it.
+    Public Sub New()
+        Dim outDir As String = Path.GetDirectoryName(GetType(DatabaseTests).Assembly.Location)
+        Dim built As String = Path.GetFullPath(Path.Combine(outDir, "..", "..", "..", "src", "bin", Path.GetFileName(outDir), "peysanj4.mdb"))
+        Peysanj4_CNN.Close()
+        dbFile = Path.Combine(FileIO.SpecialDirectories.CurrentUserApplicationData, "PEYSANJ4.mdb")
+        File.Copy(built, dbFile, True)
+        DBtype = enDBtype.Access
+        SaveSetting(strSoftwareName, "CP", "Access_FilePath", dbFile)
+        Peysanj4_CNN.ConnectionString = ""
+    End Sub
+
+    ' Runs the action and closes any dialog it opens, so a fault fails the test instead of blocking the run.
+    Private Shared Function Dialogs(ByVal action As Action) As String
+        Dim seen As String = ""
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f.Modal Then seen &= f.Text & "|" : f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    Private Shared Function Scalar(ByVal sql As String) As String
+        Dim v As String = Nothing
+        Assert.Equal("", Dialogs(Sub() v = DB_GetScalar(sql)))
+        Return v
+    End Function
+
+    <Fact>
+    Public Sub TestConnectionOpensTheShippedDatabase()
+        Dim ok As Boolean
+        Assert.Equal("", Dialogs(Sub() ok = TestConnection(True, True)))
+        Assert.True(ok)
+        Assert.Equal(ConnectionState.Closed, Peysanj4_CNN.State)
+        Assert.Equal("55", Scalar("SELECT COUNT(*) FROM SlopeNs"))
+    End Sub
+
+    <Fact>
+    Public Sub MissingDatabaseFailsAndIsNotCreated()
+        Dim missing As String = dbFile & ".gone"
+        Peysanj4_CNN.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & missing.Replace("/", "\")
+        Assert.Throws(Of OleDbException)(Sub() Peysanj4_CNN.Open())
+        Assert.False(File.Exists(missing))
+    End Sub
+
+    <Fact>
+    Public Sub ProjectRowWrittenAndReadBack()
+        Peysanj4_CNN.ConnectionString = GetConnectionString()
+        Assert.Equal("", Dialogs(Sub() DB_ExecuteCommand("INSERT INTO PMTproj (ProjectID,Title,Client,Location,Code,Remarks,Units) VALUES(4,'Joe''s site','C','L','K','R',1)")))
+        Dim r As OleDbDataReader = Nothing
+        Assert.Equal("", Dialogs(Sub() r = DB_GetRecords("SELECT ID,ProjectID,Title,Client,Location,Code,Remarks,Units FROM PMTproj ORDER BY ID DESC")))
+        Assert.True(r.HasRows)
+        Assert.True(r.Read())
+        Assert.Equal("Joe's site|L|1|4", r("title") & "|" & r("location") & "|" & r("units") & "|" & r(1))
+        r.Close() : Peysanj4_CNN.Close()
+    End Sub
+
+    <Fact>
+    Public Sub JetDeleteStarRemovesOnlyThatProject()
+        Peysanj4_CNN.ConnectionString = GetConnectionString()
+        DB_ExecuteCommand("INSERT INTO PLTdetail (ProjectID,P,S1) VALUES(3,1,0.5)")
+        DB_ExecuteCommand("INSERT INTO PLTdetail (ProjectID,P,S1) VALUES(8,1,0.5)")
+        Assert.Equal("", Dialogs(Sub() DB_ExecuteCommand("DELETE * FROM PLTdetail Where ProjectID=3")))
+        Assert.Equal("0|1", Scalar("SELECT COUNT(*) FROM PLTdetail WHERE ProjectID=3") & "|" & Scalar("SELECT COUNT(*) FROM PLTdetail WHERE ProjectID=8"))
+    End Sub
+
+    ' Save as: CopyDetailsTable binds its "?" markers by position although it names them "@p2", "@p3", ...
+    <Fact>
+    Public Sub SaveAsCopiesDetailRowsToTheNewProject()
+        Peysanj4_CNN.ConnectionString = GetConnectionString()
+        DB_ExecuteCommand("INSERT INTO PMTdetail (ProjectID,P,V) VALUES(2,1.5,40)")
+        Dim ok As Boolean
+        Assert.Equal("", Dialogs(Sub() ok = CopyDetailsTable(6, 2, "PMTdetail")))
+        Assert.True(ok)
+        Assert.Equal("1.5|40", Scalar("SELECT P || '|' || V FROM PMTdetail WHERE ProjectID=6"))
+    End Sub
+
+    ' A new project on an empty table: MAX(ProjectID)+1 is Null, and the first ID must not be 0 (0 means "new").
+    <Fact>
+    Public Sub FirstProjectIdOnEmptyTableIsOne()
+        Peysanj4_CNN.ConnectionString = GetConnectionString()
+        Assert.Equal("1", Scalar("SELECT MAX(ProjectID)+1 FROM PLTproj"))
+    End Sub
+
+End Class
