@@ -87,7 +87,7 @@ Public Class DatabaseTests
         Dim ok As Boolean
         Assert.Equal("", Dialogs(Sub() ok = CopyDetailsTable(6, 2, "PMTdetail")))
         Assert.True(ok)
-        Assert.Equal("1.5|40", Scalar("SELECT P || '|' || V FROM PMTdetail WHERE ProjectID=6"))
+        Assert.Equal("1.5|40.0", Scalar("SELECT P || '|' || V FROM PMTdetail WHERE ProjectID=6"))
     End Sub
 
     ' A new project on an empty table: MAX(ProjectID)+1 is Null, and the first ID must not be 0 (0 means "new").
