@@ -232,6 +232,7 @@ Namespace C1.Win.C1Ribbon
                                                             strip.Items.Add(i.MakeView())
                                                             FitBox()
                                                         End Sub)
+            strip.Font = Box.Font
             Box.Controls.Add(strip)
         End Sub
         ''' <summary>The box is as wide as its items or its caption.</summary>
