@@ -1,0 +1,63 @@
+Imports System.Reflection
+
+Public Class RibbonTests
+    ''' <summary>The program's own frmMain (the default instance the screens talk to), loaded without the welcome dialog.</summary>
+    Private Shared Function MainForm() As frmMain
+        SaveSetting(strSoftwareName, "CP", "ShowWelcomeMSG", "False")
+        Dim data As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData
+        Dim db As String = Path.Combine(data, "PEYSANJ4.mdb")
+        If Not File.Exists(db) Then
+            Dim built As String = Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "peysanj4.mdb")
+            File.Copy(built, db)
+        End If
+        SaveSetting(strSoftwareName, "CP", "Access_FilePath", db)
+        Dim forms As Object = GetType(frmMain).Assembly.GetType("Peysanj.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim main As frmMain = forms.GetType().GetProperty("frmMain").GetValue(forms)
+        main.Show()
+        Application.DoEvents()
+        Return main
+    End Function
+
+    ''' <summary>The WinForms item the ribbon shows for a command, found by the command's name.</summary>
+    Private Shared Function View(c As Control, name As String) As ToolStripItem
+        If TypeOf c Is ToolStrip Then
+            For Each i As ToolStripItem In CType(c, ToolStrip).Items
+                If i.Name = name Then Return i
+            Next
+        End If
+        For Each child As Control In c.Controls
+            Dim found As ToolStripItem = View(child, name)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub StressCommandOpensDeltaPAsMdiChild()
+        Dim main As frmMain = MainForm()
+        Dim before As Integer = main.MdiChildren.OfType(Of frmDeltaP).Count
+        View(main.c1R1, "btnStress").PerformClick()
+        Application.DoEvents()
+        Dim opened As frmDeltaP() = main.MdiChildren.OfType(Of frmDeltaP).ToArray
+        Assert.Equal(before + 1, opened.Length)
+        Assert.True(opened.Last.blnIsFootingStress)
+        ' The screen's Activated handler switches the ribbon to its commands.
+        Assert.True(main.tbCommands.Selected)
+        Assert.True(View(main.c1R1, "btnCalc").Enabled)
+        opened.Last.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DisabledCommandOrGroupRaisesNothing()
+        Dim main As frmMain = MainForm()
+        Dim before As Integer = main.MdiChildren.Length
+        main.btnStress.Enabled = False
+        View(main.c1R1, "btnStress").PerformClick()
+        main.btnStress.Enabled = True
+        main.RibbonGroup3.Enabled = False
+        View(main.c1R1, "btnStress").PerformClick()
+        main.RibbonGroup3.Enabled = True
+        Application.DoEvents()
+        Assert.Equal(before, main.MdiChildren.Length)
+    End Sub
+End Class
