@@ -729,9 +729,9 @@ L0:
     Public Sub DoExport()
         With thisProject.Export
             .Clear()
-            .AddExportOption(dgPV, "Test Data", Project.enExportObject.FlexGridExport)
-            .AddExportOption(dgCal, "Calibration Data", Project.enExportObject.FlexGridExport)
-            .AddExportOption(chPMT, "Pressuremeter Test Plot", Project.enExportObject.chartExport)
+            .AddExportOption(dgPV, "Test Data", Project.enExportObject.FlexGrid)
+            .AddExportOption(dgCal, "Calibration Data", Project.enExportObject.FlexGrid)
+            .AddExportOption(chPMT, "Pressuremeter Test Plot", Project.enExportObject.C1Chart)
             .ShowExportDialog(Me.BackColor, False)
         End With
     End Sub
