@@ -60,8 +60,11 @@ Namespace NovoTools
 
         ''' <summary>Shows the chart filling a modal window; the caller puts it back on its form.</summary>
         Public Sub ShowChart(ByVal chart As Control, ByVal flag As Boolean)
+            ' A click on the chart inside the window calls this again: it is already shown.
+            If chart.FindForm() IsNot Nothing AndAlso chart.FindForm().Name = "frmChartTool" Then Return
             Dim oldDock As DockStyle = chart.Dock
-            Using f As New Form With {.Text = chart.Name, .Size = New Size(1000, 720), .StartPosition = FormStartPosition.CenterScreen, .ShowInTaskbar = False}
+            Dim title As String = If(chart.FindForm()?.Text, chart.Name)
+            Using f As New Form With {.Name = "frmChartTool", .Text = title, .Size = New Size(1000, 720), .StartPosition = FormStartPosition.CenterScreen, .ShowInTaskbar = False}
                 chart.Parent = f
                 chart.Dock = DockStyle.Fill
                 f.ShowDialog()
