@@ -145,7 +145,7 @@ Partial Public Class frmLiquefaction
                 ' Only points at or below the groundwater level are evaluated or charted.
                 If sngZ >= ConvTo_cm(Val(txtGWL.Text)) / 100 Then
                     i_max += 1
-                    sngSPT = Math.Round(dgSPT.GetData(j, "N(Field)"), 1)
+                    sngSPT = Math.Round(dgSPT.GetData(j, "Unit"), 1)
                     sngEffectiveSigma = SoilStress(ConvTo_cm(Val(txtGWL.Text)), MySoil, sngZ * 100, True)
                     ' getCRR writes columns 3 to 8 into the last grid row, so this row must be
                     ' added before the CRR call below.

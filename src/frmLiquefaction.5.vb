@@ -51,7 +51,7 @@ Partial Public Class frmLiquefaction
             ValidateData = 0
             Exit Function
         ElseIf thisProject.Address = "" Or thisProject.JobCode = "" Then
-            MsgBox(rsStrings.msgMissingJobData, MsgBoxStyle.Exclamation)
+            MsgBox(getResourceString(rsStrings.msgMissingJobData), MsgBoxStyle.Exclamation)
             DoEditJobInfo()
             ValidateData = False
             Exit Function
@@ -89,8 +89,8 @@ Partial Public Class frmLiquefaction
         ' message shows both depths.
         If mnD > mxD Then
             MsgBox(getResourceString(rsStrings.msgDepthSPTMismatch) & (ControlChars.CrLf & _
-                   rsStrings.lblDepth & ": ") & mxD & (ControlChars.CrLf & _
-                   rsStrings.lblDepth & " SPT : ") & mnD, MsgBoxStyle.Critical)
+                   getResourceString(rsStrings.lblDepth) & ": ") & mxD & (ControlChars.CrLf & _
+                   getResourceString(rsStrings.lblDepth) & " SPT : ") & mnD, MsgBoxStyle.Critical)
             ValidateData = False
             Exit Function
         Else
@@ -102,7 +102,7 @@ Partial Public Class frmLiquefaction
     ''' Enables the main window's commands while this form is active; Deactivate turns them off
     ''' again and switches to the projects tab.
     ''' </summary>
-    Private Sub frmAllowable_Activated(sender As System.Object, e As System.EventArgs)
+    Private Sub frmAllowable_Activated(sender As System.Object, e As System.EventArgs) Handles Me.Activated
         With frmMain
             .grpActions.Enabled = True
             .tbCommands.Selected = True
@@ -118,7 +118,7 @@ Partial Public Class frmLiquefaction
         End With
     End Sub
 
-    Private Sub frmAllowable_Deactivate(sender As System.Object, e As System.EventArgs)
+    Private Sub frmAllowable_Deactivate(sender As System.Object, e As System.EventArgs) Handles Me.Deactivate
         With frmMain
             .btnDelete.Enabled = False
             .btnDetail.Enabled = False
@@ -133,7 +133,7 @@ Partial Public Class frmLiquefaction
         End With
     End Sub
 
-    Private Sub frmLEQUI_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub frmLEQUI_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' The license dongle is checked before any project data loads.
         If myProject.Security.LicenseRequiresDongle Then
             myProject.Security._CheckKey(strSoftwareName, 39744L)

@@ -99,6 +99,18 @@ Partial Public Class frmLiquefaction
     End If
   End Sub
 
+  Private Sub C1ChartLD_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles C1ChartLD.MouseUp
+    mdlFuncs.ShowChartTool(C1ChartLD)
+  End Sub
+
+  Private Sub C1ChartSr_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles C1ChartSr.MouseUp
+    mdlFuncs.ShowChartTool(C1ChartSr)
+  End Sub
+
+  Private Sub optSlope_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optSlope.CheckedChanged
+    DoCalculate()
+  End Sub
+
   Private Sub c1ChartSF_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles c1ChartSF.MouseUp
     mdlFuncs.ShowChartTool(c1ChartSF)
   End Sub
@@ -123,7 +135,7 @@ Partial Public Class frmLiquefaction
     End If
   End Sub
 
-  Private Sub ThisFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+  Private Sub ThisFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
     Dim IntReply As Integer
     If blnDeleted Then Exit Sub
     ' AbortRetryIgnore plus OkCancel adds up to the YesNoCancel buttons. Yes saves, No closes
@@ -138,7 +150,7 @@ Partial Public Class frmLiquefaction
     Me.Cursor = Cursors.Default
   End Sub
 
-  Private Sub ShowCHMhelp(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+  Private Sub ShowCHMhelp(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
     ShowLiqHelp()
   End Sub
 

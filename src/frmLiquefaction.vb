@@ -70,6 +70,59 @@ Partial Public Class frmLiquefaction
     ''' </summary>
     Private blnLoading As Boolean = True
 
+    ''' <summary>Grid column indexes of dgSPT and dgSoilLayers.</summary>
+    Friend Enum enmSPT As Integer
+        z = 1
+    End Enum
+    Friend Enum enmSoilLayers As Integer
+        z1 = 1 : from = 1 : [to] = 2 : gama = 4 : fc = 5 : d50 = 6
+    End Enum
+    ''' <summary>Resource ids for getResourceString.</summary>
+    Friend NotInheritable Class rsStrings
+        Public Const msgInvalidJobTitle As String = "msgInvalidJobTitle"
+        Public Const msgMissingJobData As String = "msgMissingJobData"
+        Public Const PgAMissing As String = "PgAMissing"
+        Public Const msgGWLMissing As String = "gwl_invalid"
+        Public Const mMissing As String = "mMissing"
+        Public Const msgDepthSPTMismatch As String = "msgDepthSPTMismatch"
+        Public Const lblDepth As String = "depth"
+        Public Const lblfrom As String = "lblfrom"
+        Public Const lblto As String = "lyrbottom"
+        Public Const gama As String = "density"
+    End Class
+    Friend NotInheritable Class enmSQL
+        Public Const GetMaxLiquefactionID As String = "SELECT Max(ProjectID)+1 FROM Liquefaction"
+    End Class
+
+    Public Sub DoEditJobInfo()
+        thisProject.EditProjectInfo(False, False, IIf(Units.CurrentUnitSystem <> enUnitSystems.Imperial, True, False), False, True)
+        UpdateFormCaption()
+    End Sub
+
+    Private Sub UpdateFormCaption()
+        On Error Resume Next
+        Me.Text = Me.Text.Split(":"c)(0).TrimEnd() & " :: " & thisProject.JobTitle
+        updatePublicProjectInfo(thisProject)
+    End Sub
+
+    Private Sub ShowLiqHelp()
+        ShowPeysanjHelp(Me, "45")
+    End Sub
+
+    ''' <summary>Columns 0 to 15 as DoCalculate and getCRR write them.</summary>
+    Private Sub MakeupDetailsGrid()
+        With dgDetails
+            .Cols.Count = 16
+            Dim strCaps() As String = {getResourceString("depth") & " (" & getUnitStr_Length() & ")", "Total stress (" & getUnitStr_Stress(False) & ")", _
+                "Effective stress (" & getUnitStr_Stress(False) & ")", "D50", "N", "Correction factor", "N corrected", "K", "CRR", "CSR", "Safety factor", _
+                "Max. shear strain (%)", "Lateral displacement index", "Vertical strain", "Sr (-100)", "Sr (-75)"}
+            For i As Integer = 0 To strCaps.Length - 1
+                .SetData(0, i, strCaps(i))
+            Next
+            DecorateDetailsGrid(dgDetails)
+        End With
+    End Sub
+
     Public Sub New()
         InitializeComponent()
     End Sub

@@ -383,7 +383,6 @@ Partial Class frmMain
         Me.btnLIQ.SmallImage = CType(resources.GetObject("btnLIQ.SmallImage"), System.Drawing.Image)
         resources.ApplyResources(Me.btnLIQ, "btnLIQ")
         Me.btnLIQ.TextImageRelation = C1.Win.C1Ribbon.TextImageRelation.ImageAboveText
-        Me.btnLIQ.Visible = False
         '
         'btnSlope
         '

@@ -324,6 +324,12 @@ Public Class frmMain
 		xfrm.Show()
 	End Sub
 
+	Private Sub btnLIQ_Click(sender As Object, e As EventArgs) Handles btnLIQ.Click
+		Dim xfrm As New frmLiquefaction
+		xfrm.MdiParent = Me
+		xfrm.Show()
+	End Sub
+
 	Private Sub btnPMT_Click(sender As Object, e As EventArgs) Handles btnPMT.Click
 		Dim frm_PMT As New frmPMT
 		frm_PMT.MdiParent = Me
