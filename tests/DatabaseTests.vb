@@ -97,4 +97,33 @@ Public Class DatabaseTests
         Assert.Equal("1", Scalar("SELECT MAX(ProjectID)+1 FROM PLTproj"))
     End Sub
 
+    ' frmSlope reads the slope angle from the SlopeNs chart rows around fi and alpha and interpolates.
+    <Fact>
+    Public Sub SlopeAngleFromTheNsChart()
+        Peysanj4_CNN.ConnectionString = GetConnectionString()
+        Dim oldUnits As String = GetSetting(strSoftwareName, "CP", "UnitSystem", "-1")
+        SaveSetting(strSoftwareName, "CP", "ShowWelcomeMSG", "False")
+        SaveSetting(strSoftwareName, "CP", "UnitSystem", "0") ' m, g/cm3, kg/cm2
+        Units.Init()
+        myProject.JobTitle = "Slope test"
+        Dim f As New frmSlope
+        Try
+            Assert.Equal("", Dialogs(Sub() f.Show()))
+            Application.DoEvents()
+            ' fi, alpha, unit weight, cohesion, height, safety factor -> label
+            For Each c In {"30,0,1.8,0.2,10,1,b ~ 81.9", "32,7,2,0.1,5,1,b ~ 80.4"}
+                Dim v() As String = c.Split(","c)
+                Dim boxes() As String = {"txtSoilFi", "txtBackslopeAlpha", "txtSoilDensity", "txtSoilCoh", "txtSlopeH", "txtSafetyFactor"}
+                For i As Integer = 0 To 5
+                    f.Controls.Find(boxes(i), True)(0).Text = v(i)
+                Next
+                Assert.Equal("", Dialogs(Sub() f.DoCalculate()))
+                Assert.Equal(v(6), f.Controls.Find("lblBeta", True)(0).Text)
+            Next
+        Finally
+            f.Hide() : f.Dispose()
+            SaveSetting(strSoftwareName, "CP", "UnitSystem", oldUnits) : Units.Init()
+        End Try
+    End Sub
+
 End Class
