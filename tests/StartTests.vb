@@ -7,8 +7,7 @@ Public Class StartTests
     ''' </summary>
     <Fact>
     Public Sub StartOpensMainFormAsTrial()
-        SaveSetting(strSoftwareName, "CP", "ShowWelcomeMSG", "False")
-        SaveSetting(strSoftwareName, "CP", "UnitSystem", "1")
+        PrepareProgram()
         Dim asm As Assembly = GetType(frmMain).Assembly
         Dim app As Object = Activator.CreateInstance(asm.GetType("Peysanj.My.MyApplication"), True)
         app.GetType().GetMethod("OnCreateMainForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(app, Nothing)

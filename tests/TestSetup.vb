@@ -1,0 +1,18 @@
+''' <summary>
+''' What the program's first run does beside its exe, done for the test run: the runner is not
+''' Peysanj.exe, so Application.StartupPath is the runner's folder. Copies the database,
+''' config.txt and custom.txt to the user's application data and turns the welcome dialog off.
+''' </summary>
+Public Module TestSetup
+    Public Sub PrepareProgram()
+        SaveSetting(strSoftwareName, "CP", "ShowWelcomeMSG", "False")
+        If GetSetting(strSoftwareName, "CP", "UnitSystem", "") = "" Then SaveSetting(strSoftwareName, "CP", "UnitSystem", "1")
+        Dim data As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData
+        Dim built As String = Path.GetDirectoryName(GetType(frmMain).Assembly.Location)
+        For Each f As String In {"peysanj4.mdb", "config.txt", "custom.txt"}
+            Dim target As String = Path.Combine(data, If(f = "peysanj4.mdb", "PEYSANJ4.mdb", f))
+            If Not File.Exists(target) Then File.Copy(Path.Combine(built, f), target)
+        Next
+        SaveSetting(strSoftwareName, "CP", "Access_FilePath", Path.Combine(data, "PEYSANJ4.mdb"))
+    End Sub
+End Module
