@@ -432,17 +432,30 @@ Namespace C1.Win.C1FlexGrid
             Return If(v Is Nothing, "", v.ToString)
         End Function
 
-        ''' <summary>Prints the grid under a title line; ShowPreviewDialog shows a preview window (not modal) instead of printing.</summary>
+        ''' <summary>Prints the grid under a title line; ShowPreviewDialog instead shows the pages (drawn to bitmaps) in a window that is not modal, with a Print button.</summary>
         Public Sub PrintGrid(title As String, flags As PrintGridFlags)
             Dim doc As New PrintDocument With {.DocumentName = title}
             AddHandler doc.BeginPrint, Sub() _printRow = 0
             AddHandler doc.PrintPage, Sub(s, e) PrintPage(e, title, flags)
-            If (flags And PrintGridFlags.ShowPreviewDialog) <> 0 Then
-                Dim dlg As New PrintPreviewDialog With {.Document = doc, .Text = title}
-                dlg.Show()
-            Else
-                doc.Print()
-            End If
+            If (flags And PrintGridFlags.ShowPreviewDialog) = 0 Then doc.Print() : Return
+            Dim f As New Form With {.Text = title, .Width = 900, .Height = 700}
+            Dim pages As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoScroll = True, .FlowDirection = FlowDirection.TopDown, .WrapContents = False}
+            Dim bar As New ToolStrip
+            bar.Items.Add("Print", Nothing, Sub() doc.Print())
+            f.Controls.Add(pages) : f.Controls.Add(bar)
+            _printRow = 0
+            Dim more = True
+            While more
+                Dim bmp As New Bitmap(850, 1100)
+                Using gr = Graphics.FromImage(bmp)
+                    gr.Clear(Color.White)
+                    Dim e As New PrintPageEventArgs(gr, New Rectangle(75, 75, 700, 950), New Rectangle(0, 0, 850, 1100), Nothing)
+                    PrintPage(e, title, flags)
+                    more = e.HasMorePages
+                End Using
+                pages.Controls.Add(New PictureBox With {.Image = bmp, .SizeMode = PictureBoxSizeMode.AutoSize, .BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle})
+            End While
+            f.Show()
         End Sub
         Private Sub PrintPage(e As PrintPageEventArgs, title As String, flags As PrintGridFlags)
             Dim m = e.MarginBounds, y As Single = m.Top
