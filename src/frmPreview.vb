@@ -181,11 +181,11 @@ Public Class frmPreview
                 pgLay.PageSettings.LeftMargin = 2
                 pgLay.PageSettings.RightMargin = 2
 
-                .PageLayouts.Default = pgLay
-                .PageLayouts.PrintFooterOnFirstPage = False
+                c1PrnDoc.PageLayouts.Default = pgLay
+                c1PrnDoc.PageLayouts.PrintFooterOnFirstPage = False
                 ' With the header and footer off on page one and a footer-less first-page layout,
                 ' the title page carries no project table and no version line.
-                .PageLayouts.PrintHeaderOnFirstPage = False
+                c1PrnDoc.PageLayouts.PrintHeaderOnFirstPage = False
 
 
             End With

@@ -408,9 +408,25 @@ Namespace C1.C1Preview
         Public Property PrintFooterOnFirstPage As Boolean = True
     End Class
 
+    ''' <summary>Where a page is drawn: pixels per point K and the paper's top left (X0, Y0) in pixels.</summary>
+    Friend Class Canvas
+        Friend G As Graphics, K, X0, Y0 As Single
+        Private ReadOnly fonts As New Dictionary(Of Font, Font)
+        Friend Function P(x As Single, y As Single) As PointF
+            Return New PointF(X0 + x * K, Y0 + y * K)
+        End Function
+        Friend Function R(box As RectangleF) As RectangleF
+            Return New RectangleF(X0 + box.X * K, Y0 + box.Y * K, box.Width * K, box.Height * K)
+        End Function
+        Friend Function F(font As Font) As Font
+            If Not fonts.ContainsKey(font) Then fonts(font) = New Font(font.FontFamily, font.Size * K, font.Style, GraphicsUnit.Pixel)
+            Return fonts(font)
+        End Function
+    End Class
+
     ''' <summary>A generated page: drawing steps in points from the paper's top left, and the text drawn.</summary>
     Public Class Page
-        Friend ReadOnly Ops As New List(Of Action(Of Graphics))
+        Friend ReadOnly Ops As New List(Of Action(Of Canvas))
         Friend ReadOnly Texts As New List(Of String)
         Friend Size As SizeF
         Public ReadOnly Property Text As String
@@ -418,8 +434,9 @@ Namespace C1.C1Preview
                 Return String.Join(vbLf, Texts)
             End Get
         End Property
-        Friend Sub Draw(g As Graphics)
-            For Each op In Ops : op(g) : Next
+        Friend Sub Draw(g As Graphics, k As Single, x0 As Single, y0 As Single)
+            Dim c As New Canvas With {.G = g, .K = k, .X0 = x0, .Y0 = y0}
+            For Each op In Ops : op(c) : Next
         End Sub
     End Class
 
@@ -454,7 +471,6 @@ Namespace C1.C1Preview
         Public Sub Generate()
             Pages.Clear()
             Using bmp As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(bmp)
-                g.PageUnit = GraphicsUnit.Point
                 mg = g
                 NewPage()
                 Dim pending = False
@@ -513,7 +529,7 @@ Namespace C1.C1Preview
             ElseIf TypeOf o Is RenderImage Then
                 Dim img As Image = CType(o, RenderImage).Image
                 If img Is Nothing Then Return y
-                Dim nw = img.Width * 72.0F / img.HorizontalResolution, nh = img.Height * 72.0F / img.VerticalResolution
+                Dim nw = img.Width * 72.0F / If(img.HorizontalResolution > 0, img.HorizontalResolution, 96), nh = nw * img.Height / img.Width
                 Dim iw = nw, ih = nh
                 If o.Width IsNot Nothing Then
                     iw = w : ih = If(o.Height IsNot Nothing, Pt(o.Height), nh * iw / nw)
@@ -524,7 +540,7 @@ Namespace C1.C1Preview
                 End If
                 If split AndAlso o.Y Is Nothing AndAlso y + ih > pBottom AndAlso Used() Then NewPage() : y = pTop
                 Dim r As New RectangleF(x, y, iw, ih)
-                cur.Ops.Add(Sub(g) g.DrawImage(img, r))
+                cur.Ops.Add(Sub(cv) cv.G.DrawImage(img, cv.R(r)))
                 y0 = y : y += ih : w = iw
             Else
                 Dim runs As List(Of TextRun) = Nothing
@@ -584,12 +600,12 @@ Namespace C1.C1Preview
                     Dim col = t.Cols(c), cell = row(c), st = {cell.Style, row.Style, col.Style, t.Style, Style}
                     Dim box As New RectangleF(cx, y, cw(c), rh)
                     Dim back = Pick("BackColor", cell.Style, row.Style, col.Style, t.Style)
-                    If back IsNot Nothing AndAlso CType(back, Color).A > 0 Then cur.Ops.Add(Sub(g) g.FillRectangle(New SolidBrush(back), box))
+                    If back IsNot Nothing AndAlso CType(back, Color).A > 0 Then cur.Ops.Add(Sub(cv) cv.G.FillRectangle(New SolidBrush(back), cv.R(box)))
                     Dim bimg As Image = Pick("BackgroundImage", cell.Style, row.Style, col.Style)
                     If bimg IsNot Nothing Then
                         Dim k = Math.Min(box.Width / bimg.Width, box.Height / bimg.Height)
                         Dim ir As New RectangleF(box.X, box.Y, bimg.Width * k, bimg.Height * k)
-                        cur.Ops.Add(Sub(g) g.DrawImage(bimg, ir))
+                        cur.Ops.Add(Sub(cv) cv.G.DrawImage(bimg, cv.R(ir)))
                     End If
                     Dim inner = RectangleF.FromLTRB(box.Left + pads(c).Left, box.Top + pads(c).Top, box.Right - pads(c).Width, box.Bottom - pads(c).Height)
                     Dim ha = CInt(If(Pick("TextAlignHorz", st), 0)), va = CInt(If(Pick("TextAlignVert", st), 0))
@@ -643,14 +659,18 @@ Namespace C1.C1Preview
                     If i > 0 Then lines.Add(New TextLine)
                     For Each word In Regex.Split(parts(i), "(?<= )")
                         If word = "" Then Continue For
-                        Dim ww = mg.MeasureString(word, f, PointF.Empty, Fmt).Width
+                        Dim ww = mg.MeasureString(word, f, PointF.Empty, Fmt).Width * 72 / mg.DpiX
                         If lines.Last.W + ww > maxW AndAlso lines.Last.W > 0 Then lines.Add(New TextLine)
-                        lines.Last.Runs.Add(New TextRun With {.Text = word, .Font = f, .Color = r.Color})
-                        lines.Last.Widths.Add(ww)
+                        Dim ln = lines.Last, n = ln.Runs.Count - 1
+                        If n >= 0 AndAlso ln.Runs(n).Font Is f AndAlso ln.Runs(n).Color = r.Color Then
+                            ln.Runs(n).Text &= word : ln.Widths(n) += ww
+                        Else
+                            ln.Runs.Add(New TextRun With {.Text = word, .Font = f, .Color = r.Color}) : ln.Widths.Add(ww)
+                        End If
                         lines.Last.W += ww
-                        lines.Last.H = Math.Max(lines.Last.H, f.GetHeight(mg))
+                        lines.Last.H = Math.Max(lines.Last.H, f.GetHeight(72))
                     Next
-                    lines.Last.H = Math.Max(lines.Last.H, f.GetHeight(mg))
+                    lines.Last.H = Math.Max(lines.Last.H, f.GetHeight(72))
                 Next
             Next
             Return lines
@@ -661,14 +681,14 @@ Namespace C1.C1Preview
             Dim lx As Single = If(rotated, 0, x)
             For i = 0 To ln.Runs.Count - 1
                 Dim run = ln.Runs(i), sx = lx
-                cur.Ops.Add(Sub(g)
+                cur.Ops.Add(Sub(cv)
                                 Using b As New SolidBrush(run.Color)
-                                    If Not rotated Then g.DrawString(run.Text, run.Font, b, sx, y, Fmt) : Return
-                                    Dim state = g.Save()
-                                    g.TranslateTransform(x, y)
-                                    g.RotateTransform(-90)
-                                    g.DrawString(run.Text, run.Font, b, sx, 0, Fmt)
-                                    g.Restore(state)
+                                    If Not rotated Then cv.G.DrawString(run.Text, cv.F(run.Font), b, cv.P(sx, y), Fmt) : Return
+                                    Dim state = cv.G.Save()
+                                    cv.G.TranslateTransform(cv.P(x, y).X, cv.P(x, y).Y)
+                                    cv.G.RotateTransform(-90)
+                                    cv.G.DrawString(run.Text, cv.F(run.Font), b, sx * cv.K, 0, Fmt)
+                                    cv.G.Restore(state)
                                 End Using
                             End Sub)
                 lx += ln.Widths(i)
@@ -684,20 +704,21 @@ Namespace C1.C1Preview
                 Next
                 If ld Is Nothing OrElse Pt(ld.Width) <= 0 OrElse ld.Color.A = 0 Then Continue For
                 Dim pw = Pt(ld.Width), c = ld.Color
-                Dim p1 = If(i = 2, New PointF(r.Right, r.Top), New PointF(r.Left, If(i = 3, r.Bottom, r.Top)))
-                Dim p2 = If(i = 0, New PointF(r.Left, r.Bottom), New PointF(r.Right, If(i = 1, r.Top, r.Bottom)))
-                cur.Ops.Add(Sub(g)
-                                Using p As New Pen(c, pw)
-                                    g.DrawLine(p, p1, p2)
+                Dim o = RectangleF.Inflate(r, pw / 2, pw / 2) ' the line lies outside the edge
+                Dim p1 = If(i = 2, New PointF(o.Right, o.Top), New PointF(o.Left, If(i = 3, o.Bottom, o.Top)))
+                Dim p2 = If(i = 0, New PointF(o.Left, o.Bottom), New PointF(o.Right, If(i = 1, o.Top, o.Bottom)))
+                cur.Ops.Add(Sub(cv)
+                                Using p As New Pen(c, pw * cv.K)
+                                    cv.G.DrawLine(p, cv.P(p1.X, p1.Y), cv.P(p2.X, p2.Y))
                                 End Using
                             End Sub)
             Next
         End Sub
 
-        ''' <summary>Draws a generated page onto any surface whose page unit is points.</summary>
-        Friend Sub DrawPage(g As Graphics, index As Integer)
-            g.PageUnit = GraphicsUnit.Point
-            Pages(index).Draw(g)
+        ''' <summary>Draws a generated page at k pixels per point with the paper's top left at (x0, y0) pixels.</summary>
+        Friend Sub DrawPage(g As Graphics, index As Integer, k As Single, x0 As Single, y0 As Single)
+            g.PageUnit = GraphicsUnit.Pixel
+            Pages(index).Draw(g, k, x0, y0)
         End Sub
 
         Protected Overrides Sub OnBeginPrint(e As PrintEventArgs)
@@ -707,7 +728,7 @@ Namespace C1.C1Preview
 
         Protected Overrides Sub OnPrintPage(e As PrintPageEventArgs)
             MyBase.OnPrintPage(e)
-            If printIndex < Pages.Count Then DrawPage(e.Graphics, printIndex)
+            If printIndex < Pages.Count Then DrawPage(e.Graphics, printIndex, e.Graphics.DpiX / 72, 0, 0)
             printIndex += 1
             e.HasMorePages = printIndex < Pages.Count
         End Sub
@@ -834,10 +855,7 @@ Namespace C1.Win.C1Preview
                 g.DrawRectangle(Pens.DimGray, left, top, sz.Width, sz.Height)
                 Dim state = g.Save()
                 g.SetClip(New Rectangle(left, top, sz.Width, sz.Height))
-                g.PageUnit = GraphicsUnit.Point
-                g.TranslateTransform(left * 72 / g.DpiX, top * 72 / g.DpiY)
-                g.ScaleTransform(Zoom * 96 / g.DpiX, Zoom * 96 / g.DpiY)
-                doc.DrawPage(g, i)
+                doc.DrawPage(g, i, Zoom * 96 / 72, left, top)
                 g.Restore(state)
             Next
         End Sub
@@ -867,7 +885,7 @@ Namespace C1.Win.C1Preview
                         bmp.SetResolution(150, 150)
                         Using g = Graphics.FromImage(bmp)
                             g.Clear(Color.White)
-                            doc.DrawPage(g, i)
+                            doc.DrawPage(g, i, 150 / 72, 0, 0)
                         End Using
                         bmp.Save(If(i = 0, dlg.FileName, IO.Path.ChangeExtension(dlg.FileName, Nothing) & "_" & (i + 1) & ".png"), Imaging.ImageFormat.Png)
                     End Using
@@ -894,6 +912,8 @@ Namespace C1.Win.C1Preview
             Dim strip As New ToolStrip
             strip.Items.AddRange(ToolBars.Items())
             TopToolStripPanel.Controls.Add(strip)
+            ToolBars.Zoom.ZoomInTool.Text = "Zoom In"
+            ToolBars.Zoom.ZoomOutTool.Text = "Zoom Out"
             With ToolBars
                 AddHandler .File.Print.Click, Sub() PreviewPane.PrintDocument()
                 AddHandler .File.PageSetup.Click, Sub() PreviewPane.PageSetup()
