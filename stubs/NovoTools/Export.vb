@@ -47,8 +47,7 @@ Namespace NovoTools
         Public Sub SaveTo(ByVal index As Integer, ByVal fileName As String)
             Dim obj As Object = _objects(index)
             If _kinds(index) = Project.enExportObject.FlexGrid Then
-                Dim flags As Type = obj.GetType().Assembly.GetType("C1.Win.C1FlexGrid.FileFlags")
-                obj.SaveExcel(fileName, [Enum].Parse(flags, "IncludeFixedCells"))
+                CType(obj, C1.Win.C1FlexGrid.C1FlexGrid).SaveExcel(fileName, C1.Win.C1FlexGrid.FileFlags.IncludeFixedCells)
             Else
                 Using img As Image = New Project(False).GenerateImageFromChart(obj, 1, False)
                     img.Save(fileName, ImageFormatOf(fileName))

@@ -87,12 +87,14 @@ Namespace NovoTools
             Return img
         End Function
 
-        ''' <summary>Gives a grid the common look: font and reading order of the culture, plain white cells.</summary>
-        Public Shared Sub DecorateFlexGrid(ByVal grid As Control, ByVal culture As String)
-            Dim ci As New CultureInfo(culture)
-            grid.RightToLeft = If(ci.TextInfo.IsRightToLeft, RightToLeft.Yes, RightToLeft.No)
-            grid.Font = New Font(If(ci.TextInfo.IsRightToLeft, "Tahoma", "Arial"), 8.25!)
-            grid.BackColor = Color.White
+        ''' <summary>Gives a grid the common look: font and reading order of the culture, shaded fixed cells and alternate rows.</summary>
+        Public Shared Sub DecorateFlexGrid(ByVal grid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal culture As String)
+            Dim rtl As Boolean = New CultureInfo(culture).TextInfo.IsRightToLeft
+            grid.RightToLeft = If(rtl, RightToLeft.Yes, RightToLeft.No)
+            grid.Font = New Font(If(rtl, "Tahoma", "Arial"), 8.25!)
+            grid.Styles.Normal.BackColor = Color.White
+            grid.Styles.Alternate.BackColor = Color.FromArgb(242, 242, 247)
+            grid.Styles.Fixed.BackColor = Color.FromArgb(220, 225, 235)
         End Sub
 
         Public Sub ShowAbout(ByVal name As String, ByVal version As String, ByVal copyright As String)
