@@ -79,8 +79,8 @@ Partial Public Class frmLiquefaction
     End Enum
     ''' <summary>Resource ids for getResourceString.</summary>
     Friend NotInheritable Class rsStrings
-        Public Const msgInvalidJobTitle As String = "msgInvalidJobTitle"
-        Public Const msgMissingJobData As String = "msgMissingJobData"
+        Public Const msgInvalidJobTitle As String = "jobinfo"
+        Public Const msgMissingJobData As String = "jobinfo"
         Public Const PgAMissing As String = "PgAMissing"
         Public Const msgGWLMissing As String = "gwl_invalid"
         Public Const mMissing As String = "mMissing"
@@ -90,6 +90,7 @@ Partial Public Class frmLiquefaction
         Public Const lblto As String = "lyrbottom"
         Public Const gama As String = "density"
     End Class
+    Private Const rsVALIDATION_TYPE_JOB_INFO As String = "saveas"
     Friend NotInheritable Class enmSQL
         Public Const GetMaxLiquefactionID As String = "SELECT Max(ProjectID)+1 FROM Liquefaction"
     End Class
@@ -104,6 +105,20 @@ Partial Public Class frmLiquefaction
         Me.Text = Me.Text.Split(":"c)(0).TrimEnd() & " :: " & thisProject.JobTitle
         updatePublicProjectInfo(thisProject)
     End Sub
+
+    ''' <summary>
+    ''' Maximum shear strain (%) from relative density Dr (%) and the factor of safety against
+    ''' liquefaction (Idriss and Boulanger, 2008): none from FS 2 up, the limiting strain at or
+    ''' below F_alpha, and between them 3.5% (2 - FS)(1 - F_alpha)/(FS - F_alpha).
+    ''' </summary>
+    Private Function getShearStrainMax(ByVal sngDr As Single, ByVal sngFS As Single) As Single
+        Dim Dr As Double = sngDr / 100
+        Dim gLim As Double = Math.Max(0, 1.859 * (1.1 - Dr) ^ 3)
+        Dim Fa As Double = 0.032 + 4.7 * Dr - 6 * Dr ^ 2
+        If sngFS >= 2 Then Return 0
+        If sngFS <= Fa Then Return gLim * 100
+        Return Math.Min(gLim, 0.035 * (2 - sngFS) * (1 - Fa) / (sngFS - Fa)) * 100
+    End Function
 
     Private Sub ShowLiqHelp()
         ShowPeysanjHelp(Me, "45")
