@@ -24,4 +24,50 @@ Public Class GridTests
         Assert.InRange(CDbl(row2(2)), 0.35, 0.4)
     End Sub
 
+    ' PLT: typing the three gauge readings of a row raises CellChanged, and frmPLT puts their average settlement in "s".
+    <Fact>
+    Public Sub PltGridEditRecalculatesAverageSettlement()
+        PrepareProgram()
+        Dim f As New frmPLT
+        f.Show()
+        Dim g = DirectCast(f.Controls.Find("dgTest", True)(0), C1FlexGrid)
+        For Each kv In {"s1=120", "s2=130", "s3=140"}
+            UserTypes(g, 1, kv.Split("="c)(0), kv.Split("="c)(1))
+        Next
+        Dim s = g.GetData(1, "s"), rows = g.Rows.Count
+        f.Dispose()
+        ' Metric units: gauge factor 0.01 mm, so the 130 average is 1.3 mm = 0.13 cm; a new empty row follows the edited one.
+        Assert.Equal(0.13, CDbl(s), 4)
+        Assert.Equal(3, rows)
+    End Sub
+
+    ' Open projects: two saved bearing projects are listed newest first, right below the header, and read back by column name.
+    <Fact>
+    Public Sub OpenListsSavedProjectsByColumnName()
+        PrepareProgram()
+        Dim titles = {"Grid A " & Guid.NewGuid.ToString("N"), "Grid B " & Guid.NewGuid.ToString("N")}
+        For Each t In titles
+            Dim cmd As New OleDb.OleDbCommand("INSERT INTO Allowable (ProjectID, Title, Client, Location, Code, Units) VALUES ((SELECT IFNULL(MAX(ProjectID), 0) + 1 FROM Allowable), ?, ?, ?, ?, ?)", Peysanj4_CNN)
+            For Each v In {t, "Client", "Street 1", "C-1", "1"}
+                cmd.Parameters.AddWithValue("?", v)
+            Next
+            Peysanj4_CNN.Open()
+            cmd.ExecuteNonQuery()
+            Peysanj4_CNN.Close()
+        Next
+        Dim f As New frmOpen
+        f.Show()
+        Dim g = DirectCast(f.Controls.Find("dgInfo1", True)(0), C1FlexGrid)
+        Dim got = {g.GetData(1, "title"), g.GetData(2, "title"), g.GetData(1, "address")}
+        f.Dispose()
+        Assert.Equal({titles(1), titles(0), "Street 1"}, got)
+    End Sub
+
+    Private Sub UserTypes(g As DataGridView, row As Integer, col As String, text As String)
+        g.CurrentCell = g.Rows(row).Cells(g.Columns(col).Index)
+        g.BeginEdit(True)
+        g.EditingControl.Text = text
+        g.EndEdit()
+    End Sub
+
 End Class
