@@ -9,9 +9,7 @@ Public Class GridTests
         myProject.JobTitle = "Grid test"
         Dim f As New frmKdyn
         f.Show()
-        For Each kv In {"txtA=0", "txtB=90", "txtFi=30", "txtDelta=0.5"}
-            f.Controls.Find(kv.Split("="c)(0), True)(0).Text = kv.Split("="c)(1)
-        Next
+        f.txtA.Text = "0" : f.txtB.Text = "90" : f.txtFi.Text = "30" : f.txtDelta.Text = "0.5"
         f.DoCalculate()
         Dim file = Path.GetTempFileName()
         f.dgDetails.SaveExcel(file, FileFlags.IncludeFixedCells)
@@ -30,7 +28,7 @@ Public Class GridTests
         PrepareProgram()
         Dim f As New frmPLT
         f.Show()
-        Dim g = DirectCast(f.Controls.Find("dgTest", True)(0), C1FlexGrid)
+        Dim g = f.dgTest
         For Each kv In {"s1=120", "s2=130", "s3=140"}
             UserTypes(g, 1, kv.Split("="c)(0), kv.Split("="c)(1))
         Next
@@ -46,8 +44,10 @@ Public Class GridTests
     Public Sub OpenListsSavedProjectsByColumnName()
         PrepareProgram()
         Dim titles = {"Grid A " & Guid.NewGuid.ToString("N"), "Grid B " & Guid.NewGuid.ToString("N")}
+        If Peysanj4_CNN.ConnectionString = "" Then Peysanj4_CNN.ConnectionString = GetConnectionString()
         For Each t In titles
-            Dim cmd As New OleDb.OleDbCommand("INSERT INTO Allowable (ProjectID, Title, Client, Location, Code, Units) VALUES ((SELECT IFNULL(MAX(ProjectID), 0) + 1 FROM Allowable), ?, ?, ?, ?, ?)", Peysanj4_CNN)
+            ' The program's OleDb types (not System.Data's) do the work; both are in reach here, hence the late binding.
+            Dim cmd As Object = Activator.CreateInstance(GetType(frmMain).Assembly.GetType("System.Data.OleDb.OleDbCommand"), "INSERT INTO Allowable (ProjectID, Title, Client, Location, Code, Units) VALUES ((SELECT IFNULL(MAX(ProjectID), 0) + 1 FROM Allowable), ?, ?, ?, ?, ?)", Peysanj4_CNN)
             For Each v In {t, "Client", "Street 1", "C-1", "1"}
                 cmd.Parameters.AddWithValue("?", v)
             Next
@@ -57,7 +57,7 @@ Public Class GridTests
         Next
         Dim f As New frmOpen
         f.Show()
-        Dim g = DirectCast(f.Controls.Find("dgInfo1", True)(0), C1FlexGrid)
+        Dim g = f.dgInfo1
         Dim got = {g.GetData(1, "title"), g.GetData(2, "title"), g.GetData(1, "address")}
         f.Dispose()
         Assert.Equal({titles(1), titles(0), "Street 1"}, got)
