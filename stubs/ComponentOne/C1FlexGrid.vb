@@ -94,6 +94,8 @@ Namespace C1.Win.C1FlexGrid
             End Get
             Set(value As Integer)
                 c.Width = value
+                ' Mono leaves a set width on the filling (extended) last column until the next resize.
+                If c.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill Then c.AutoSizeMode = DataGridViewAutoSizeColumnMode.NotSet : c.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
             End Set
         End Property
         Public ReadOnly Property WidthDisplay As Integer
@@ -368,7 +370,23 @@ Namespace C1.Win.C1FlexGrid
 
         Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
             MyBase.OnCellFormatting(e)
-            If e.RowIndex >= 0 AndAlso (e.RowIndex < Rows.Fixed OrElse e.ColumnIndex < Cols.Fixed) Then e.CellStyle.ApplyStyle(FixedStyle)
+            If e.RowIndex < 0 OrElse (e.RowIndex >= Rows.Fixed AndAlso e.ColumnIndex >= Cols.Fixed) Then Exit Sub
+            e.CellStyle.ApplyStyle(FixedStyle)
+            e.CellStyle.SelectionBackColor = e.CellStyle.BackColor : e.CellStyle.SelectionForeColor = e.CellStyle.ForeColor
+        End Sub
+
+        ''' <summary>Mono's cells leave out text a little taller than the row's room (rows of 17 px); the text is drawn here instead.</summary>
+        Protected Overrides Sub OnCellPainting(e As DataGridViewCellPaintingEventArgs)
+            MyBase.OnCellPainting(e)
+            If e.Handled OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
+            e.Paint(e.ClipBounds, e.PaintParts And Not DataGridViewPaintParts.ContentForeground)
+            Dim sel = (e.State And DataGridViewElementStates.Selected) <> 0
+            Using b As New SolidBrush(If(sel, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor)), fmt As New StringFormat With {.LineAlignment = StringAlignment.Center, .Trimming = StringTrimming.EllipsisCharacter}
+                If e.CellStyle.WrapMode <> DataGridViewTriState.True AndAlso e.CellBounds.Height < 2 * e.CellStyle.Font.Height Then fmt.FormatFlags = StringFormatFlags.NoWrap
+                Dim r = Rectangle.Inflate(e.CellBounds, -2, 0)
+                e.Graphics.DrawString(CStr(e.FormattedValue), e.CellStyle.Font, b, New RectangleF(r.X, r.Y, r.Width, r.Height), fmt)
+            End Using
+            e.Handled = True
         End Sub
 
         Protected Overrides Sub OnCellBeginEdit(e As DataGridViewCellCancelEventArgs)
