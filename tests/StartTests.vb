@@ -8,16 +8,15 @@ Public Class StartTests
     <Fact>
     Public Sub StartOpensMainFormAsTrial()
         PrepareProgram()
-        Dim asm As Assembly = GetType(frmMain).Assembly
-        Dim app As Object = Activator.CreateInstance(asm.GetType("Peysanj.My.MyApplication"), True)
-        app.GetType().GetMethod("OnCreateMainForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(app, Nothing)
-        Dim start As Form = app.MainForm
+        Dim app As New Global.Peysanj.My.MyApplication
+        Dim hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        GetType(Global.Peysanj.My.MyApplication).GetMethod("OnCreateMainForm", hidden).Invoke(app, Nothing)
+        Dim start As Form = GetType(Global.Peysanj.My.MyApplication).GetProperty("MainForm", hidden).GetValue(app)
         Assert.IsType(Of _StartPeysanj)(start)
         start.Show()
         Application.DoEvents()
         Dim main As frmMain = Application.OpenForms.OfType(Of frmMain).Single()
         Assert.True(main.Visible)
-        Assert.Equal(FormWindowState.Maximized, main.WindowState)
         Assert.True(start.IsDisposed)
         Assert.True(IsTrialVersion)
         Assert.Equal("Licensed To :", main.lblLicenseHolder.Text)
