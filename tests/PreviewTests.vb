@@ -11,6 +11,8 @@ Public Class PreviewTests
     <Fact>
     Public Sub FootingPrintHoldsInputsAndTrialDisablesTools()
         SaveSetting(strSoftwareName, "CP", "ShowWelcomeMSG", "False")
+        If GetSetting(strSoftwareName, "CP", "UnitSystem", "") = "" Then SaveSetting(strSoftwareName, "CP", "UnitSystem", "1")
+        Units.Init()
         Assert.True(IsTrialVersion)
         myProject.JobTitle = "Preview job"
         Dim f As New frmDeltaP With {.blnIsFootingStress = True}

@@ -558,7 +558,7 @@ Namespace C1.C1Preview
                     Next
                 End If
             End If
-            DrawBorders(New RectangleF(x, y0, w, y - y0), o.Style.Borders)
+            DrawBorders(New RectangleF(x, y0, w, y - y0), True, o.Style.Borders)
             Return y
         End Function
 
@@ -591,7 +591,7 @@ Namespace C1.C1Preview
                 Next
                 If row.Height IsNot Nothing Then rh = Pt(row.Height)
                 If split AndAlso y + rh > pBottom AndAlso Used() Then
-                    DrawBorders(New RectangleF(x, y0, w, y - y0), t.Style.Borders)
+                    DrawBorders(New RectangleF(x, y0, w, y - y0), True, t.Style.Borders)
                     NewPage() : y = pTop : y0 = y
                 End If
                 Dim cx = x
@@ -622,7 +622,7 @@ Namespace C1.C1Preview
                             ly += ln.H
                         Next
                     End If
-                    DrawBorders(box, cell.Style.Borders, row.Style.Borders, col.Style.Borders)
+                    DrawBorders(box, False, cell.Style.Borders, row.Style.Borders, col.Style.Borders)
                     cx += cw(c)
                 Next
                 y += rh
@@ -696,7 +696,7 @@ Namespace C1.C1Preview
             If ln.Runs.Count > 0 Then cur.Texts.Add(String.Concat(ln.Runs.Select(Function(r) r.Text)).TrimEnd())
         End Sub
 
-        Private Sub DrawBorders(r As RectangleF, ParamArray b() As Borders)
+        Private Sub DrawBorders(r As RectangleF, outside As Boolean, ParamArray b() As Borders)
             For i = 0 To 3
                 Dim ld As LineDef = Nothing
                 For Each bs In b
@@ -704,7 +704,7 @@ Namespace C1.C1Preview
                 Next
                 If ld Is Nothing OrElse Pt(ld.Width) <= 0 OrElse ld.Color.A = 0 Then Continue For
                 Dim pw = Pt(ld.Width), c = ld.Color
-                Dim o = RectangleF.Inflate(r, pw / 2, pw / 2) ' the line lies outside the edge
+                Dim o = If(outside, RectangleF.Inflate(r, pw / 2, pw / 2), r) ' an object's line lies outside its edge, a cell's on it
                 Dim p1 = If(i = 2, New PointF(o.Right, o.Top), New PointF(o.Left, If(i = 3, o.Bottom, o.Top)))
                 Dim p2 = If(i = 0, New PointF(o.Left, o.Bottom), New PointF(o.Right, If(i = 1, o.Top, o.Bottom)))
                 cur.Ops.Add(Sub(cv)
