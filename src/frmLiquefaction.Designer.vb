@@ -73,9 +73,9 @@ Partial Class frmLiquefaction
         '
         'GroupBox2
         '
-        Me.GroupBox2.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.txtPGA, Me.Label2, Me.txtGWL, Me.uL1, Me.Label4, Me.txtM, Me.Label5, Me.txtMinSF, Me.lblMethod, Me.cmbMethod, Me.Label6, Me.cmbMSF, Me.Label7, Me.optSPT, Me.optVs, Me.optBPT, Me.Label9, Me.optFreeFace, Me.optSlope, Me.lblDisp, Me.txtDispParam, Me.Label8, Me.lblLDI, Me.Label11, Me.lblLD, Me.Label13, Me.lblVertS, Me.btnLoadFromFile})
+        Me.GroupBox2.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.txtPGA, Me.Label2, Me.txtGWL, Me.uL1, Me.Label4, Me.txtM, Me.Label5, Me.txtMinSF, Me.lblMethod, Me.cmbMethod, Me.Label6, Me.cmbMSF, Me.Label7, Me.optSPT, Me.optVs, Me.optBPT})
         Me.GroupBox2.Location = New System.Drawing.Point(8, 4)
-        Me.GroupBox2.Size = New System.Drawing.Size(330, 420)
+        Me.GroupBox2.Size = New System.Drawing.Size(330, 212)
         Me.GroupBox2.Text = "Parameters"
         Me.Label1.Location = New System.Drawing.Point(8, 22) : Me.Label1.Size = New System.Drawing.Size(150, 20) : Me.Label1.Text = "Peak ground acceleration (g)"
         Me.txtPGA.Location = New System.Drawing.Point(170, 20) : Me.txtPGA.Size = New System.Drawing.Size(70, 20) : Me.txtPGA.Text = "0.3"
@@ -89,7 +89,7 @@ Partial Class frmLiquefaction
         Me.lblMethod.Location = New System.Drawing.Point(8, 128) : Me.lblMethod.Size = New System.Drawing.Size(60, 20) : Me.lblMethod.Text = "CRR"
         Me.cmbMethod.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbMethod.Location = New System.Drawing.Point(70, 125) : Me.cmbMethod.Size = New System.Drawing.Size(250, 21)
-        Me.cmbMethod.Items.AddRange(New Object() {"Schmertmann", "Seed et al. (1985)", "B&P", "Robertson-Abrahamson", "Youd et al. (2001)", "Seed and Idriss (2003)", "Fine content, K by stress", "Fine content, K by N"})
+        Me.cmbMethod.Items.AddRange(New Object() {"Iwasaki et al. (1978)", "Seed et al. (1985)", "B&P", "Robertson-Abrahamson", "Youd et al. (2001)", "Seed and Idriss (2003)", "Fine content, K by stress", "Fine content, K by N"})
         Me.Label6.Location = New System.Drawing.Point(8, 156) : Me.Label6.Size = New System.Drawing.Size(60, 20) : Me.Label6.Text = "MSF"
         Me.cmbMSF.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbMSF.Location = New System.Drawing.Point(70, 153) : Me.cmbMSF.Size = New System.Drawing.Size(250, 21)
@@ -98,18 +98,18 @@ Partial Class frmLiquefaction
         Me.optSPT.Location = New System.Drawing.Point(70, 182) : Me.optSPT.Size = New System.Drawing.Size(60, 20) : Me.optSPT.Text = "SPT" : Me.optSPT.Checked = True
         Me.optVs.Location = New System.Drawing.Point(140, 182) : Me.optVs.Size = New System.Drawing.Size(60, 20) : Me.optVs.Text = "Vs"
         Me.optBPT.Location = New System.Drawing.Point(210, 182) : Me.optBPT.Size = New System.Drawing.Size(60, 20) : Me.optBPT.Text = "BPT"
-        Me.Label9.Location = New System.Drawing.Point(8, 210) : Me.Label9.Size = New System.Drawing.Size(60, 20) : Me.Label9.Text = "Ground"
-        Me.optFreeFace.Location = New System.Drawing.Point(70, 208) : Me.optFreeFace.Size = New System.Drawing.Size(90, 20) : Me.optFreeFace.Text = "Free face"
-        Me.optSlope.Location = New System.Drawing.Point(170, 208) : Me.optSlope.Size = New System.Drawing.Size(90, 20) : Me.optSlope.Text = "Slope" : Me.optSlope.Checked = True
-        Me.lblDisp.Location = New System.Drawing.Point(8, 236) : Me.lblDisp.Size = New System.Drawing.Size(150, 20) : Me.lblDisp.Text = "Slope ratio / free face ratio"
-        Me.txtDispParam.Location = New System.Drawing.Point(170, 234) : Me.txtDispParam.Size = New System.Drawing.Size(70, 20) : Me.txtDispParam.Text = "0.5"
-        Me.Label8.Location = New System.Drawing.Point(8, 270) : Me.Label8.Size = New System.Drawing.Size(150, 20) : Me.Label8.Text = "Lateral displacement index"
-        Me.lblLDI.Location = New System.Drawing.Point(170, 270) : Me.lblLDI.Size = New System.Drawing.Size(150, 20)
-        Me.Label11.Location = New System.Drawing.Point(8, 296) : Me.Label11.Size = New System.Drawing.Size(150, 20) : Me.Label11.Text = "Lateral displacement"
-        Me.lblLD.Location = New System.Drawing.Point(170, 296) : Me.lblLD.Size = New System.Drawing.Size(150, 20) : Me.lblLD.Tag = ""
-        Me.Label13.Location = New System.Drawing.Point(8, 322) : Me.Label13.Size = New System.Drawing.Size(150, 20) : Me.Label13.Text = "Vertical settlement"
-        Me.lblVertS.Location = New System.Drawing.Point(170, 322) : Me.lblVertS.Size = New System.Drawing.Size(150, 20) : Me.lblVertS.Tag = ""
-        Me.btnLoadFromFile.Location = New System.Drawing.Point(8, 360) : Me.btnLoadFromFile.Size = New System.Drawing.Size(150, 26) : Me.btnLoadFromFile.Text = "Load from file" : Me.btnLoadFromFile.Visible = False
+        Me.Label9.Location = New System.Drawing.Point(16, 230) : Me.Label9.Size = New System.Drawing.Size(60, 20) : Me.Label9.Text = "Ground"
+        Me.optFreeFace.Location = New System.Drawing.Point(78, 228) : Me.optFreeFace.Size = New System.Drawing.Size(90, 20) : Me.optFreeFace.Text = "Free face"
+        Me.optSlope.Location = New System.Drawing.Point(178, 228) : Me.optSlope.Size = New System.Drawing.Size(90, 20) : Me.optSlope.Text = "Slope" : Me.optSlope.Checked = True
+        Me.lblDisp.Location = New System.Drawing.Point(16, 256) : Me.lblDisp.Size = New System.Drawing.Size(150, 20) : Me.lblDisp.Text = "Slope ratio / free face ratio"
+        Me.txtDispParam.Location = New System.Drawing.Point(178, 254) : Me.txtDispParam.Size = New System.Drawing.Size(70, 20) : Me.txtDispParam.Text = "0.5"
+        Me.Label8.Location = New System.Drawing.Point(16, 290) : Me.Label8.Size = New System.Drawing.Size(150, 20) : Me.Label8.Text = "Lateral displacement index"
+        Me.lblLDI.Location = New System.Drawing.Point(178, 290) : Me.lblLDI.Size = New System.Drawing.Size(150, 20)
+        Me.Label11.Location = New System.Drawing.Point(16, 316) : Me.Label11.Size = New System.Drawing.Size(150, 20) : Me.Label11.Text = "Lateral displacement"
+        Me.lblLD.Location = New System.Drawing.Point(178, 316) : Me.lblLD.Size = New System.Drawing.Size(150, 20) : Me.lblLD.Tag = ""
+        Me.Label13.Location = New System.Drawing.Point(16, 342) : Me.Label13.Size = New System.Drawing.Size(150, 20) : Me.Label13.Text = "Vertical settlement"
+        Me.lblVertS.Location = New System.Drawing.Point(178, 342) : Me.lblVertS.Size = New System.Drawing.Size(150, 20) : Me.lblVertS.Tag = ""
+        Me.btnLoadFromFile.Location = New System.Drawing.Point(16, 380) : Me.btnLoadFromFile.Size = New System.Drawing.Size(150, 26) : Me.btnLoadFromFile.Text = "Load from file" : Me.btnLoadFromFile.Visible = False
         '
         'tabInfo
         '
@@ -129,7 +129,8 @@ Partial Class frmLiquefaction
         '
         Me.dgSPT.Dock = System.Windows.Forms.DockStyle.Fill
         Me.dgSPT.AllowAddNew = True
-        Me.dgSPT.ColumnInfo = "|#|30;N(Field)|Depth|90;Unit|N|90;c3||0;c4||0;c5||0;c6||0;c7||0;c8||0;c9||0;c10||0;c11||0;c12||0;c13||0;c14||0;c15||0;Z_N1_N2|Correction depth|110;Z_corr_factor|Correction factor|110"
+        Me.dgSPT.ColumnInfo = "|#|30;N(Field)|Depth|90;Unit|N|90;|;|;|;|;|;|;|;|;|;|;|;|;|;Z_N1_N2|Correction depth|110;Z_corr_factor|Correction factor|110"
+        For i As Integer = 3 To 15 : Me.dgSPT.Cols(i).Visible = False : Next
         '
         'dgSoilLayers: columns as enmSoilLayers
         '
@@ -167,6 +168,7 @@ Partial Class frmLiquefaction
         Me.Controls.Add(Me.tabResult)
         Me.Controls.Add(Me.tabInfo)
         Me.Controls.Add(Me.GroupBox2)
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label9, Me.optFreeFace, Me.optSlope, Me.lblDisp, Me.txtDispParam, Me.Label8, Me.lblLDI, Me.Label11, Me.lblLD, Me.Label13, Me.lblVertS, Me.btnLoadFromFile})
         Me.HelpButton = True
         Me.MaximizeBox = False
         Me.MinimizeBox = False

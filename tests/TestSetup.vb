@@ -14,5 +14,25 @@ Public Module TestSetup
             If Not File.Exists(target) Then File.Copy(Path.Combine(built, f), target)
         Next
         SaveSetting(strSoftwareName, "CP", "Access_FilePath", Path.Combine(data, "PEYSANJ4.mdb"))
+        TestConnection(True, True)
     End Sub
+
+    ''' <summary>Runs an action while a timer closes each modal dialog it opens; returns how many it closed.</summary>
+    Public Function CloseDialogs(action As Action) As Integer
+        Dim closed As Integer = 0
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each m As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                        closed += 1
+                                        m.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Try
+            action()
+        Finally
+            closer.Stop()
+        End Try
+        Return closed
+    End Function
 End Module
