@@ -48,7 +48,7 @@ Public Class frmPLT
             ' form does not read.
             If rs.FieldCount > 4 Then   ' New version of database
                 With dgTest
-                    .Rows.Count = 2
+                    .Rows.Count = 3
                     While rs.Read
                         .SetData(.Rows.Count - 2, "f", rs("p"))
                         .SetData(.Rows.Count - 2, "s1", rs("s1"))

@@ -119,7 +119,7 @@ Public Class frmPMT
             With dgPV
                 ' Data rows end up in 1 to Rows.Count - 2. Row 0 is the header and the last row is
                 ' the add-new row, and every loop in this form uses that range.
-                .Rows.Count = 2
+                .Rows.Count = 3
                 While rsMain.Read
                     .SetData(.Rows.Count - 2, "p", rsMain.Item("p"))
                     .SetData(.Rows.Count - 2, "v", rsMain.Item("v"))
@@ -134,7 +134,7 @@ Public Class frmPMT
             'load calibration data
             rsMain = DB_GetRecords(strCalibr)
             With dgCal
-                .Rows.Count = 2
+                .Rows.Count = 3
                 While rsMain.Read
                     .SetData(.Rows.Count - 2, "p", rsMain.Item("p"))
                     .SetData(.Rows.Count - 2, "v", rsMain.Item("v"))

@@ -44,16 +44,8 @@ Public Class GridTests
     Public Sub OpenListsSavedProjectsByColumnName()
         PrepareProgram()
         Dim titles = {"Grid A " & Guid.NewGuid.ToString("N"), "Grid B " & Guid.NewGuid.ToString("N")}
-        If Peysanj4_CNN.ConnectionString = "" Then Peysanj4_CNN.ConnectionString = GetConnectionString()
         For Each t In titles
-            ' The program's OleDb types (not System.Data's) do the work; both are in reach here, hence the late binding.
-            Dim cmd As Object = Activator.CreateInstance(GetType(frmMain).Assembly.GetType("System.Data.OleDb.OleDbCommand"), "INSERT INTO Allowable (ProjectID, Title, Client, Location, Code, Units) VALUES ((SELECT IFNULL(MAX(ProjectID), 0) + 1 FROM Allowable), ?, ?, ?, ?, ?)", Peysanj4_CNN)
-            For Each v In {t, "Client", "Street 1", "C-1", "1"}
-                cmd.Parameters.AddWithValue("?", v)
-            Next
-            Peysanj4_CNN.Open()
-            cmd.ExecuteNonQuery()
-            Peysanj4_CNN.Close()
+            Insert("INSERT INTO Allowable (ProjectID, Title, Client, Location, Code, Units) VALUES ((SELECT IFNULL(MAX(ProjectID), 0) + 1 FROM Allowable), ?, ?, ?, ?, ?)", t, "Client", "Street 1", "C-1", 1)
         Next
         Dim f As New frmOpen
         f.Show()
@@ -61,6 +53,34 @@ Public Class GridTests
         Dim got = {g.GetData(1, "title"), g.GetData(2, "title"), g.GetData(1, "address")}
         f.Dispose()
         Assert.Equal({titles(1), titles(0), "Street 1"}, got)
+    End Sub
+
+    ' PLT: a saved project's readings all come back into the grid, below the header and above the new-row line.
+    <Fact>
+    Public Sub PltLoadsEverySavedReading()
+        PrepareProgram()
+        Dim id As Integer = DB_GetScalar("SELECT MAX(ProjectID)+1 FROM PLTproj")
+        Insert("INSERT INTO PLTproj (ProjectID, Title, Client, Location, Code, Depth, Diameter, Cond, GaugeFactor, PartsString) VALUES (?, 'T', 'C', 'L', 'K', 1, 30, 0, 0.01, '1')", id)
+        For Each p In {10, 20, 30}
+            Insert("INSERT INTO PLTdetail (ProjectID, P, S1, S2, S3) VALUES (?, ?, 1, 2, 3)", id, p)
+        Next
+        Dim f As New frmPLT With {.ProjectID = id}
+        f.Show()
+        Dim got = Enumerable.Range(1, f.dgTest.Rows.Count - 1).Select(Function(r) f.dgTest.GetData(r, "f")).ToArray()
+        f.Dispose()
+        Assert.Equal({"10", "20", "30", Nothing}, got.Select(Function(v) CStr(v)))
+    End Sub
+
+    ' The program's OleDb types (not System.Data's) do the work; both are in reach here, hence the late binding.
+    Private Sub Insert(sql As String, ParamArray values() As Object)
+        If Peysanj4_CNN.ConnectionString = "" Then Peysanj4_CNN.ConnectionString = GetConnectionString()
+        Dim cmd As Object = Activator.CreateInstance(GetType(frmMain).Assembly.GetType("System.Data.OleDb.OleDbCommand"), sql, Peysanj4_CNN)
+        For Each v In values
+            cmd.Parameters.AddWithValue("?", v)
+        Next
+        If Peysanj4_CNN.State <> Data.ConnectionState.Open Then Peysanj4_CNN.Open()
+        cmd.ExecuteNonQuery()
+        Peysanj4_CNN.Close()
     End Sub
 
     Private Sub UserTypes(g As DataGridView, row As Integer, col As String, text As String)
