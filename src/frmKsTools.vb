@@ -185,7 +185,7 @@ Public Class frmKsTools
 				KsMod = ModifyKs(Val(txtKs.Text) * 0.0160185)
 
 			Case enUnitSystems.Metric_America
-				KsMod = ModifyKs(Val(txtKs.Text) * 101.9717683773)
+				KsMod = ModifyKs(Val(txtKs.Text) * 101.9717683773 / 1000000)
 
 			Case enUnitSystems.Metric_Asia
 				' Only the Metric_Asia result is rounded to a whole number; the other systems show

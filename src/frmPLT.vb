@@ -139,7 +139,7 @@ Public Class frmPLT
                 ' Ks is the secant slope between consecutive peaks, for example (2 - 0) / (0.4 -
                 ' 0) = 5 per cm.
                 kk = (stress(ii + 1, 3) - stress(ii, 3)) / (stress(ii + 1, 2) - stress(ii, 2))
-                kkmod = ModifyKs(kk)
+                kkmod = ModifyKs(kk) / ConvKgcm3_To(1, True)
 
                 ' With k = 5 and a 30 cm plate: 5 * 30 * 0.8775 * 0.85 = 111.88.
                 es = (IIf(chkModify.Checked, kkmod, kk) * ConvTo_cm(Val(txtPLTdia.Text))) * 0.8775000000000001 * 0.85

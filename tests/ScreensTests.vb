@@ -1,0 +1,155 @@
+Imports System.Reflection
+
+' Analysis screens opened from the main form's ribbon, laid out by their .resx and calculated from typed input.
+Public Class ScreensTests
+
+    Private Shared Function Main() As frmMain
+        PrepareProgram()
+        SaveSetting(strSoftwareName, "CP", "UnitSystem", "1")
+        With myProject
+            .JobTitle = "Job" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
+        End With
+        Dim forms As Object = GetType(frmMain).Assembly.GetType("Peysanj.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim m As frmMain = forms.GetType().GetProperty("frmMain").GetValue(forms)
+        If Not m.Visible Then m.Show()
+        m.RefreshUnits()
+        Application.DoEvents()
+        Return m
+    End Function
+
+    Private Shared Function Command(c As Control, name As String) As ToolStripItem
+        If TypeOf c Is ToolStrip Then Command = CType(c, ToolStrip).Items.OfType(Of ToolStripItem).FirstOrDefault(Function(i) i.Name = name)
+        For Each child As Control In c.Controls
+            If Command Is Nothing Then Command = Command(child, name)
+        Next
+    End Function
+
+    ''' <summary>Clicks a ribbon command, returns the screen it opened and checks its layout.</summary>
+    Private Shared Function Open(Of T As Form)(name As String) As T
+        Dim m As frmMain = Main()
+        Command(m, name).PerformClick()
+        Application.DoEvents()
+        Dim f As T = m.MdiChildren.OfType(Of T).Last()
+        Assert.True(f.Visible)
+        AssertLaidOut(f)
+        Return f
+    End Function
+
+    Private Shared Function IsInput(c As Control) As Boolean
+        Return TypeOf c Is TextBoxBase OrElse TypeOf c Is ComboBox OrElse TypeOf c Is UpDownBase OrElse
+            TypeOf c Is ButtonBase OrElse c.GetType().Name = "C1FlexGrid"
+    End Function
+
+    ''' <summary>Every visible control lies inside its container; no two visible inputs overlap.</summary>
+    Private Shared Sub AssertLaidOut(f As Form)
+        Dim inputs As New List(Of Control)
+        Dim walk As Action(Of Control) = Sub(p)
+                                             For Each c As Control In p.Controls
+                                                 If Not c.Visible Then Continue For
+                                                 Assert.True(p.ClientRectangle.Contains(c.Bounds), c.Name & " outside " & p.Name)
+                                                 If IsInput(c) Then inputs.Add(c) Else walk(c)
+                                             Next
+                                         End Sub
+        walk(f)
+        Assert.True(inputs.Count > 2, f.Name)
+        For i = 0 To inputs.Count - 1
+            For j = i + 1 To inputs.Count - 1
+                Dim a = inputs(i).RectangleToScreen(inputs(i).ClientRectangle), b = inputs(j).RectangleToScreen(inputs(j).ClientRectangle)
+                Assert.False(a.IntersectsWith(b), inputs(i).Name & " overlaps " & inputs(j).Name)
+            Next
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub StressBelowFooting()
+        Dim f = Open(Of frmDeltaP)("btnStress")
+        f.txtB.Text = "2" : f.txtL.Text = "3" : f.txtQ.Text = "100"
+        f.cmbMethods.SelectedIndex = 1
+        Assert.Contains("2:1", f.cmbMethods.Text)
+        ' 2:1 spread at z = 0.5 m: 100 kPa * 2 * 3 / (2.5 * 3.5)
+        With f.c1chartDP.ChartGroups(0).ChartData(0)
+            Assert.Equal(21, .X.Length)
+            Assert.Equal(68.57, .X(1), 2)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub LateralStressOnWall()
+        Dim f = Open(Of frmDeltaP)("btnWallStress")
+        f.txtWallH.Text = "6" : f.txtX.Text = "2" : f.txtWallQ.Text = "10" : f.txtFi.Text = "30" : f.txtGamma.Text = "18"
+        f.btnCalc.PerformClick()
+        With f.c1chartDP.ChartGroups(0).ChartData
+            ' Rankine at the base: tan²(30°) * 18 kN/m³ * 6 m, through kg/cm² (1 kPa = 0.0102 kg/cm²)
+            Assert.Equal(18 / 9806.65 * 200 / 0.0102, .Item(2).X(20), 2)
+            Assert.Equal(.Item(1).X(10) + .Item(2).X(10), .Item(0).X(10), 4)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub PlateLoadTest()
+        Dim f = Open(Of frmPLT)("btnPLT")
+        f.txtDepth.Text = "1" : f.txtPLTdia.Text = "0.3"
+        Dim loads = {0, 7, 14, 7, 14, 21, 10}, reads = {0, 100, 300, 250, 320, 500, 450}
+        f.dgTest.Rows.Count = loads.Length + 2
+        For i = 0 To loads.Length - 1
+            f.dgTest.SetData(i + 1, "f", loads(i))
+            For Each g In {"s1", "s2", "s3"} : f.dgTest.SetData(i + 1, g, reads(i)) : Next
+        Next
+        f.DoCalculate()
+        ' cycle peaks at 14 kN / 0.3 cm and 21 kN / 0.5 cm on a 30 cm plate; Ks from kg/cm³ to kN/m³
+        Dim kg = 1000 / 9.807 / (Math.PI / 4 * 900), ks = 14 * kg / 0.3
+        Assert.Equal(3, f.dgResults.Rows.Count)
+        Assert.InRange(CDbl(f.dgResults.GetData(1, "ks")) / (ks * 9806.65), 0.999, 1.001)
+        Assert.InRange(CDbl(f.dgResults.GetData(2, "ks")) / (7 * kg / 0.2 * 9806.65), 0.999, 1.001)
+        Assert.InRange(CDbl(f.dgResults.GetData(1, "ks_mod")) / ((0.5 + 0.75 * ks) * 9806.65), 0.999, 1.001)
+    End Sub
+
+    <Fact>
+    Public Sub PressuremeterTest()
+        Dim f = Open(Of frmPMT)("btnPMT")
+        With CType(GetType(frmPMT).GetField("thisProject", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), NovoTools.Project)
+            .JobTitle = "Job" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
+        End With
+        f.txtV0.Text = "535" : f.txtDepth.Text = "2" : f.txtMu.Text = "0.33"
+        Dim p = {0, 0.5, 1, 2, 3, 4, 5, 6, 7, 8}, v = {0, 40, 80, 120, 160, 200, 240, 300, 380, 480}
+        f.dgPV.Rows.Count = p.Length + 2
+        For i = 0 To p.Length - 1 : f.dgPV.SetData(i + 1, "p", p(i)) : f.dgPV.SetData(i + 1, "v", v(i)) : Next
+        f.dgCal.Rows.Count = 5
+        For i = 0 To 2 : f.dgCal.SetData(i + 1, "p", i * 0.1) : f.dgCal.SetData(i + 1, "v", i * 300) : Next
+        f.DoCalculate()
+        Assert.Matches("Menard Modulus \(Em\) = [0-9.]+ ", f.lblResult.Text)
+        Assert.Equal(2, f.chPMT.ChartGroups(0).ChartData(2).X.Length)
+    End Sub
+
+    <Fact>
+    Public Sub SeismicEarthPressure()
+        Dim f = Open(Of frmKdyn)("btnK")
+        f.txtFi.Text = "30" : f.txtA.Text = "0" : f.txtB.Text = "90" : f.txtDelta.Text = "0"
+        f.btnCalculate.PerformClick()
+        Assert.Contains("Ka=0.333", f.lblKrankin.Text)
+        Assert.Contains("Kp=3", f.lblKcolumb.Text)
+        Assert.Equal(0.333, f.c1chartKae.ChartGroups(0).ChartData(0).Y(0), 3)
+        Assert.True(f.C1ChartKpe.ChartGroups(0).ChartData(5).Y.Length > 0)
+    End Sub
+
+    <Fact>
+    Public Sub SubgradeModulusTools()
+        Dim f = Open(Of frmKsTools)("RibbonButton1")
+        f.cmbSoiltype.SelectedIndex = 0
+        f.txtB.Text = "1" : f.txtL.Text = "2" : f.txtKs30.Text = "30000" : f.txtKs.Text = "98066.5"
+        f.btnCalc1.PerformClick() : f.btnCalc2.PerformClick()
+        ' sand: Ks30 * (1.3048 / 2)² * 1.25 / 1.5; plate 10 kg/cm³ -> 2 + 0.5625 * 10
+        Assert.InRange(Val(f.lblKs.Text.Split("="c)(1)), 10640.5, 10640.8)
+        Assert.InRange(Val(f.lblKsMod.Text.Split("="c)(1)), 7.625 * 9806.6, 7.625 * 9806.7)
+    End Sub
+
+    <Fact>
+    Public Sub SlopeAngle()
+        Dim f = Open(Of frmSlope)("btnSlope")
+        f.txtSoilFi.Text = "30" : f.txtBackslopeAlpha.Text = "0" : f.txtSoilDensity.Text = "18"
+        f.txtSoilCoh.Text = "20" : f.txtSlopeH.Text = "10" : f.txtSafetyFactor.Text = "1"
+        f.btnCalculate.PerformClick()
+        Assert.Equal("Ns = 9 (see ref.)", f.lblNs.Text)
+        Assert.Matches("^b ~ [0-9.]+$", f.lblBeta.Text)
+    End Sub
+End Class
