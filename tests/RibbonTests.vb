@@ -3,14 +3,7 @@ Imports System.Reflection
 Public Class RibbonTests
     ''' <summary>The program's own frmMain (the default instance the screens talk to), loaded without the welcome dialog.</summary>
     Private Shared Function MainForm() As frmMain
-        SaveSetting(strSoftwareName, "CP", "ShowWelcomeMSG", "False")
-        Dim data As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData
-        Dim db As String = Path.Combine(data, "PEYSANJ4.mdb")
-        If Not File.Exists(db) Then
-            Dim built As String = Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "peysanj4.mdb")
-            File.Copy(built, db)
-        End If
-        SaveSetting(strSoftwareName, "CP", "Access_FilePath", db)
+        PrepareProgram()
         Dim forms As Object = GetType(frmMain).Assembly.GetType("Peysanj.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
         Dim main As frmMain = forms.GetType().GetProperty("frmMain").GetValue(forms)
         main.Show()
