@@ -1,11 +1,8 @@
-Imports System.Reflection
-
 Public Class RibbonTests
     ''' <summary>The program's own frmMain (the default instance the screens talk to), loaded without the welcome dialog.</summary>
     Private Shared Function MainForm() As frmMain
         PrepareProgram()
-        Dim forms As Object = GetType(frmMain).Assembly.GetType("Peysanj.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Dim main As frmMain = forms.GetType().GetProperty("frmMain").GetValue(forms)
+        Dim main As frmMain = Global.Peysanj.My.MyProject.Forms.frmMain
         main.Show()
         Application.DoEvents()
         Return main
@@ -29,6 +26,8 @@ Public Class RibbonTests
     Public Sub StressCommandOpensDeltaPAsMdiChild()
         Dim main As frmMain = MainForm()
         Dim before As Integer = main.MdiChildren.OfType(Of frmDeltaP).Count
+        main.tbProjects.Selected = True
+        Assert.False(main.tbCommands.Selected)
         View(main.c1R1, "btnStress").PerformClick()
         Application.DoEvents()
         Dim opened As frmDeltaP() = main.MdiChildren.OfType(Of frmDeltaP).ToArray
@@ -37,7 +36,7 @@ Public Class RibbonTests
         ' The screen's Activated handler switches the ribbon to its commands.
         Assert.True(main.tbCommands.Selected)
         Assert.True(View(main.c1R1, "btnCalc").Enabled)
-        opened.Last.Close()
+        opened.Last.Dispose()
     End Sub
 
     <Fact>
@@ -52,5 +51,19 @@ Public Class RibbonTests
         main.RibbonGroup3.Enabled = True
         Application.DoEvents()
         Assert.Equal(before, main.MdiChildren.Length)
+    End Sub
+
+    <Fact>
+    Public Sub WelcomeToggleTurnsOverBeforeItsHandlerSavesIt()
+        Dim main As frmMain = MainForm()
+        main.btnWelcomMSG.Pressed = True
+        ' A toggle left pressed would open the modal welcome dialog: close it so the test fails instead of waiting.
+        Dim guard As New Timer With {.Interval = 2000}
+        AddHandler guard.Tick, Sub() Application.OpenForms.OfType(Of frmWelcome).ToList.ForEach(Sub(f) f.Close())
+        guard.Start()
+        View(main.c1R1, "btnWelcomMSG").PerformClick()
+        guard.Stop()
+        Assert.False(main.btnWelcomMSG.Pressed)
+        Assert.Equal("False", GetSetting(strSoftwareName, "CP", "ShowWelcomeMSG", ""))
     End Sub
 End Class
