@@ -284,7 +284,7 @@ Namespace C1.Win.C1Ribbon
     ''' <summary>A tab: one TabPage of the ribbon, its groups side by side.</summary>
     Public Class RibbonTab
         Inherits Component
-        Friend ReadOnly Page As New TabPage
+        Friend ReadOnly Page As New TabPage With {.AutoScroll = True}
         Private _enabled As Boolean = True
         Public ReadOnly Property Groups As RibbonCollection(Of RibbonGroup)
         Public Property Name As String
