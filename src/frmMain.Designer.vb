@@ -275,7 +275,6 @@ Partial Class frmMain
         '
         'btnClosePage
         '
-        Me.btnClosePage.Enabled = False
         Me.btnClosePage.LargeImage = CType(resources.GetObject("btnClosePage.LargeImage"), System.Drawing.Image)
         Me.btnClosePage.Name = "btnClosePage"
         Me.btnClosePage.SmallImage = CType(resources.GetObject("btnClosePage.SmallImage"), System.Drawing.Image)
