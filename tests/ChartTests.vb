@@ -4,7 +4,7 @@ Public Class ChartTests
 
     <Fact>
     Public Sub FootingStressFillsSeriesZeroWithDeltaP()
-        SaveSetting(strSoftwareName, "CP", "ShowWelcomeMSG", "False")
+        PrepareProgram()
         myProject.JobTitle = "Chart test"
         Dim f As New frmDeltaP With {.blnIsFootingStress = True}
         f.Show()

@@ -4,7 +4,6 @@ Public Class LiquefactionTests
     ''' <summary>The screen as btnLIQ opens it, with a job, one sand layer and two SPT readings below the water.</summary>
     Private Shared Function OpenWithProfile(pga As String) As frmLiquefaction
         PrepareProgram()
-        Units.Init()
         Dim f As New frmLiquefaction
         CloseDialogs(Sub() f.Show())  ' the hidden queries of LoadProjectData cannot run here
         Dim job As NovoTools.Project = GetType(frmLiquefaction).GetField("thisProject", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)

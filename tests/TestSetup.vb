@@ -15,6 +15,7 @@ Public Module TestSetup
         Next
         SaveSetting(strSoftwareName, "CP", "Access_FilePath", Path.Combine(data, "PEYSANJ4.mdb"))
         TestConnection(True, True)
+        Units.Init()
     End Sub
 
     ''' <summary>Runs an action while a timer closes each modal dialog it opens; returns how many it closed.</summary>
