@@ -2,32 +2,28 @@ Imports System.Reflection
 
 ' Analysis screens opened from the main form's ribbon, laid out by their .resx and calculated from typed input.
 Public Class ScreensTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        DisposeScreens()
+    End Sub
+
 
     Private Shared Function Main() As frmMain
-        PrepareProgram()
         SaveSetting(strSoftwareName, "CP", "UnitSystem", "1")
         With myProject
             .JobTitle = "Job" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
         End With
-        Dim forms As Object = GetType(frmMain).Assembly.GetType("Peysanj.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Dim m As frmMain = forms.GetType().GetProperty("frmMain").GetValue(forms)
-        If Not m.Visible Then m.Show()
+        Dim m As frmMain = OpenMain()
         m.RefreshUnits()
         Application.DoEvents()
         Return m
     End Function
 
-    Private Shared Function Command(c As Control, name As String) As ToolStripItem
-        If TypeOf c Is ToolStrip Then Command = CType(c, ToolStrip).Items.OfType(Of ToolStripItem).FirstOrDefault(Function(i) i.Name = name)
-        For Each child As Control In c.Controls
-            If Command Is Nothing Then Command = Command(child, name)
-        Next
-    End Function
-
     ''' <summary>Clicks a ribbon command, returns the screen it opened and checks its layout.</summary>
     Private Shared Function Open(Of T As Form)(name As String) As T
         Dim m As frmMain = Main()
-        Command(m, name).PerformClick()
+        RibbonItem(m, name).PerformClick()
         Application.DoEvents()
         Dim f As T = m.MdiChildren.OfType(Of T).Last()
         Assert.True(f.Visible)

@@ -18,6 +18,36 @@ Public Module TestSetup
         Units.Init()
     End Sub
 
+    ''' <summary>The program's own frmMain (the default instance the screens talk to), shown after PrepareProgram.</summary>
+    Public Function OpenMain() As frmMain
+        PrepareProgram()
+        Dim main As frmMain = Global.Peysanj.My.MyProject.Forms.frmMain
+        If Not main.Visible Then main.Show()
+        Application.DoEvents()
+        Return main
+    End Function
+
+    ''' <summary>The WinForms item the ribbon shows for a command, found by the command's name.</summary>
+    Public Function RibbonItem(c As Control, name As String) As ToolStripItem
+        If TypeOf c Is ToolStrip Then
+            For Each i As ToolStripItem In CType(c, ToolStrip).Items
+                If i.Name = name Then Return i
+            Next
+        End If
+        For Each child As Control In c.Controls
+            Dim found As ToolStripItem = RibbonItem(child, name)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Disposes the screens open in frmMain (closing them would ask to save).</summary>
+    Public Sub DisposeScreens()
+        For Each f As Form In Application.OpenForms.OfType(Of frmMain).SelectMany(Function(m) m.MdiChildren).ToList()
+            f.Dispose()
+        Next
+    End Sub
+
     ''' <summary>Runs an action while a timer closes each modal dialog it opens; returns how many it closed.</summary>
     Public Function CloseDialogs(action As Action) As Integer
         Dim closed As Integer = 0
