@@ -22,8 +22,9 @@ Namespace NovoTools
         ''' <summary>Lets the user pick one of the items; returns its index, or -1 when cancelled.</summary>
         Friend Function Choose(ByVal title As String, ByVal caption As String, ByVal items As String()) As Integer
             Using f As Form = NewDialog(title)
+                f.Name = "frmChoice"
                 f.Controls.Add(New Label With {.Text = caption, .Location = New Point(12, 15), .AutoSize = True})
-                Dim c As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Location = New Point(120, 12), .Width = 300}
+                Dim c As New ComboBox With {.Name = "cmbChoice", .DropDownStyle = ComboBoxStyle.DropDownList, .Location = New Point(120, 12), .Width = 300}
                 c.Items.AddRange(items) : c.SelectedIndex = 0
                 f.Controls.Add(c)
                 AddButtons(f, 50)
