@@ -7,8 +7,7 @@ Public Class DatabaseTests
 
     ' Each test gets a fresh copy of the built database where GetConnectionString looks for it.
     Public Sub New()
-        Dim outDir As String = Path.GetDirectoryName(GetType(DatabaseTests).Assembly.Location)
-        Dim built As String = Path.GetFullPath(Path.Combine(outDir, "..", "..", "..", "src", "bin", Path.GetFileName(outDir), "peysanj4.mdb"))
+        Dim built As String = Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "peysanj4.mdb")
         Peysanj4_CNN.Close()
         dbFile = Path.Combine(FileIO.SpecialDirectories.CurrentUserApplicationData, "PEYSANJ4.mdb")
         File.Copy(built, dbFile, True)
