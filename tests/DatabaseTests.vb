@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 ' The database the program ships (peysanj4.mdb, SQLite) reached through the program's own DB functions.
 Public Class DatabaseTests
 
@@ -12,7 +10,8 @@ Public Class DatabaseTests
         dbFile = Path.Combine(FileIO.SpecialDirectories.CurrentUserApplicationData, "PEYSANJ4.mdb")
         File.Copy(built, dbFile, True)
         DBtype = enDBtype.Access
-        SaveSetting(strSoftwareName, "CP", "Access_FilePath", dbFile)
+        ' As the program's first run stores it: with a backslash, which the stand-in turns into "/".
+        SaveSetting(strSoftwareName, "CP", "Access_FilePath", FileIO.SpecialDirectories.CurrentUserApplicationData & "\PEYSANJ4.mdb")
         Peysanj4_CNN.ConnectionString = ""
     End Sub
 
@@ -34,6 +33,10 @@ Public Class DatabaseTests
         Return seen
     End Function
 
+    Private Shared Sub Exec(ByVal sql As String)
+        Assert.Equal("", Dialogs(Sub() DB_ExecuteCommand(sql)))
+    End Sub
+
     Private Shared Function Scalar(ByVal sql As String) As String
         Dim v As String = Nothing
         Assert.Equal("", Dialogs(Sub() v = DB_GetScalar(sql)))
@@ -53,15 +56,15 @@ Public Class DatabaseTests
     Public Sub MissingDatabaseFailsAndIsNotCreated()
         Dim missing As String = dbFile & ".gone"
         Peysanj4_CNN.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & missing.Replace("/", "\")
-        Assert.Throws(Of OleDbException)(Sub() Peysanj4_CNN.Open())
+        Assert.ThrowsAny(Of System.Data.Common.DbException)(Sub() Peysanj4_CNN.Open())
         Assert.False(File.Exists(missing))
     End Sub
 
     <Fact>
     Public Sub ProjectRowWrittenAndReadBack()
         Peysanj4_CNN.ConnectionString = GetConnectionString()
-        Assert.Equal("", Dialogs(Sub() DB_ExecuteCommand("INSERT INTO PMTproj (ProjectID,Title,Client,Location,Code,Remarks,Units) VALUES(4,'Joe''s site','C','L','K','R',1)")))
-        Dim r As OleDbDataReader = Nothing
+        Exec("INSERT INTO PMTproj (ProjectID,Title,Client,Location,Code,Remarks,Units) VALUES(4,'Joe''s site','C','L','K','R',1)")
+        Dim r As Object = Nothing
         Assert.Equal("", Dialogs(Sub() r = DB_GetRecords("SELECT ID,ProjectID,Title,Client,Location,Code,Remarks,Units FROM PMTproj ORDER BY ID DESC")))
         Assert.True(r.HasRows)
         Assert.True(r.Read())
@@ -72,9 +75,9 @@ Public Class DatabaseTests
     <Fact>
     Public Sub JetDeleteStarRemovesOnlyThatProject()
         Peysanj4_CNN.ConnectionString = GetConnectionString()
-        DB_ExecuteCommand("INSERT INTO PLTdetail (ProjectID,P,S1) VALUES(3,1,0.5)")
-        DB_ExecuteCommand("INSERT INTO PLTdetail (ProjectID,P,S1) VALUES(8,1,0.5)")
-        Assert.Equal("", Dialogs(Sub() DB_ExecuteCommand("DELETE * FROM PLTdetail Where ProjectID=3")))
+        Exec("INSERT INTO PLTdetail (ProjectID,P,S1) VALUES(3,1,0.5)")
+        Exec("INSERT INTO PLTdetail (ProjectID,P,S1) VALUES(8,1,0.5)")
+        Exec("DELETE * FROM PLTdetail Where ProjectID=3")
         Assert.Equal("0|1", Scalar("SELECT COUNT(*) FROM PLTdetail WHERE ProjectID=3") & "|" & Scalar("SELECT COUNT(*) FROM PLTdetail WHERE ProjectID=8"))
     End Sub
 
@@ -82,7 +85,7 @@ Public Class DatabaseTests
     <Fact>
     Public Sub SaveAsCopiesDetailRowsToTheNewProject()
         Peysanj4_CNN.ConnectionString = GetConnectionString()
-        DB_ExecuteCommand("INSERT INTO PMTdetail (ProjectID,P,V) VALUES(2,1.5,40)")
+        Exec("INSERT INTO PMTdetail (ProjectID,P,V) VALUES(2,1.5,40)")
         Dim ok As Boolean
         Assert.Equal("", Dialogs(Sub() ok = CopyDetailsTable(6, 2, "PMTdetail")))
         Assert.True(ok)

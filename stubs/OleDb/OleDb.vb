@@ -26,7 +26,8 @@ Namespace Global.System.Data.OleDb
         Public Sub Open()
             If State = ConnectionState.Open Then Throw New InvalidOperationException("The connection is already open.")
             Dim path As String = Regex.Match(ConnectionString, "Data Source\s*=\s*([^;]*)", RegexOptions.IgnoreCase).Groups(1).Value.Trim().Replace("\", "/")
-            If path = "" OrElse Not IO.File.Exists(path) Then Throw New OleDbException("Could not find file '" & path & "'.", Nothing)
+            If path = "" Then Throw New InvalidOperationException("The ConnectionString property has not been initialized.")
+            If Not IO.File.Exists(path) Then Throw New OleDbException("Could not find file '" & path & "'.", Nothing)
             Dim c As New SqliteConnection("Data Source=" & path)
             Try
                 c.Open()
