@@ -15,38 +15,20 @@ Public Class DatabaseTests
         Peysanj4_CNN.ConnectionString = ""
     End Sub
 
-    ' Runs the action and closes any dialog it opens, so a fault fails the test instead of blocking the run.
-    Private Shared Function Dialogs(ByVal action As Action) As String
-        Dim seen As String = ""
-        Dim t As New Timer With {.Interval = 300}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If f.Modal Then seen &= f.Text & "|" : f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Dispose()
-        End Try
-        Return seen
-    End Function
-
     Private Shared Sub Exec(ByVal sql As String)
-        Assert.Equal("", Dialogs(Sub() DB_ExecuteCommand(sql)))
+        Assert.Equal(0, CloseDialogs(Sub() DB_ExecuteCommand(sql)))
     End Sub
 
     Private Shared Function Scalar(ByVal sql As String) As String
         Dim v As String = Nothing
-        Assert.Equal("", Dialogs(Sub() v = DB_GetScalar(sql)))
+        Assert.Equal(0, CloseDialogs(Sub() v = DB_GetScalar(sql)))
         Return v
     End Function
 
     <Fact>
     Public Sub TestConnectionOpensTheShippedDatabase()
         Dim ok As Boolean
-        Assert.Equal("", Dialogs(Sub() ok = TestConnection(True, True)))
+        Assert.Equal(0, CloseDialogs(Sub() ok = TestConnection(True, True)))
         Assert.True(ok)
         Assert.Equal(ConnectionState.Closed, Peysanj4_CNN.State)
         Assert.Equal("55", Scalar("SELECT COUNT(*) FROM SlopeNs"))
@@ -65,7 +47,7 @@ Public Class DatabaseTests
         Peysanj4_CNN.ConnectionString = GetConnectionString()
         Exec("INSERT INTO PMTproj (ProjectID,Title,Client,Location,Code,Remarks,Units) VALUES(4,'Joe''s site','C','L','K','R',1)")
         Dim r As Object = Nothing
-        Assert.Equal("", Dialogs(Sub() r = DB_GetRecords("SELECT ID,ProjectID,Title,Client,Location,Code,Remarks,Units FROM PMTproj ORDER BY ID DESC")))
+        Assert.Equal(0, CloseDialogs(Sub() r = DB_GetRecords("SELECT ID,ProjectID,Title,Client,Location,Code,Remarks,Units FROM PMTproj ORDER BY ID DESC")))
         Assert.True(r.HasRows)
         Assert.True(r.Read())
         Assert.Equal("Joe's site|L|1|4", r("title") & "|" & r("location") & "|" & r("units") & "|" & r(1))
@@ -87,7 +69,7 @@ Public Class DatabaseTests
         Peysanj4_CNN.ConnectionString = GetConnectionString()
         Exec("INSERT INTO PMTdetail (ProjectID,P,V) VALUES(2,1.5,40)")
         Dim ok As Boolean
-        Assert.Equal("", Dialogs(Sub() ok = CopyDetailsTable(6, 2, "PMTdetail")))
+        Assert.Equal(0, CloseDialogs(Sub() ok = CopyDetailsTable(6, 2, "PMTdetail")))
         Assert.True(ok)
         Assert.Equal("1.5|40.0", Scalar("SELECT P || '|' || V FROM PMTdetail WHERE ProjectID=6"))
     End Sub
@@ -110,7 +92,7 @@ Public Class DatabaseTests
         myProject.JobTitle = "Slope test"
         Dim f As New frmSlope
         Try
-            Assert.Equal("", Dialogs(Sub() f.Show()))
+            Assert.Equal(0, CloseDialogs(Sub() f.Show()))
             Application.DoEvents()
             ' fi, alpha, unit weight, cohesion, height, safety factor -> label
             For Each c In {"30,0,1.8,0.2,10,1,b ~ 81.9", "32,7,2,0.1,5,1,b ~ 80.4"}
@@ -119,7 +101,7 @@ Public Class DatabaseTests
                 For i As Integer = 0 To 5
                     f.Controls.Find(boxes(i), True)(0).Text = v(i)
                 Next
-                Assert.Equal("", Dialogs(Sub() f.DoCalculate()))
+                Assert.Equal(0, CloseDialogs(Sub() f.DoCalculate()))
                 Assert.Equal(v(6), f.Controls.Find("lblBeta", True)(0).Text)
             Next
         Finally
