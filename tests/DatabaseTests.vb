@@ -1,5 +1,6 @@
 ' The database the program ships (peysanj4.mdb, SQLite) reached through the program's own DB functions.
 Public Class DatabaseTests
+    Implements IDisposable
 
     Private ReadOnly dbFile As String
 
@@ -13,6 +14,12 @@ Public Class DatabaseTests
         ' As the program's first run stores it: with a backslash, which the stand-in turns into "/".
         SaveSetting(strSoftwareName, "CP", "Access_FilePath", FileIO.SpecialDirectories.CurrentUserApplicationData & "\PEYSANJ4.mdb")
         Peysanj4_CNN.ConnectionString = ""
+    End Sub
+
+    ' Later tests find the program's connection as the start leaves it.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Peysanj4_CNN.Close()
+        Peysanj4_CNN.ConnectionString = GetConnectionString()
     End Sub
 
     Private Shared Sub Exec(ByVal sql As String)
