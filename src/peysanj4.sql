@@ -42,7 +42,7 @@ INSERT INTO SlopeNs (fi, alpha, b90, b85, b80, b75, b70, b65, b60, b55, b50, b45
   SELECT s.fi, a.alpha, b90, b85, b80, b75, b70, b65, b60, b55, b50, b45, b40, b35, b30, b25, b20, b15
   FROM SlopeNs s JOIN a ON a.alpha <= s.fi ORDER BY s.fi, a.alpha;
 
--- Allowable and Soil (frmAllowable)
+-- Allowable and Soil (frmAllowable); inputs are kept in the display units of the project's Units
 CREATE TABLE Allowable (
   ID INTEGER PRIMARY KEY,
   ProjectID INTEGER,
@@ -51,9 +51,13 @@ CREATE TABLE Allowable (
   Location TEXT,
   Code TEXT,
   Remarks TEXT,
-  Units INTEGER
+  Units INTEGER,
+  calcBy TEXT, chkBy TEXT, Df REAL, GWL REAL, SF REAL, AllowSettl REAL, V REAL, MB REAL, ML REAL, HB REAL,
+  Eta REAL, Beta REAL, ErEs REAL, Rigidity REAL, GammaAbove REAL, ABcons REAL, IsCircle INTEGER
 );
 CREATE TABLE Soil (
   ID INTEGER PRIMARY KEY,
-  ProjectID INTEGER
+  ProjectID INTEGER,
+  Description TEXT, Z1 REAL, Z2 REAL, Density REAL, C REAL, Fi REAL, Su REAL, Es REAL, Mu REAL, Cc REAL, Cs REAL,
+  Pc REAL, e REAL, PreConsolidated INTEGER
 );
