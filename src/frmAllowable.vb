@@ -72,7 +72,7 @@ Public Class frmAllowable
         Next
         dgSoil.Cols("z1").StyleDisplay.BackColor = ReadOnlyBackcolor
         Dim rt() As String = {getResourceString("footingwidth") & " (" & uL & ")", "L/B", "Qult (" & uS & ")", getResourceString("shear_failure") & " (" & uS & ")",
-            getResourceString("settlement") & " (" & uS & ")", "Se (" & uSe & ")", "Sc (" & uSe & ")", getResourceString("allowbearing") & " (" & uS & ")", ""}
+            getResourceString("settlement") & " (" & uS & ")", getResourceString("settl_elastic") & " (" & uSe & ")", getResourceString("settl_cons") & " (" & uSe & ")", getResourceString("allowbearing") & " (" & uS & ")", ""}
         For i As Integer = 0 To rt.Length - 1
             dgResults.SetData(0, i, rt(i))
         Next
@@ -82,10 +82,9 @@ Public Class frmAllowable
             dg.Rows(0).Height = 34
         Next
 
-        ' A new project takes the next free ID and the job info last used; defaults are stored in
-        ' internal units and shown in the display ones.
+        ' A new project (ID 0 until its first save) takes the job info last used; defaults are
+        ' given in internal units and shown in the display ones.
         If ProjectID = 0 Then
-            ProjectID = DB_GetScalar("SELECT MAX(ProjectID)+1 FROM Allowable")
             getProjectInfoFromPublic(thisProject)
             Dim dv() As Single = {Math.Round(ConvCm_To(150), 2), Math.Round(ConvCm_To(1000), 2), 3, Math.Round(2.5 / SettlUnit(), 2), 0, 0, 0, 0, 0, 0, 1, 1, Math.Round(ConvKgcm3_To(0.0018), 2), 1}
             For i As Integer = 0 To dv.Length - 1
@@ -317,14 +316,15 @@ Public Class frmAllowable
         Return True
     End Function
 
-    ''' <summary>Saves the job info, the inputs and the layers; Save As writes them under a new ID.</summary>
+    ''' <summary>Saves the job info, the inputs and the layers; a new project and Save As take the next free ID.</summary>
     Public Function DoSave(Optional ByVal blnSaveAs As Boolean = False) As Boolean
         If ValidateData() = False Then Exit Function
         If blnSaveAs Then
             MsgBox(getResourceString("saveas"), MsgBoxStyle.Exclamation)
             DoEditJobInfo()
-            ProjectID = DB_GetScalar("SELECT MAX(ProjectID)+1 FROM Allowable")
         End If
+        Dim isNew As Boolean = blnSaveAs Or ProjectID = 0
+        If isNew Then ProjectID = DB_GetScalar("SELECT MAX(ProjectID)+1 FROM Allowable")
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim cols As String = "Title,Client,Location,Code,Remarks,Units,calcBy,chkBy,IsCircle," & Fields
@@ -336,10 +336,7 @@ Public Class frmAllowable
                 vals.Add(Val(tb.Text))
             Next
             vals.Add(ProjectID)
-            Dim rs As OleDb.OleDbDataReader = DbCommand("SELECT ID FROM Allowable WHERE ProjectID=?", {ProjectID}).ExecuteReader
-            Dim exists As Boolean = rs.Read
-            rs.Close()
-            If exists Then
+            If Not isNew Then
                 DbCommand("UPDATE Allowable SET " & Replace(cols, ",", "=?,") & "=? WHERE ProjectID=?", vals.ToArray).ExecuteNonQuery()
             Else
                 DbCommand("INSERT INTO Allowable (" & cols & ",ProjectID) VALUES (?" & String.Concat(Enumerable.Repeat(",?", vals.Count - 1)) & ")", vals.ToArray).ExecuteNonQuery()

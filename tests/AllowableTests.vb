@@ -10,7 +10,7 @@ Public Class AllowableTests
         PrepareProgram()
         SaveSetting(strSoftwareName, "CP", "UnitSystem", "1")
         Units.Init()
-        If Peysanj4_CNN.ConnectionString = "" Then Peysanj4_CNN.ConnectionString = GetConnectionString()
+        Peysanj4_CNN.ConnectionString = GetConnectionString()
         With CP
             .FoundationMinWidth = 200 : .FoundationMaxWidth = 200 : .FoundationStep = 30.48
             .SpreadMinStress = 0 : .SpreadMaxStress = 5 : .SpreadStressStep = 0.05 : .StripStressStep = 0.025
