@@ -7,10 +7,8 @@ Public Class AllowableTests
 
     ''' <summary>A new screen with the metric (kN, m) units, one 2 m wide footing and the two layers.</summary>
     Private Shared Function NewScreen() As frmAllowable
-        PrepareProgram()
         SaveSetting(strSoftwareName, "CP", "UnitSystem", "1")
-        Units.Init()
-        Peysanj4_CNN.ConnectionString = GetConnectionString()
+        PrepareProgram()
         With CP
             .FoundationMinWidth = 200 : .FoundationMaxWidth = 200 : .FoundationStep = 30.48
             .SpreadMinStress = 0 : .SpreadMaxStress = 5 : .SpreadStressStep = 0.05 : .StripStressStep = 0.025
@@ -115,18 +113,7 @@ Public Class AllowableTests
     Public Sub WaterAboveGroundIsRefused()
         Dim f As frmAllowable = NewScreen()
         f.txtGWL.Text = "-1.5"
-        Dim messages = 0
-        Dim closer As New Timer With {.Interval = 100}
-        AddHandler closer.Tick, Sub()
-                                    For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                        messages += 1
-                                        m.Close()
-                                    Next
-                                End Sub
-        closer.Start()
-        f.DoCalculate()
-        closer.Stop()
-        Assert.Equal(1, messages)
+        Assert.Equal(1, CloseDialogs(AddressOf f.DoCalculate))
         Assert.Equal(1, f.dgResults.Rows.Count)
         f.Dispose()
     End Sub
