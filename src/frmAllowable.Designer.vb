@@ -338,7 +338,7 @@ Partial Class frmAllowable
         Me.dgSoil.Size = New System.Drawing.Size(816, 190)
         Me.dgSoil.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.dgSoil.Name = "dgSoil"
-        Me.dgSoil.ColumnInfo = "desc||110;z1||55;z2||55;density||60;c||55;fi||50;su||55;es||60;mu||45;cc||45;cs||45;pc||55;e||45;pre||"
+        Me.dgSoil.ColumnInfo = "desc||80;z1||50;z2||85;density||75;c||55;fi||50;su||55;es||60;mu||40;cc||40;cs||40;pc||55;e||40;pre||"
         Me.dgSoil.Cols.Fixed = 0
         Me.dgSoil.Rows.Count = 1
         Me.dgSoil.AllowAddNew = True
@@ -351,7 +351,7 @@ Partial Class frmAllowable
         Me.dgResults.Size = New System.Drawing.Size(816, 196)
         Me.dgResults.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
         Me.dgResults.Name = "dgResults"
-        Me.dgResults.ColumnInfo = "b||70;lb||50;qult||80;qs||90;qd||90;se||70;sc||70;qa||80;gov||"
+        Me.dgResults.ColumnInfo = "b||70;lb||50;qult||80;qs||100;qd||100;se||90;sc||100;qa||110;gov||"
         Me.dgResults.Cols.Fixed = 0
         Me.dgResults.Rows.Count = 1
         Me.dgResults.AllowEditing = False
