@@ -109,7 +109,7 @@ Partial Public Class frmLiquefaction
                 End If
             Next
             If blnSaveAs = True Then
-                CopyDetailsTable(ProjectID, lngOldID, "Liquefaction")
+                CopyDetailsTable(ProjectID, lngOldID, "LiquefactionDetails")
                 CopyDetailsTable(ProjectID, lngOldID, "LiquefactionCorr")
             End If
             Cursor = Cursors.Default

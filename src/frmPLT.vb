@@ -232,9 +232,9 @@ Public Class frmPLT
 
                 ' The new ID is one more than the highest stored ID.
                 ProjectID = DB_GetScalar("SELECT MAX(ProjectID)+1 FROM PLTproj") 'getNewID
-                str = "INSERT INTO PLTproj (ProjectID,Title,Client,Location,Code,chkBy, calcBy,Remarks,Cond,Diameter,Depth,GaugeFactor,PartsString) VALUES("
+                str = "INSERT INTO PLTproj (ProjectID,Title,Client,Location,Code,chkBy, calcBy,Remarks,Cond,Diameter,Depth,GaugeFactor,PartsString,Units) VALUES("
                 str &= ProjectID & ",'" & SqlText(thisProject.JobTitle) & "','" & SqlText(thisProject.Client) & "','" & SqlText(thisProject.Address) & "','" & SqlText(thisProject.JobCode) & "','" & SqlText(thisProject.CheckedBy) & "','" & SqlText(thisProject.CalculatedBy) & "','" & SqlText(thisProject.Remarks)
-                str &= "'," & cmbCond.SelectedIndex & "," & Val(txtPLTdia.Text) & "," & Val(txtDepth.Text) & "," & Val(txtGaugeFactor.Text) & ",'1')"
+                str &= "'," & cmbCond.SelectedIndex & "," & Val(txtPLTdia.Text) & "," & Val(txtDepth.Text) & "," & Val(txtGaugeFactor.Text) & ",'1'," & Units.CurrentUnitSystem & ")"
             End If
             DB_ExecuteCommand(str)
 

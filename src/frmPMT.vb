@@ -480,12 +480,12 @@ L0:
                 rsMain.Close() : Peysanj4_CNN.Close()
                 ' The new ID is one above the largest existing ID.
                 ProjectID = CLng(DB_GetScalar("SELECT MAX(ProjectID)+1 FROM PMTproj"))
-                strSQL = "INSERT INTO PMTproj (ProjectID,Title,Client,Location,Code,chkBy,calcBy,Remarks,ProbeType,ProbeV0,Depth,SoilMu,Points,GWL) VALUES("
+                strSQL = "INSERT INTO PMTproj (ProjectID,Title,Client,Location,Code,chkBy,calcBy,Remarks,ProbeType,ProbeV0,Depth,SoilMu,Points,GWL,Units) VALUES("
                 strSQL = strSQL & ProjectID & ",'" & SqlText(thisProject.JobTitle) & "','" & SqlText(thisProject.Client) & "','" & SqlText(thisProject.Address) & "','" & SqlText(thisProject.JobCode) & "','" & _
                     SqlText(thisProject.CheckedBy) & "','" & SqlText(thisProject.CalculatedBy) & "','" & SqlText(thisProject.Remarks)
                 strSQL = strSQL & "'," & cmbProbeType.SelectedIndex & "," & Val(txtV0.Text)
                 strSQL = strSQL & "," & Val(txtDepth.Text) & "," & _
-                    Val(txtMu.Text) & "," & Val(txtPoints.Text) & "," & IIf(txtGWL.Text = "-" Or txtGWL.Text = "", -1, Val(txtGWL.Text)) & ")"
+                    Val(txtMu.Text) & "," & Val(txtPoints.Text) & "," & IIf(txtGWL.Text = "-" Or txtGWL.Text = "", -1, Val(txtGWL.Text)) & "," & Units.CurrentUnitSystem & ")"
             End If
 
             DB_ExecuteCommand(strSQL)

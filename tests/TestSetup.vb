@@ -9,9 +9,8 @@ Public Module TestSetup
         If GetSetting(strSoftwareName, "CP", "UnitSystem", "") = "" Then SaveSetting(strSoftwareName, "CP", "UnitSystem", "1")
         Dim data As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData
         Dim built As String = Path.GetDirectoryName(GetType(frmMain).Assembly.Location)
-        For Each f As String In {"peysanj4.mdb", "config.txt", "custom.txt"}
-            Dim target As String = Path.Combine(data, If(f = "peysanj4.mdb", "PEYSANJ4.mdb", f))
-            If Not File.Exists(target) Then File.Copy(Path.Combine(built, f), target)
+        For Each f As String() In {({"peysanj4.mdb", "PEYSANJ4.mdb"}), ({"config.txt", "Config.txt"}), ({"custom.txt", "Custom.txt"})}
+            If Not File.Exists(Path.Combine(data, f(1))) Then File.Copy(Path.Combine(built, f(0)), Path.Combine(data, f(1)))
         Next
         SaveSetting(strSoftwareName, "CP", "Access_FilePath", Path.Combine(data, "PEYSANJ4.mdb"))
         TestConnection(True, True)
