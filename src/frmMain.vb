@@ -235,6 +235,8 @@ Public Class frmMain
 		Dim fDetail As New frmDetails
 		With fDetail
 			.txtDeatils.Text = xChildForm.strNotes.ToString
+			' frmDetails shows and saves the notes from details.txt.
+			System.IO.File.WriteAllText(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\details.txt", xChildForm.strNotes.ToString)
 			If .txtDeatils.Text = "{no notes}" Then
 				.txtDeatils.Visible = False
 				.btnSave.Visible = False

@@ -47,13 +47,14 @@ Public Module TestSetup
         Next
     End Sub
 
-    ''' <summary>Runs an action while a timer closes each modal dialog it opens; returns how many it closed.</summary>
-    Public Function CloseDialogs(action As Action) As Integer
+    ''' <summary>Runs an action while a timer closes each modal dialog it opens (after look has seen it); returns how many it closed.</summary>
+    Public Function CloseDialogs(action As Action, Optional look As Action(Of Form) = Nothing) As Integer
         Dim closed As Integer = 0
         Dim closer As New Timer With {.Interval = 100}
         AddHandler closer.Tick, Sub()
                                     For Each m As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
                                         closed += 1
+                                        If look IsNot Nothing Then look(m)
                                         m.Close()
                                     Next
                                 End Sub

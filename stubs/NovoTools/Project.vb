@@ -64,7 +64,7 @@ Namespace NovoTools
             If chart.FindForm() IsNot Nothing AndAlso chart.FindForm().Name = "frmChartTool" Then Return
             Dim oldDock As DockStyle = chart.Dock
             Dim title As String = If(chart.FindForm()?.Text, chart.Name)
-            Using f As New Form With {.Name = "frmChartTool", .Text = title, .BackColor = chart.BackColor, .Size = New Size(1000, 720), .StartPosition = FormStartPosition.CenterScreen, .ShowInTaskbar = False}
+            Using f As New Form With {.Name = "frmChartTool", .Text = title, .BackColor = Color.White, .Size = New Size(1000, 720), .StartPosition = FormStartPosition.CenterScreen, .ShowInTaskbar = False}
                 chart.Parent = f
                 chart.Dock = DockStyle.Fill
                 f.ShowDialog()

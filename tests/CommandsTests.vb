@@ -1,0 +1,62 @@
+Imports C1.Win.C1Chart
+
+' The ribbon's commands on the active screen, the chart tool and the licence commands, as frmMain joins them.
+Public Class CommandsTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        DisposeScreens()
+    End Sub
+
+    Private Shared Function OpenKdyn(main As frmMain) As frmKdyn
+        With myProject
+            .JobTitle = "Job" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
+        End With
+        RibbonItem(main, "btnK").PerformClick()
+        Application.DoEvents()
+        Dim f As frmKdyn = main.MdiChildren.OfType(Of frmKdyn).Last()
+        f.txtFi.Text = "30" : f.txtA.Text = "0" : f.txtB.Text = "90" : f.txtDelta.Text = "0"
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub CalculateThenDetailsShowTheScreensNotesAndGrid()
+        Dim main As frmMain = OpenMain()
+        Dim f As frmKdyn = OpenKdyn(main)
+        Assert.Equal(0, CloseDialogs(Sub() RibbonItem(main, "btnCalc").PerformClick()))
+        Assert.Equal(0, f.dgDetails.Cols.Fixed)
+        Dim notes As String = Nothing, grid As Object = Nothing
+        Assert.Equal(1, CloseDialogs(Sub() RibbonItem(main, "btnDetail").PerformClick(),
+                                     Sub(d)
+                                         notes = CType(d, frmDetails).txtDeatils.Text
+                                         grid = CType(d, frmDetails).tmp_dg
+                                     End Sub))
+        Assert.Same(f.dgDetails, grid)
+        Assert.Equal(f.strNotes.Replace(vbCrLf & vbCrLf, vbCrLf), notes)
+        Assert.Equal(f.strNotes, File.ReadAllText(Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "details.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub ChartClickOpensTheChartToolAndPutsTheChartBack()
+        Dim main As frmMain = OpenMain()
+        Dim f As frmKdyn = OpenKdyn(main)
+        Dim chart As C1Chart = f.Controls.Find("c1chartKae", True)(0)
+        Dim parent As Control = chart.Parent, place As Rectangle = chart.Bounds
+        Dim shownIn As Form = Nothing
+        Assert.Equal(1, CloseDialogs(Sub() GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(chart, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)}),
+                                     Sub(d) shownIn = chart.FindForm()))
+        Assert.Same(parent, chart.Parent)
+        Assert.Equal(place, chart.Bounds)
+        Assert.NotSame(f, shownIn)
+    End Sub
+
+    <Fact>
+    Public Sub LicenceCommandsRefuseAndUnlockNothing()
+        Dim main As frmMain = OpenMain()
+        For Each cmd In {"mnuLicenseInfo", "mnuLicenseManager", "btnCheckUpdates"}
+            Assert.Equal(1, CloseDialogs(Sub() RibbonItem(main, cmd).PerformClick()))
+        Next
+        Assert.True(IsTrialVersion)
+        Assert.Equal("", myProject.getCustomer())
+    End Sub
+End Class
