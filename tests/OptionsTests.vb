@@ -7,6 +7,8 @@ Public Class OptionsTests
     End Sub
 
     Private Shared Sub SetSettings()
+        PrepareProgram()
+        Assert.True(TestConnection(True, True))
         SetLanguage("en-CA")
         SaveSetting(strSoftwareName, "CP", "UnitSystem", "1")
         Units.Init()
