@@ -1,5 +1,27 @@
 ' frmOptions as frmMain, frmOpen, frmPMT and frmWelcome open it, and the strings of getResourceString.
+' Each test puts back the settings, CP and the language it found, so other classes see them unchanged.
 Public Class OptionsTests
+    Implements IDisposable
+
+    Private ReadOnly savedCP As CalcParams, savedUnits As stPEYSANJ_UNITS
+    Private ReadOnly savedSettings As String(,), savedLanguage As String
+
+    Public Sub New()
+        PrepareProgram()
+        Assert.True(TestConnection(True, True))
+        savedCP = CP : savedUnits = Units
+        savedSettings = GetAllSettings(strSoftwareName, "CP")
+        savedLanguage = GetSetting(strSoftwareName, "Language", "UIculture", "en-CA")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        DeleteSetting(strSoftwareName, "CP")
+        For i As Integer = 0 To savedSettings.GetUpperBound(0)
+            SaveSetting(strSoftwareName, "CP", savedSettings(i, 0), savedSettings(i, 1))
+        Next
+        SetLanguage(savedLanguage)
+        CP = savedCP : Units = savedUnits
+    End Sub
 
     Private Shared Sub SetLanguage(culture As String)
         SaveSetting(strSoftwareName, "Language", "UIculture", culture)
@@ -7,8 +29,6 @@ Public Class OptionsTests
     End Sub
 
     Private Shared Sub SetSettings()
-        PrepareProgram()
-        Assert.True(TestConnection(True, True))
         SetLanguage("en-CA")
         SaveSetting(strSoftwareName, "CP", "UnitSystem", "1")
         Units.Init()
@@ -63,25 +83,20 @@ Public Class OptionsTests
         Assert.Equal(calcMethods.S_Stein, CP.Settl_Elastic)
         Assert.Equal(enUnitSystems.Imperial, Units.CurrentUnitSystem)
         Assert.Equal("ft", getUnitStr_Length())
-        SetSettings()
     End Sub
 
     <Fact>
     Public Sub ResourceStringsFollowTheLanguage()
-        Try
-            SetLanguage("en-CA")
-            Dim en As String = getResourceString("exit")
-            Assert.Contains("exit", en)
-            SetLanguage("fa-IR")
-            Dim fa As String = getResourceString("exit")
-            Assert.NotEqual(en, fa)
-            Assert.NotEqual("exit", fa)
-            ' any other culture falls back to English
-            SetLanguage("de-DE")
-            Assert.Equal(en, getResourceString("exit"))
-        Finally
-            SetLanguage("en-CA")
-        End Try
+        SetLanguage("en-CA")
+        Dim en As String = getResourceString("exit")
+        Assert.Contains("exit", en)
+        SetLanguage("fa-IR")
+        Dim fa As String = getResourceString("exit")
+        Assert.NotEqual(en, fa)
+        Assert.NotEqual("exit", fa)
+        ' any other culture falls back to English
+        SetLanguage("de-DE")
+        Assert.Equal(en, getResourceString("exit"))
     End Sub
 
     <Fact>
