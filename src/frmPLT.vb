@@ -48,7 +48,7 @@ Public Class frmPLT
             ' form does not read.
             If rs.FieldCount > 4 Then   ' New version of database
                 With dgTest
-                    .Rows.Count = 2
+                    .Rows.Count = 3
                     While rs.Read
                         .SetData(.Rows.Count - 2, "f", rs("p"))
                         .SetData(.Rows.Count - 2, "s1", rs("s1"))
@@ -139,7 +139,7 @@ Public Class frmPLT
                 ' Ks is the secant slope between consecutive peaks, for example (2 - 0) / (0.4 -
                 ' 0) = 5 per cm.
                 kk = (stress(ii + 1, 3) - stress(ii, 3)) / (stress(ii + 1, 2) - stress(ii, 2))
-                kkmod = ModifyKs(kk)
+                kkmod = ModifyKs(kk) / ConvKgcm3_To(1, True)
 
                 ' With k = 5 and a 30 cm plate: 5 * 30 * 0.8775 * 0.85 = 111.88.
                 es = (IIf(chkModify.Checked, kkmod, kk) * ConvTo_cm(Val(txtPLTdia.Text))) * 0.8775000000000001 * 0.85
@@ -232,9 +232,9 @@ Public Class frmPLT
 
                 ' The new ID is one more than the highest stored ID.
                 ProjectID = DB_GetScalar("SELECT MAX(ProjectID)+1 FROM PLTproj") 'getNewID
-                str = "INSERT INTO PLTproj (ProjectID,Title,Client,Location,Code,chkBy, calcBy,Remarks,Cond,Diameter,Depth,GaugeFactor,PartsString) VALUES("
+                str = "INSERT INTO PLTproj (ProjectID,Title,Client,Location,Code,chkBy, calcBy,Remarks,Cond,Diameter,Depth,GaugeFactor,PartsString,Units) VALUES("
                 str &= ProjectID & ",'" & SqlText(thisProject.JobTitle) & "','" & SqlText(thisProject.Client) & "','" & SqlText(thisProject.Address) & "','" & SqlText(thisProject.JobCode) & "','" & SqlText(thisProject.CheckedBy) & "','" & SqlText(thisProject.CalculatedBy) & "','" & SqlText(thisProject.Remarks)
-                str &= "'," & cmbCond.SelectedIndex & "," & Val(txtPLTdia.Text) & "," & Val(txtDepth.Text) & "," & Val(txtGaugeFactor.Text) & ",'1')"
+                str &= "'," & cmbCond.SelectedIndex & "," & Val(txtPLTdia.Text) & "," & Val(txtDepth.Text) & "," & Val(txtGaugeFactor.Text) & ",'1'," & Units.CurrentUnitSystem & ")"
             End If
             DB_ExecuteCommand(str)
 

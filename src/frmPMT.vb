@@ -119,7 +119,7 @@ Public Class frmPMT
             With dgPV
                 ' Data rows end up in 1 to Rows.Count - 2. Row 0 is the header and the last row is
                 ' the add-new row, and every loop in this form uses that range.
-                .Rows.Count = 2
+                .Rows.Count = 3
                 While rsMain.Read
                     .SetData(.Rows.Count - 2, "p", rsMain.Item("p"))
                     .SetData(.Rows.Count - 2, "v", rsMain.Item("v"))
@@ -134,7 +134,7 @@ Public Class frmPMT
             'load calibration data
             rsMain = DB_GetRecords(strCalibr)
             With dgCal
-                .Rows.Count = 2
+                .Rows.Count = 3
                 While rsMain.Read
                     .SetData(.Rows.Count - 2, "p", rsMain.Item("p"))
                     .SetData(.Rows.Count - 2, "v", rsMain.Item("v"))
@@ -480,12 +480,12 @@ L0:
                 rsMain.Close() : Peysanj4_CNN.Close()
                 ' The new ID is one above the largest existing ID.
                 ProjectID = CLng(DB_GetScalar("SELECT MAX(ProjectID)+1 FROM PMTproj"))
-                strSQL = "INSERT INTO PMTproj (ProjectID,Title,Client,Location,Code,chkBy,calcBy,Remarks,ProbeType,ProbeV0,Depth,SoilMu,Points,GWL) VALUES("
+                strSQL = "INSERT INTO PMTproj (ProjectID,Title,Client,Location,Code,chkBy,calcBy,Remarks,ProbeType,ProbeV0,Depth,SoilMu,Points,GWL,Units) VALUES("
                 strSQL = strSQL & ProjectID & ",'" & SqlText(thisProject.JobTitle) & "','" & SqlText(thisProject.Client) & "','" & SqlText(thisProject.Address) & "','" & SqlText(thisProject.JobCode) & "','" & _
                     SqlText(thisProject.CheckedBy) & "','" & SqlText(thisProject.CalculatedBy) & "','" & SqlText(thisProject.Remarks)
                 strSQL = strSQL & "'," & cmbProbeType.SelectedIndex & "," & Val(txtV0.Text)
                 strSQL = strSQL & "," & Val(txtDepth.Text) & "," & _
-                    Val(txtMu.Text) & "," & Val(txtPoints.Text) & "," & IIf(txtGWL.Text = "-" Or txtGWL.Text = "", -1, Val(txtGWL.Text)) & ")"
+                    Val(txtMu.Text) & "," & Val(txtPoints.Text) & "," & IIf(txtGWL.Text = "-" Or txtGWL.Text = "", -1, Val(txtGWL.Text)) & "," & Units.CurrentUnitSystem & ")"
             End If
 
             DB_ExecuteCommand(strSQL)

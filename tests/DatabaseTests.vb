@@ -1,50 +1,41 @@
-Imports System.Data.OleDb
-
 ' The database the program ships (peysanj4.mdb, SQLite) reached through the program's own DB functions.
 Public Class DatabaseTests
+    Implements IDisposable
 
     Private ReadOnly dbFile As String
 
     ' Each test gets a fresh copy of the built database where GetConnectionString looks for it.
     Public Sub New()
-        Dim outDir As String = Path.GetDirectoryName(GetType(DatabaseTests).Assembly.Location)
-        Dim built As String = Path.GetFullPath(Path.Combine(outDir, "..", "..", "..", "src", "bin", Path.GetFileName(outDir), "peysanj4.mdb"))
+        Dim built As String = Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "peysanj4.mdb")
         Peysanj4_CNN.Close()
         dbFile = Path.Combine(FileIO.SpecialDirectories.CurrentUserApplicationData, "PEYSANJ4.mdb")
         File.Copy(built, dbFile, True)
         DBtype = enDBtype.Access
-        SaveSetting(strSoftwareName, "CP", "Access_FilePath", dbFile)
+        ' As the program's first run stores it: with a backslash, which the stand-in turns into "/".
+        SaveSetting(strSoftwareName, "CP", "Access_FilePath", FileIO.SpecialDirectories.CurrentUserApplicationData & "\PEYSANJ4.mdb")
         Peysanj4_CNN.ConnectionString = ""
     End Sub
 
-    ' Runs the action and closes any dialog it opens, so a fault fails the test instead of blocking the run.
-    Private Shared Function Dialogs(ByVal action As Action) As String
-        Dim seen As String = ""
-        Dim t As New Timer With {.Interval = 300}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If f.Modal Then seen &= f.Text & "|" : f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Dispose()
-        End Try
-        Return seen
-    End Function
+    ' Later tests find the program's connection as the start leaves it.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Peysanj4_CNN.Close()
+        Peysanj4_CNN.ConnectionString = GetConnectionString()
+    End Sub
+
+    Private Shared Sub Exec(ByVal sql As String)
+        Assert.Equal(0, CloseDialogs(Sub() DB_ExecuteCommand(sql)))
+    End Sub
 
     Private Shared Function Scalar(ByVal sql As String) As String
         Dim v As String = Nothing
-        Assert.Equal("", Dialogs(Sub() v = DB_GetScalar(sql)))
+        Assert.Equal(0, CloseDialogs(Sub() v = DB_GetScalar(sql)))
         Return v
     End Function
 
     <Fact>
     Public Sub TestConnectionOpensTheShippedDatabase()
         Dim ok As Boolean
-        Assert.Equal("", Dialogs(Sub() ok = TestConnection(True, True)))
+        Assert.Equal(0, CloseDialogs(Sub() ok = TestConnection(True, True)))
         Assert.True(ok)
         Assert.Equal(ConnectionState.Closed, Peysanj4_CNN.State)
         Assert.Equal("55", Scalar("SELECT COUNT(*) FROM SlopeNs"))
@@ -54,16 +45,16 @@ Public Class DatabaseTests
     Public Sub MissingDatabaseFailsAndIsNotCreated()
         Dim missing As String = dbFile & ".gone"
         Peysanj4_CNN.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & missing.Replace("/", "\")
-        Assert.Throws(Of OleDbException)(Sub() Peysanj4_CNN.Open())
+        Assert.ThrowsAny(Of System.Data.Common.DbException)(Sub() Peysanj4_CNN.Open())
         Assert.False(File.Exists(missing))
     End Sub
 
     <Fact>
     Public Sub ProjectRowWrittenAndReadBack()
         Peysanj4_CNN.ConnectionString = GetConnectionString()
-        Assert.Equal("", Dialogs(Sub() DB_ExecuteCommand("INSERT INTO PMTproj (ProjectID,Title,Client,Location,Code,Remarks,Units) VALUES(4,'Joe''s site','C','L','K','R',1)")))
-        Dim r As OleDbDataReader = Nothing
-        Assert.Equal("", Dialogs(Sub() r = DB_GetRecords("SELECT ID,ProjectID,Title,Client,Location,Code,Remarks,Units FROM PMTproj ORDER BY ID DESC")))
+        Exec("INSERT INTO PMTproj (ProjectID,Title,Client,Location,Code,Remarks,Units) VALUES(4,'Joe''s site','C','L','K','R',1)")
+        Dim r As Object = Nothing
+        Assert.Equal(0, CloseDialogs(Sub() r = DB_GetRecords("SELECT ID,ProjectID,Title,Client,Location,Code,Remarks,Units FROM PMTproj ORDER BY ID DESC")))
         Assert.True(r.HasRows)
         Assert.True(r.Read())
         Assert.Equal("Joe's site|L|1|4", r("title") & "|" & r("location") & "|" & r("units") & "|" & r(1))
@@ -73,9 +64,9 @@ Public Class DatabaseTests
     <Fact>
     Public Sub JetDeleteStarRemovesOnlyThatProject()
         Peysanj4_CNN.ConnectionString = GetConnectionString()
-        DB_ExecuteCommand("INSERT INTO PLTdetail (ProjectID,P,S1) VALUES(3,1,0.5)")
-        DB_ExecuteCommand("INSERT INTO PLTdetail (ProjectID,P,S1) VALUES(8,1,0.5)")
-        Assert.Equal("", Dialogs(Sub() DB_ExecuteCommand("DELETE * FROM PLTdetail Where ProjectID=3")))
+        Exec("INSERT INTO PLTdetail (ProjectID,P,S1) VALUES(3,1,0.5)")
+        Exec("INSERT INTO PLTdetail (ProjectID,P,S1) VALUES(8,1,0.5)")
+        Exec("DELETE * FROM PLTdetail Where ProjectID=3")
         Assert.Equal("0|1", Scalar("SELECT COUNT(*) FROM PLTdetail WHERE ProjectID=3") & "|" & Scalar("SELECT COUNT(*) FROM PLTdetail WHERE ProjectID=8"))
     End Sub
 
@@ -83,9 +74,9 @@ Public Class DatabaseTests
     <Fact>
     Public Sub SaveAsCopiesDetailRowsToTheNewProject()
         Peysanj4_CNN.ConnectionString = GetConnectionString()
-        DB_ExecuteCommand("INSERT INTO PMTdetail (ProjectID,P,V) VALUES(2,1.5,40)")
+        Exec("INSERT INTO PMTdetail (ProjectID,P,V) VALUES(2,1.5,40)")
         Dim ok As Boolean
-        Assert.Equal("", Dialogs(Sub() ok = CopyDetailsTable(6, 2, "PMTdetail")))
+        Assert.Equal(0, CloseDialogs(Sub() ok = CopyDetailsTable(6, 2, "PMTdetail")))
         Assert.True(ok)
         Assert.Equal("1.5|40.0", Scalar("SELECT P || '|' || V FROM PMTdetail WHERE ProjectID=6"))
     End Sub
@@ -108,7 +99,7 @@ Public Class DatabaseTests
         myProject.JobTitle = "Slope test"
         Dim f As New frmSlope
         Try
-            Assert.Equal("", Dialogs(Sub() f.Show()))
+            Assert.Equal(0, CloseDialogs(Sub() f.Show()))
             Application.DoEvents()
             ' fi, alpha, unit weight, cohesion, height, safety factor -> label
             For Each c In {"30,0,1.8,0.2,10,1,b ~ 81.9", "32,7,2,0.1,5,1,b ~ 80.4"}
@@ -117,7 +108,7 @@ Public Class DatabaseTests
                 For i As Integer = 0 To 5
                     f.Controls.Find(boxes(i), True)(0).Text = v(i)
                 Next
-                Assert.Equal("", Dialogs(Sub() f.DoCalculate()))
+                Assert.Equal(0, CloseDialogs(Sub() f.DoCalculate()))
                 Assert.Equal(v(6), f.Controls.Find("lblBeta", True)(0).Text)
             Next
         Finally
