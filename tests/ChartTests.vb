@@ -4,15 +4,8 @@ Public Class ChartTests
 
     <Fact>
     Public Sub FootingStressFillsSeriesZeroWithDeltaP()
-        PrepareProgram()
         myProject.JobTitle = "Chart test"
-        Dim f As New frmDeltaP With {.blnIsFootingStress = True}
-        f.Show()
-        Application.DoEvents()
-        f.Controls.Find("txtB", True)(0).Text = "2"
-        f.Controls.Find("txtL", True)(0).Text = "3"
-        f.Controls.Find("txtQ", True)(0).Text = "1.5"
-        f.DoCalculate()
+        Dim f As frmDeltaP = CalculatedFootingStress("2", "3", "1.5")
         Dim chart = CType(f.Controls.Find("c1chartDP", True)(0), C1Chart)
         Dim s = chart.ChartGroups(0).ChartData(0)
         Dim method = CType(f.Controls.Find("cmbMethods", True)(0), ComboBox).SelectedIndex + 1

@@ -10,29 +10,10 @@ Public Class PreviewTests
     ''' </summary>
     <Fact>
     Public Sub FootingPrintHoldsInputsAndTrialDisablesTools()
-        SaveSetting(strSoftwareName, "CP", "ShowWelcomeMSG", "False")
-        If GetSetting(strSoftwareName, "CP", "UnitSystem", "") = "" Then SaveSetting(strSoftwareName, "CP", "UnitSystem", "1")
-        Units.Init()
-        Assert.True(IsTrialVersion)
         myProject.JobTitle = "Preview job"
-        Dim f As New frmDeltaP With {.blnIsFootingStress = True}
-        f.Show()
-        Application.DoEvents()
-        f.Controls.Find("txtB", True)(0).Text = "2.5"
-        f.Controls.Find("txtL", True)(0).Text = "4.5"
-        f.Controls.Find("txtQ", True)(0).Text = "1.75"
-        f.DoCalculate()
-        Dim messages = 0
-        Dim closer As New Timer With {.Interval = 100}
-        AddHandler closer.Tick, Sub()
-                                    For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                        messages += 1
-                                        m.Close()
-                                    Next
-                                End Sub
-        closer.Start()
-        f.DoPrint()
-        closer.Stop()
+        Dim f As frmDeltaP = CalculatedFootingStress("2.5", "4.5", "1.75")
+        Assert.True(IsTrialVersion)
+        Dim messages As Integer = CloseDialogs(Sub() f.DoPrint())
         Dim prev = Application.OpenForms.OfType(Of frmPreview).Single()
         Dim pc = CType(prev.Controls.Find("c1Prev", True)(0), C1PrintPreviewControl)
         Dim text = String.Join(vbLf, pc.Document.Pages.Select(Function(p) p.Text))

@@ -47,6 +47,17 @@ Public Module TestSetup
         Next
     End Sub
 
+    ''' <summary>The footing stress screen calculated for a B x L footing under Q, in display units.</summary>
+    Public Function CalculatedFootingStress(b As String, l As String, q As String) As frmDeltaP
+        PrepareProgram()
+        Dim f As New frmDeltaP With {.blnIsFootingStress = True}
+        f.Show()
+        Application.DoEvents()
+        f.txtB.Text = b : f.txtL.Text = l : f.txtQ.Text = q
+        f.DoCalculate()
+        Return f
+    End Function
+
     ''' <summary>Runs an action while a timer closes each modal dialog it opens (after look has seen it); returns how many it closed.</summary>
     Public Function CloseDialogs(action As Action, Optional look As Action(Of Form) = Nothing) As Integer
         Dim closed As Integer = 0
