@@ -4,20 +4,20 @@ Imports System.Drawing.Printing
 Namespace C1.Win.C1FlexGrid
 
     Public Enum AllowMergingEnum : None : Free : End Enum
-    Public Enum AllowResizingEnum : None = 0 : Columns = 1 : Rows = 2 : Both = 3 : End Enum
-    Public Enum AllowSortingEnum : None = 0 : Free = 1 : End Enum
+    Public Enum AllowResizingEnum : None = 0 : Columns = 1 : Rows = 2 : End Enum
+    Public Enum AllowSortingEnum : None : End Enum
     Public Enum ScrollFlags : None = 0 : DelayedScroll = 1 : End Enum
-    Public Enum SelectionModeEnum : [Default] : Cell : Row : ListBox : End Enum
-    Public Enum ShowSortPositionEnum : None : Auto : End Enum
-    Public Enum KeyActionEnum : None : MoveDown : MoveAcross : End Enum
-    <Flags> Public Enum FileFlags : None = 0 : IncludeFixedCells = 1 : End Enum
-    <Flags> Public Enum PrintGridFlags : None = 0 : FitToPageWidth = 2 : ShowPreviewDialog = 8 : End Enum
+    Public Enum SelectionModeEnum : [Default] : Row : ListBox : End Enum
+    Public Enum ShowSortPositionEnum : None : End Enum
+    Public Enum KeyActionEnum : MoveDown : MoveAcross : End Enum
+    <Flags> Public Enum FileFlags : IncludeFixedCells = 1 : End Enum
+    <Flags> Public Enum PrintGridFlags : FitToPageWidth = 2 : ShowPreviewDialog = 8 : End Enum
 
     Public Class RowColEventArgs
         Inherits EventArgs
-        Public ReadOnly Row As Integer, Col As Integer
-        Public Sub New(row As Integer, col As Integer)
-            Me.Row = row : Me.Col = col
+        Public ReadOnly Row As Integer
+        Public Sub New(row As Integer)
+            Me.Row = row
         End Sub
     End Class
     Public Delegate Sub RowColEventHandler(sender As Object, e As RowColEventArgs)
@@ -33,14 +33,6 @@ Namespace C1.Win.C1FlexGrid
             End Get
             Set(value As Color)
                 S.BackColor = value
-            End Set
-        End Property
-        Public Property ForeColor As Color
-            Get
-                Return S.ForeColor
-            End Get
-            Set(value As Color)
-                S.ForeColor = value
             End Set
         End Property
         Public Property WordWrap As Boolean
@@ -242,7 +234,6 @@ Namespace C1.Win.C1FlexGrid
                     If p.Length > 1 AndAlso RowCount > 0 Then SetData(0, i, p(1))
                     If p.Length > 2 AndAlso p(2).Trim <> "" Then Columns(i).Width = CInt(p(2))
                 Next
-                ApplyExtendLastCol()
             End Set
         End Property
 
@@ -400,9 +391,9 @@ Namespace C1.Win.C1FlexGrid
             If _settingData OrElse e.RowIndex < 0 Then Exit Sub
             If _addNew AndAlso e.RowIndex = RowCount - 1 AndAlso Not RowIsEmpty(e.RowIndex) Then
                 RowCount += 1
-                RaiseEvent AfterAddRow(Me, New RowColEventArgs(e.RowIndex, e.ColumnIndex))
+                RaiseEvent AfterAddRow(Me, New RowColEventArgs(e.RowIndex))
             End If
-            RaiseEvent CellChanged(Me, New RowColEventArgs(e.RowIndex, e.ColumnIndex))
+            RaiseEvent CellChanged(Me, New RowColEventArgs(e.RowIndex))
         End Sub
 
         Protected Overrides Sub OnUserDeletedRow(e As DataGridViewRowEventArgs)

@@ -252,14 +252,6 @@ Namespace C1.Win.C1Ribbon
                 FitBox()
             End Set
         End Property
-        Public Property Visible As Boolean
-            Get
-                Return Box.Visible
-            End Get
-            Set(value As Boolean)
-                Box.Visible = value
-            End Set
-        End Property
         Public Property Enabled As Boolean
             Get
                 Return _enabled
@@ -359,7 +351,7 @@ Namespace C1.Win.C1Ribbon
         Implements ISupportInitialize
         Private ReadOnly bar As New ToolStrip With {.Dock = DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden, .Visible = False}
         Private ReadOnly pages As New TabControl With {.Dock = DockStyle.Fill}
-        Private _menu As RibbonApplicationMenu, _config As RibbonConfigToolBar, _qat As RibbonQat
+        Private _config As RibbonConfigToolBar
         Public ReadOnly Property Tabs As RibbonCollection(Of RibbonTab)
         Public Property VisualStyle As VisualStyle
 
@@ -379,31 +371,20 @@ Namespace C1.Win.C1Ribbon
             item.Refresh()
         End Sub
 
-        Public Property ApplicationMenuHolder As RibbonApplicationMenu
-            Get
-                Return _menu
-            End Get
+        Public WriteOnly Property ApplicationMenuHolder As RibbonApplicationMenu
             Set(value As RibbonApplicationMenu)
-                _menu = value
                 AddToBar(value)
             End Set
         End Property
-        Public Property QatHolder As RibbonQat
-            Get
-                Return _qat
-            End Get
+        Public WriteOnly Property QatHolder As RibbonQat
             Set(value As RibbonQat)
-                _qat = value
                 For Each i As RibbonItem In value.ItemLinks
                     AddToBar(i, value)
                 Next
                 AddHandler value.ItemAdded, Sub(i) AddToBar(i, value)
             End Set
         End Property
-        Public Property ConfigToolBarHolder As RibbonConfigToolBar
-            Get
-                Return _config
-            End Get
+        Public WriteOnly Property ConfigToolBarHolder As RibbonConfigToolBar
             Set(value As RibbonConfigToolBar)
                 _config = value
                 For Each i As RibbonItem In value.Items
