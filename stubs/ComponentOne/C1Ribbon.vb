@@ -378,18 +378,12 @@ Namespace C1.Win.C1Ribbon
         End Property
         Public WriteOnly Property QatHolder As RibbonQat
             Set(value As RibbonQat)
-                For Each i As RibbonItem In value.ItemLinks
-                    AddToBar(i, value)
-                Next
                 AddHandler value.ItemAdded, Sub(i) AddToBar(i, value)
             End Set
         End Property
         Public WriteOnly Property ConfigToolBarHolder As RibbonConfigToolBar
             Set(value As RibbonConfigToolBar)
                 _config = value
-                For Each i As RibbonItem In value.Items
-                    AddToBar(i, Nothing, True)
-                Next
                 AddHandler value.ItemAdded, Sub(i) AddToBar(i, Nothing, True)
             End Set
         End Property
