@@ -366,7 +366,6 @@ Partial Class frmAllowable
         Me.chAllowable.Name = "chAllowable"
         Me.chAllowable.PropBag = ";"
         Me.chAllowable.Legend.Visible = True
-        Me.chAllowable.Tag = "Allowable bearing pressure"
         '
         'frmAllowable
         '

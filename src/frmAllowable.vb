@@ -9,7 +9,7 @@ Public Class frmAllowable
     Public dgDetails2 As New C1.Win.C1FlexGrid.C1FlexGrid
     Private thisProject As New NovoTools.Project(False)
 
-    ''' <summary>The footing inputs in the order of the table's columns (Fields) and of their checks (Checks).</summary>
+    ''' <summary>The footing inputs in the order of the table's columns (Fields).</summary>
     Private Function Boxes() As TextBox()
         Return {txtDf, txtGWL, txtSF, txtAllowS, txtV, txtMB, txtML, txtHB, txtEta, txtBeta, txtErEs, txtRig, txtGammaA, txtABcons}
     End Function
@@ -21,33 +21,27 @@ Public Class frmAllowable
     End Function
 
     Private Sub frmAllowable_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
-        With frmMain
-            .grpActions.Enabled = True
-            .tbCommands.Selected = True
-            .btnDelete.Enabled = True
-            .btnDetail.Enabled = True
-            .btnExport.Enabled = True
-            .btnSave.Enabled = True
-            .btnCopy.Enabled = True
-            .btnCalc.Enabled = True
-            .btnPrint.Enabled = True
-            .btnJobInfo.Enabled = True
-            .btnExit.Enabled = True
-        End With
+        frmMain.grpActions.Enabled = True
+        frmMain.tbCommands.Selected = True
+        EnableCommands(True)
     End Sub
 
     Private Sub frmAllowable_Deactivate(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Deactivate
+        EnableCommands(False)
+        frmMain.tbProjects.Selected = True
+    End Sub
+
+    Private Sub EnableCommands(ByVal v As Boolean)
         With frmMain
-            .btnDelete.Enabled = False
-            .btnDetail.Enabled = False
-            .btnExport.Enabled = False
-            .btnSave.Enabled = False
-            .btnCopy.Enabled = False
-            .btnCalc.Enabled = False
-            .btnPrint.Enabled = False
-            .btnJobInfo.Enabled = False
-            .btnExit.Enabled = False
-            .tbProjects.Selected = True
+            .btnDelete.Enabled = v
+            .btnDetail.Enabled = v
+            .btnExport.Enabled = v
+            .btnSave.Enabled = v
+            .btnCopy.Enabled = v
+            .btnCalc.Enabled = v
+            .btnPrint.Enabled = v
+            .btnJobInfo.Enabled = v
+            .btnExit.Enabled = v
         End With
     End Sub
 
@@ -234,7 +228,7 @@ Public Class frmAllowable
 
     ''' <summary>
     ''' For each width and L/B: the allowable pressure by shear (Bearing / factor of safety), by
-    ''' settlement (the largest stepped pressure whose Se + Sc stays within the allowable
+    ''' settlement (the largest stepped pressure whose Se x rigidity factor + Sc stays within the allowable
     ''' settlement) and the smaller of the two.
     ''' </summary>
     Public Sub DoCalculate()
@@ -273,7 +267,7 @@ Public Class frmAllowable
                     ' The averages for settlement (not those for bearing); StressDepth divides by the stress.
                     F.Stress = IIf(qs > 0, qs, 1)
                     RecalculateAveSoil(F, S)
-                    Dim qd, se, sc As Single, txtSe As String = "", txtSc As String = ""
+                    Dim qd As Single = 0, se As Single = 0, sc As Single = 0, txtSe As String = "", txtSc As String = ""
                     Dim stp As Single = IIf(LBs(k) >= 10, CP.StripStressStep, CP.SpreadStressStep)
                     For iq As Integer = 0 To Int((CP.SpreadMaxStress - CP.SpreadMinStress) / stp + 0.001)
                         F.Stress = CP.SpreadMinStress + iq * stp

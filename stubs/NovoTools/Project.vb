@@ -101,20 +101,6 @@ Namespace NovoTools
             MessageBox.Show(name & vbCrLf & "Version " & version & vbCrLf & copyright, "About " & name, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Sub
 
-        ''' <summary>Shows the texts in a borderless window that closes itself after two seconds.</summary>
-        Public Sub ShowSplash(ByVal name As String, ByVal description As String, ByVal version As String, ByVal holder As String)
-            Dim f As New Form With {.FormBorderStyle = FormBorderStyle.None, .Size = New Size(420, 160), .StartPosition = FormStartPosition.CenterScreen, .ShowInTaskbar = False, .TopMost = True}
-            f.Controls.Add(New Label With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleCenter, .Font = New Font("Arial", 11),
-                .Text = name & vbCrLf & description & vbCrLf & "Version " & version & vbCrLf & holder})
-            Dim t As New Timer With {.Interval = 2000}
-            AddHandler t.Tick, Sub()
-                                   t.Dispose()
-                                   f.Close()
-                               End Sub
-            f.Show()
-            t.Start()
-        End Sub
-
         ' Licence calls: no licence server can be reached, so every call refuses and unlocks nothing.
 
         ''' <summary>True means trial: this stand-in never finds a licence.</summary>
@@ -163,9 +149,6 @@ Namespace NovoTools
             End Get
         End Property
         Public Function _CheckKey(ByVal appName As String, ByVal code As Long) As Boolean
-            Return False
-        End Function
-        Public Function _StartupKey(ByVal appName As String, ByVal key As String, ByVal code As Integer) As Boolean
             Return False
         End Function
     End Class

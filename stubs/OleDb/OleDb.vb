@@ -74,28 +74,25 @@ Namespace Global.System.Data.OleDb
             Return c
         End Function
 
-        Public Function ExecuteNonQuery() As Integer
+        ' SQLite's errors reach the callers as OleDbException, as Jet's would.
+        Private Function Run(Of T)(ByVal execute As Func(Of SqliteCommand, T)) As T
             Try
-                Return Make().ExecuteNonQuery()
+                Return execute(Make())
             Catch ex As SqliteException
                 Throw New OleDbException(ex.Message, ex)
             End Try
+        End Function
+
+        Public Function ExecuteNonQuery() As Integer
+            Return Run(Function(c) c.ExecuteNonQuery())
         End Function
 
         Public Function ExecuteReader() As OleDbDataReader
-            Try
-                Return New OleDbDataReader(Make().ExecuteReader())
-            Catch ex As SqliteException
-                Throw New OleDbException(ex.Message, ex)
-            End Try
+            Return Run(Function(c) New OleDbDataReader(c.ExecuteReader()))
         End Function
 
         Public Function ExecuteScalar() As Object
-            Try
-                Return Make().ExecuteScalar()
-            Catch ex As SqliteException
-                Throw New OleDbException(ex.Message, ex)
-            End Try
+            Return Run(Function(c) c.ExecuteScalar())
         End Function
     End Class
 
