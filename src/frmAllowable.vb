@@ -142,7 +142,7 @@ Public Class frmAllowable
         Next
         If CP.FoundationMinWidth <= 0 Or CP.FoundationStep <= 0 Then
             msg = "footingsize_invalid"
-        ElseIf CP.FoundationMaxWidth < CP.FoundationMinWidth Or CP.FoundationMaxWidth > 600 Then
+        ElseIf CP.FoundationMaxWidth < CP.FoundationMinWidth Or ConvCm_To(CP.FoundationMaxWidth) > 600 Then
             msg = "width_invalid"
         ElseIf v(0) < 0 Then : msg = "ddf_invalid"
         ElseIf v(1) < -v(0) Then : msg = "gwl_invalid"
