@@ -40,7 +40,7 @@ Namespace C1.Win.C1Chart
     Public Class Axis
         Private ReadOnly ch As C1Chart
         Private _text As String = "", _compass As CompassEnum
-        Friend _min As Double, _max As Double, AutoMin As Boolean = True, AutoMax As Boolean = True
+        Friend _min As Double, AutoMin As Boolean = True
         Friend Sub New(chart As C1Chart, compass As CompassEnum)
             ch = chart : _compass = compass
         End Sub
@@ -58,14 +58,6 @@ Namespace C1.Win.C1Chart
             End Get
             Set(value As Double)
                 _min = value : AutoMin = False : ch.Invalidate()
-            End Set
-        End Property
-        Public Property Max As Double
-            Get
-                Return _max
-            End Get
-            Set(value As Double)
-                _max = value : AutoMax = False : ch.Invalidate()
             End Set
         End Property
         Public Property Compass As CompassEnum
@@ -124,7 +116,7 @@ Namespace C1.Win.C1Chart
                 _visible = value : ch.Invalidate()
             End Set
         End Property
-        Public Property Compass As CompassEnum = CompassEnum.East
+        Public Property Compass As CompassEnum
         Public ReadOnly Property Style As New Style
     End Class
 
@@ -182,13 +174,10 @@ Namespace C1.Win.C1Chart
                 Return vals.Count
             End Get
         End Property
-        Default Public Property Item(index As Integer) As Double
+        Default Public ReadOnly Property Item(index As Integer) As Double
             Get
                 Return vals(index)
             End Get
-            Set(value As Double)
-                vals(index) = value : ch.Invalidate()
-            End Set
         End Property
     End Class
 
@@ -322,21 +311,16 @@ Namespace C1.Win.C1Chart
             Return Enumerable.Range(0, Math.Min(s.X.Length, s.Y.Length)).Where(Function(i) Not Double.IsNaN(s.X(i)) AndAlso Not Double.IsNaN(s.Y(i)))
         End Function
 
-        ''' <summary>Range of one axis: fixed Min/Max where set, otherwise the data's extent rounded to the tick step.</summary>
+        ''' <summary>Range of one axis: from the fixed Min where set, otherwise the data's extent rounded to the tick step.</summary>
         Private Shared Sub Range(ax As Axis, values As IEnumerable(Of Double), ByRef lo As Double, ByRef hi As Double, ByRef stp As Double)
             Dim has = values.Any()
             lo = If(ax.AutoMin, If(has, values.Min(), 0), ax._min)
-            hi = If(ax.AutoMax, If(has, values.Max(), 1), ax._max)
-            If hi <= lo Then
-                Dim d = If(lo = 0, 1, Math.Abs(lo) * 0.1)
-                If ax.AutoMax Then hi = lo + d Else If ax.AutoMin Then lo = hi - d Else hi = lo + 1
-            End If
+            hi = If(has, values.Max(), 1)
+            If hi <= lo Then hi = lo + If(lo = 0, 1, Math.Abs(lo) * 0.1)
             Dim raw = (hi - lo) / 6, mag = Math.Pow(10, Math.Floor(Math.Log10(raw))), f = raw / mag
             stp = If(f <= 1, 1, If(f <= 2, 2, If(f <= 5, 5, 10))) * mag
             If ax.AutoMin Then lo = Math.Floor(lo / stp + 0.000000001) * stp
-            If ax.AutoMax Then hi = Math.Ceiling(hi / stp - 0.000000001) * stp
-            If ax.AutoMin Then ax._min = lo
-            If ax.AutoMax Then ax._max = hi
+            hi = Math.Ceiling(hi / stp - 0.000000001) * stp
         End Sub
 
         Private Function AxisFont(ax As Axis) As Font
@@ -356,15 +340,8 @@ Namespace C1.Win.C1Chart
             Dim fx = AxisFont(ChartArea.AxisX), fy = AxisFont(ChartArea.AxisY)
             Dim hx = g.MeasureString("0", fx).Height, hy = g.MeasureString("0", fy).Height
             Dim area As New RectangleF(r.Left + 6 + m.L, r.Top + 6 + m.T, r.Width - 12 - m.L - m.R, r.Height - 12 - m.T - m.B)
-            If Header.Text <> "" Then
-                Dim h = g.MeasureString(Header.Text, Font).Height + 4
-                area.Y += h : area.Height -= h
-            End If
             Dim lw = LegendWidth(g)
-            If lw > 0 Then
-                area.Width -= lw + 6
-                If Legend.Compass = CompassEnum.West Then area.X += lw + 6
-            End If
+            If lw > 0 Then area.Width -= lw + 6
             Dim yl As Single = 0
             For v = L.YMin To L.YMax + L.YStep / 1000 Step L.YStep
                 yl = Math.Max(yl, g.MeasureString(Anno(v), fy).Width)
@@ -399,9 +376,6 @@ Namespace C1.Win.C1Chart
             Using b As New SolidBrush(ChartArea.PlotArea.BackColor)
                 If b.Color.A > 0 Then g.FillRectangle(b, p)
             End Using
-            Using b As New SolidBrush(ForeColor)
-                If Header.Text <> "" Then g.DrawString(Header.Text, Font, b, r.Left + (r.Width - g.MeasureString(Header.Text, Font).Width) / 2, r.Top + 6)
-            End Using
             Dim north = ax.Compass = CompassEnum.North, ay0 = If(north, p.Top, p.Bottom)
             Using gx As New Pen(ax.GridMajor.Color), gy As New Pen(ay.GridMajor.Color), bx As New SolidBrush(ax.ForeColor), by As New SolidBrush(ay.ForeColor)
                 For v = L.XMin To L.XMax + L.XStep / 1000 Step L.XStep
@@ -420,7 +394,7 @@ Namespace C1.Win.C1Chart
                 End If
                 If ay.Text <> "" Then
                     Dim sz = g.MeasureString(ay.Text, fy), st = g.Save()
-                    g.TranslateTransform(r.Left + 6 + ChartArea.Margins.L + If(Legend.Compass = CompassEnum.West, LegendWidth(g) + 6, 0), p.Top + (p.Height + sz.Width) / 2)
+                    g.TranslateTransform(r.Left + 6 + ChartArea.Margins.L, p.Top + (p.Height + sz.Width) / 2)
                     g.RotateTransform(-90)
                     g.DrawString(ay.Text, fy, by, 0, 0)
                     g.Restore(st)
@@ -449,7 +423,7 @@ Namespace C1.Win.C1Chart
             Dim lw = LegendWidth(g)
             If lw > 0 Then
                 Dim lf = If(Legend.Style.Font, Font), lh = g.MeasureString("0", lf).Height + 2, n = AllSeries().Count()
-                Dim lx = If(Legend.Compass = CompassEnum.West, r.Left + 6 + ChartArea.Margins.L, p.Right + 6 + g.MeasureString(Anno(L.XMax), fx).Width / 2)
+                Dim lx = p.Right + 6 + g.MeasureString(Anno(L.XMax), fx).Width / 2
                 Dim ly = p.Top + (p.Height - n * lh) / 2
                 Using tb As New SolidBrush(Legend.Style.ForeColor)
                     For Each s In AllSeries()

@@ -23,7 +23,6 @@ Namespace C1.C1Preview
     Public Enum AlignHorzEnum
         Left
         Center
-        Right
     End Enum
 
     Public Enum AlignVertEnum
@@ -118,10 +117,7 @@ Namespace C1.C1Preview
 
     Public Structure Offsets
         Public Left, Top, Right, Bottom As Unit
-        Public Property All As Unit
-            Get
-                Return Left
-            End Get
+        Public WriteOnly Property All As Unit
             Set(value As Unit)
                 Left = value : Top = value : Right = value : Bottom = value
             End Set
@@ -349,10 +345,9 @@ Namespace C1.C1Preview
         End Property
     End Class
 
+    ''' <summary>The program groups single cells only, which leaves the layout as it is.</summary>
     Public Class UserCellGroup
-        Friend ReadOnly Cells As Rectangle
         Public Sub New(cell As Point)
-            Cells = New Rectangle(cell, New Size(1, 1))
         End Sub
     End Class
 
@@ -380,7 +375,6 @@ Namespace C1.C1Preview
     End Class
 
     Public Class C1PageSettings
-        Public Property Landscape As Boolean
         Public Property PaperKind As PaperKind = PaperKind.A4
         Public Property LeftMargin As Unit = "1in"
         Public Property RightMargin As Unit = "1in"
@@ -390,7 +384,7 @@ Namespace C1.C1Preview
         End Sub
         Public Sub New(landscape As Boolean, paperKind As PaperKind, color As Boolean, leftMargin As Unit, rightMargin As Unit, topMargin As Unit, bottomMargin As Unit,
                        paperSource As PaperSourceKind, rawPaperSource As Integer, printerName As String, resolution As PrinterResolutionKind, xResolution As Integer, yResolution As Integer)
-            Me.Landscape = landscape : Me.PaperKind = paperKind
+            Me.PaperKind = paperKind
             Me.LeftMargin = leftMargin : Me.RightMargin = rightMargin : Me.TopMargin = topMargin : Me.BottomMargin = bottomMargin
         End Sub
     End Class
@@ -496,12 +490,7 @@ Namespace C1.C1Preview
             Dim first = (Pages.Count = 1)
             Dim layout = If(first AndAlso PageLayouts.FirstPage IsNot Nothing, PageLayouts.FirstPage, PageLayouts.Default)
             Dim ps = If(If(layout.PageSettings, PageLayouts.Default.PageSettings), New C1PageSettings)
-            Select Case ps.PaperKind
-                Case PaperKind.Letter : cur.Size = New SizeF(612, 792)
-                Case PaperKind.Legal : cur.Size = New SizeF(612, 1008)
-                Case Else : cur.Size = New SizeF(595.28F, 841.89F)
-            End Select
-            If ps.Landscape Then cur.Size = New SizeF(cur.Size.Height, cur.Size.Width)
+            cur.Size = If(ps.PaperKind = PaperKind.Letter, New SizeF(612, 792), New SizeF(595.28F, 841.89F))
             pLeft = Pt(ps.LeftMargin) : pRight = cur.Size.Width - Pt(ps.RightMargin)
             pTop = Pt(ps.TopMargin) : pBottom = cur.Size.Height - Pt(ps.BottomMargin)
             Dim header = If(first AndAlso Not PageLayouts.PrintHeaderOnFirstPage, Nothing, layout.PageHeader)
@@ -576,17 +565,17 @@ Namespace C1.C1Preview
             For r = 0 To t.Rows.Count - 1
                 Dim row = t.Rows(r)
                 If Not row.Visible Then Continue For
-                Dim lines(nc) As List(Of TextLine), pads(nc) As RectangleF, rh As Single = 0
+                Dim lines(nc) As List(Of TextLine), pads(nc) As RectangleF, rot(nc) As Boolean, rh As Single = 0
                 For c = 0 To nc - 1
                     If Not t.Cols(c).Visible Then Continue For
                     Dim col = t.Cols(c), cell = row(c)
                     Dim pad = CType(If(Pick("Padding", cell.Style, row.Style, col.Style), New Offsets), Offsets)
                     pads(c) = RectangleF.FromLTRB(Pt(pad.Left), Pt(pad.Top), Pt(pad.Right), Pt(pad.Bottom))
-                    Dim rot = (CDbl(If(Pick("TextAngle", cell.Style, row.Style, col.Style), 0.0)) = 90)
-                    Dim wrapW = If(rot OrElse Not CBool(If(Pick("WordWrap", cell.Style, row.Style, col.Style, t.Style), True)), Single.MaxValue, cw(c) - pads(c).Left - pads(c).Width)
+                    rot(c) = (CDbl(If(Pick("TextAngle", cell.Style, row.Style, col.Style), 0.0)) = 90)
+                    Dim wrapW = If(rot(c) OrElse Not CBool(If(Pick("WordWrap", cell.Style, row.Style, col.Style, t.Style), True)), Single.MaxValue, cw(c) - pads(c).Left - pads(c).Width)
                     Dim st = {cell.Style, row.Style, col.Style, t.Style, Style}
                     lines(c) = Wrap({New TextRun With {.Text = cell.Text, .Font = FontOf(st), .Color = ColorOf(st)}}, wrapW)
-                    Dim need = If(rot, lines(c).Max(Function(l) l.W), lines(c).Sum(Function(l) l.H))
+                    Dim need = If(rot(c), lines(c).Max(Function(l) l.W), lines(c).Sum(Function(l) l.H))
                     rh = Math.Max(rh, need + pads(c).Top + pads(c).Height)
                 Next
                 If row.Height IsNot Nothing Then rh = Pt(row.Height)
@@ -609,7 +598,7 @@ Namespace C1.C1Preview
                     End If
                     Dim inner = RectangleF.FromLTRB(box.Left + pads(c).Left, box.Top + pads(c).Top, box.Right - pads(c).Width, box.Bottom - pads(c).Height)
                     Dim ha = CInt(If(Pick("TextAlignHorz", st), 0)), va = CInt(If(Pick("TextAlignVert", st), 0))
-                    If CDbl(If(Pick("TextAngle", cell.Style, row.Style, col.Style), 0.0)) = 90 Then
+                    If rot(c) Then
                         Dim lx = inner.Left
                         For Each ln In lines(c)
                             DrawLine(ln, lx, inner.Bottom, True)
