@@ -132,7 +132,7 @@ Public Class frmKdyn
                 Dim dblKh As Single
                 ' The inertia angle divides by 1 - Kv, and Kv never exceeds 0.5 here, so the
                 ' divisor stays positive. Kh = 0.2 at Kv = 0 gives tetha of about 11.3 deg.
-                For dblKh = 0 To 1 Step 0.1
+                For dblKh = 0 To 1.05 Step 0.1
                     'calculate
                     dblTetha = Math.Atan(dblKh / (1 - dblKv))
                     'calculate KaE

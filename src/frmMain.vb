@@ -259,9 +259,9 @@ Public Class frmMain
 				.Controls.Add(xChildForm.dgDetails)
 				With .Controls(.Controls.Count - 1)
 					.Left = fDetail.txtDeatils.Left
-					' When the text box is hidden the grid starts at the top. For example, a
-					' visible box with bottom 200 puts the grid at 205; a hidden box puts it at 5.
-					.Top = fDetail.txtDeatils.Bottom * IIf(fDetail.txtDeatils.Visible, 1, 0) + 5
+					' Without notes (the text box hidden) the grid starts at the top. For example,
+					' notes in a box with bottom 200 put the grid at 205; no notes put it at 5.
+					.Top = fDetail.txtDeatils.Bottom * IIf(fDetail.txtDeatils.Text <> "{no notes}", 1, 0) + 5
 					.Width = fDetail.txtDeatils.Width
 					.Height = fDetail.Height - .Top - 100
 					.Anchor = AnchorStyles.Left Or AnchorStyles.Bottom Or AnchorStyles.Top Or AnchorStyles.Right
@@ -572,6 +572,7 @@ Public Class frmMain
 			Dim xfrm As New frmOptions
 			xfrm.TabControl1.SelectedIndex = 3
 			xfrm.ShowDialog()
+			Me.RefreshUnits()
 		Catch ex As Exception
 			MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 		End Try

@@ -26,14 +26,10 @@ Public Class frmOpen
             Dim DBReader As OleDb.OleDbDataReader
             ' Newest projects come first. The table name comes from strProjTypeTable.
             DBReader = DB_GetRecords("SELECT ID,ProjectID,Title,Client,Location,Code,Remarks,Units FROM " & strProjTypeTable & " ORDER BY ID DESC")
-            ' A failed query or an empty table returns False before the grid is cleared.
-            ' frmOpen_Load closes the form in that case.
+            ' A failed query returns False before the grid is cleared, and frmOpen_Load closes
+            ' the form in that case. An empty table leaves an empty list.
             If DBReader Is Nothing Then
                 Return False
-            Else
-                If DBReader.HasRows = False Then
-                    Return False
-                End If
             End If
             With Me.dgInfo1
                 ' Only header row 0 is kept, so data rows start at 1.

@@ -72,10 +72,10 @@ Public Class frmOptions
         txtWmin.Text = Math.Round(ConvCm_To(CP.FoundationMinWidth), 1)
         txtWmax.Text = Math.Round(ConvCm_To(CP.FoundationMaxWidth), 1)
 
-        txtQstep1.Text = Math.Round(ConvKgcm2_To(CP.StripStressStep, False), 1)
-        txtQstep2.Text = Math.Round(ConvKgcm2_To(CP.SpreadStressStep, False), 1)
-        txtQmin.Text = Math.Round(ConvKgcm2_To(CP.SpreadMinStress, False), 1)
-        txtQmax.Text = Math.Round(ConvKgcm2_To(CP.SpreadMaxStress, False), 1)
+        txtQstep1.Text = Math.Round(ConvKgcm2_To(CP.StripStressStep, False), 5)
+        txtQstep2.Text = Math.Round(ConvKgcm2_To(CP.SpreadStressStep, False), 5)
+        txtQmin.Text = Math.Round(ConvKgcm2_To(CP.SpreadMinStress, False), 5)
+        txtQmax.Text = Math.Round(ConvKgcm2_To(CP.SpreadMaxStress, False), 5)
 
         cmbCalc_QuSingle.SelectedIndex = 0
 
@@ -244,7 +244,7 @@ Public Class frmOptions
         myWriter.WriteLine("START")
         myWriter.WriteLine("[L/B FOR EXCEL]")
         If UBound(strl) > 4 Then MsgBox("Only 5 L/B values are allowed for Excel exporting.", MsgBoxStyle.Information)
-        myWriter.WriteLine("N=5")
+        myWriter.WriteLine("N=" & Math.Min(UBound(strl) + 1, 5))
         For i = 0 To UBound(strl)
             myWriter.WriteLine("LB" & (i + 1) & "=" & Val(Trim(strl(i))))
         Next

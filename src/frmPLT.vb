@@ -212,6 +212,9 @@ Public Class frmPLT
         Try
             Me.Cursor = Cursors.WaitCursor
 
+            ' The first cycle's Ks and the Ks that Es uses: the load ticks chkModify when they differ.
+            Dim ks As Double = 0, ksUsed As Double = 0
+            If dgResults.Rows.Count > 1 Then ks = Val(dgResults.GetData(1, "ks")) : ksUsed = Val(dgResults.GetData(1, IIf(chkModify.Checked, "ks_mod", "ks")))
             Dim rs As OleDb.OleDbDataReader = DB_GetRecords("SELECT * FROM PLTproj WHERE ProjectID=" & ProjectID)
             If rs.Read Then
                 rs.Close()
@@ -225,16 +228,16 @@ Public Class frmPLT
 
                 str &= ",Depth=" & Val(txtDepth.Text) & ",Diameter=" & Val(txtPLTdia.Text)
                 str &= ",Cond=" & Val(cmbCond.SelectedIndex) & ",GaugeFactor=" & Val(txtGaugeFactor.Text)
-                str &= ",PartsString='" & SqlText(strParts) & "' WHERE ProjectID=" & ProjectID
+                str &= ",PartsString='" & SqlText(strParts) & "',Ks=" & ks & ",KsModified=" & ksUsed & " WHERE ProjectID=" & ProjectID
             Else    'new project
                 rs.Close()
                 Peysanj4_CNN.Close()
 
                 ' The new ID is one more than the highest stored ID.
                 ProjectID = DB_GetScalar("SELECT MAX(ProjectID)+1 FROM PLTproj") 'getNewID
-                str = "INSERT INTO PLTproj (ProjectID,Title,Client,Location,Code,chkBy, calcBy,Remarks,Cond,Diameter,Depth,GaugeFactor,PartsString,Units) VALUES("
+                str = "INSERT INTO PLTproj (ProjectID,Title,Client,Location,Code,chkBy, calcBy,Remarks,Cond,Diameter,Depth,GaugeFactor,PartsString,Units,Ks,KsModified) VALUES("
                 str &= ProjectID & ",'" & SqlText(thisProject.JobTitle) & "','" & SqlText(thisProject.Client) & "','" & SqlText(thisProject.Address) & "','" & SqlText(thisProject.JobCode) & "','" & SqlText(thisProject.CheckedBy) & "','" & SqlText(thisProject.CalculatedBy) & "','" & SqlText(thisProject.Remarks)
-                str &= "'," & cmbCond.SelectedIndex & "," & Val(txtPLTdia.Text) & "," & Val(txtDepth.Text) & "," & Val(txtGaugeFactor.Text) & ",'1'," & Units.CurrentUnitSystem & ")"
+                str &= "'," & cmbCond.SelectedIndex & "," & Val(txtPLTdia.Text) & "," & Val(txtDepth.Text) & "," & Val(txtGaugeFactor.Text) & ",'1'," & Units.CurrentUnitSystem & "," & ks & "," & ksUsed & ")"
             End If
             DB_ExecuteCommand(str)
 

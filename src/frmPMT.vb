@@ -97,11 +97,10 @@ Public Class frmPMT
                 End With
 
                 'load Test data and parameters
-                txtV0.Text = rsMain("ProbeV0")
-                ' Setting the index raises SelectedIndexChanged. When the saved probe differs from
-                ' the current one, the handler replaces the txtV0 value just loaded with the
-                ' catalogue V0 for that probe.
+                ' Setting the index raises SelectedIndexChanged, whose handler writes the probe's
+                ' catalogue V0 into txtV0, so the saved V0 is loaded after it.
                 cmbProbeType.SelectedIndex = rsMain("ProbeType")
+                txtV0.Text = rsMain("ProbeV0")
                 txtDepth.Text = rsMain("Depth")
                 txtMu.Text = rsMain("SoilMu")
                 txtPoints.Text = rsMain("Points")

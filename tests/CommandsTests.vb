@@ -25,13 +25,15 @@ Public Class CommandsTests
         Dim f As frmKdyn = OpenKdyn(main)
         Assert.Equal(0, CloseDialogs(Sub() RibbonItem(main, "btnCalc").PerformClick()))
         Assert.Equal(0, f.dgDetails.Cols.Fixed)
-        Dim notes As String = Nothing, grid As Object = Nothing
+        Dim notes As String = Nothing, grid As Object = Nothing, notesBottom As Integer
         Assert.Equal(1, CloseDialogs(Sub() RibbonItem(main, "btnDetail").PerformClick(),
                                      Sub(d)
                                          notes = CType(d, frmDetails).txtDeatils.Text
+                                         notesBottom = CType(d, frmDetails).txtDeatils.Bottom
                                          grid = CType(d, frmDetails).tmp_dg
                                      End Sub))
         Assert.Same(f.dgDetails, grid)
+        Assert.True(f.dgDetails.Top > notesBottom)
         Assert.Equal(f.strNotes.Replace(vbCrLf & vbCrLf, vbCrLf), notes)
         Assert.Equal(f.strNotes, File.ReadAllText(Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "details.txt")))
     End Sub

@@ -71,6 +71,78 @@ Public Class GridTests
         Assert.Equal({"10", "20", "30", Nothing}, got.Select(Function(v) CStr(v)))
     End Sub
 
+    ' Open projects: on a fresh database holding only a saved plate load test, Open shows the dialog, lists the
+    ' project on its tab (an empty tab lists nothing) and loads it ticked as saved, to the same Es.
+    <Fact>
+    Public Sub OpenLoadsAPlateLoadProjectAsSaved()
+        Dim main As frmMain = OpenMain()
+        Peysanj4_CNN.Close()
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "peysanj4.mdb"), GetSetting(strSoftwareName, "CP", "Access_FilePath"), True)
+        RibbonItem(main, "btnPLT").PerformClick()
+        Dim f As frmPLT = main.MdiChildren.OfType(Of frmPLT).Last()
+        With CType(GetType(frmPLT).GetField("thisProject", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), NovoTools.Project)
+            .JobTitle = "PLT" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
+        End With
+        f.txtDepth.Text = "1.5" : f.txtPLTdia.Text = "0.3" : f.txtGaugeFactor.Text = "0.01" : f.chkModify.Checked = True
+        Dim readings = {0, 0, 0, 0, 707, 100, 110, 120, 1414, 250, 260, 270, 0, 150, 150, 150, 1414, 280, 290, 300, 2828, 600, 630, 660, 0, 300, 300, 300}
+        f.dgTest.Rows.Count = readings.Length \ 4 + 2
+        For i = 0 To readings.Length - 1
+            f.dgTest.SetData(i \ 4 + 1, {"f", "s1", "s2", "s3"}(i Mod 4), readings(i))
+        Next
+        f.DoCalculate()
+        Dim before = Es(f)
+        Assert.True(f.DoSave())
+        f.Dispose()
+        Dim rows As New List(Of Integer)
+        Assert.Equal(1, CloseDialogs(Sub() RibbonItem(main, "btnLoad").PerformClick(),
+                                     Sub(d)
+                                         Dim o As frmOpen = d
+                                         For Each b In {o.btnPLT, o.btnPMT, o.btnPLT}
+                                             b.PerformClick() : rows.Add(o.dgInfo1.Rows.Count)
+                                         Next
+                                         o.dgInfo1.CurrentCell = o.dgInfo1(o.dgInfo1.Columns("title").Index, 1)
+                                         o.btnLoadProject.PerformClick()
+                                     End Sub))
+        Assert.Equal({2, 1, 2}, rows)
+        Dim g As frmPLT = main.MdiChildren.OfType(Of frmPLT).Last()
+        Assert.True(g.chkModify.Checked)
+        Assert.Equal(readings.Length \ 4 + 2, g.dgTest.Rows.Count)
+        g.DoCalculate()
+        Assert.Equal(before, Es(g))
+        g.Dispose()
+    End Sub
+
+    Private Shared Function Es(f As frmPLT) As String
+        Return String.Join("|", Enumerable.Range(1, f.dgResults.Rows.Count - 1).Select(Function(r) f.dgResults.GetData(r, "es")))
+    End Function
+
+    ' PMT: a V0 typed over the probe's catalogue value comes back from the database as saved.
+    <Fact>
+    Public Sub PmtReopensWithTheSavedV0()
+        PrepareProgram()
+        Dim f As New frmPMT
+        f.Show()
+        With CType(GetType(frmPMT).GetField("thisProject", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), NovoTools.Project)
+            .JobTitle = "V0" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
+        End With
+        f.cmbProbeType.SelectedIndex = 1
+        f.txtV0.Text = "560" : f.txtDepth.Text = "1.5"
+        Dim p = {0, 0.5, 1, 2, 3, 4, 5, 6, 7, 8}, v = {0, 40, 80, 120, 160, 200, 240, 300, 380, 480}
+        f.dgPV.Rows.Count = p.Length + 2
+        For i = 0 To p.Length - 1 : f.dgPV.SetData(i + 1, "p", p(i)) : f.dgPV.SetData(i + 1, "v", v(i)) : Next
+        f.dgCal.Rows.Count = 5
+        For i = 0 To 2 : f.dgCal.SetData(i + 1, "p", i * 0.1) : f.dgCal.SetData(i + 1, "v", i * 300) : Next
+        f.DoCalculate()
+        Assert.True(f.DoSave())
+        Dim g As New frmPMT With {.ProjectID = f.ProjectID}
+        g.Show()
+        Dim v0 = g.txtV0.Text
+        g.DoCalculate()
+        Assert.Equal(f.lblResult.Text, g.lblResult.Text)
+        f.Dispose() : g.Dispose()
+        Assert.Equal("560", v0)
+    End Sub
+
     ' The program's OleDb types (not System.Data's) do the work; both are in reach here, hence the late binding.
     Private Sub Insert(sql As String, ParamArray values() As Object)
         If Peysanj4_CNN.ConnectionString = "" Then Peysanj4_CNN.ConnectionString = GetConnectionString()

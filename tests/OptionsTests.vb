@@ -85,6 +85,29 @@ Public Class OptionsTests
         Assert.Equal("ft", getUnitStr_Length())
     End Sub
 
+    ' In kg/cm2 the default stress steps keep their value through OK; Config.txt counts the L/B values given.
+    <Fact>
+    Public Sub OkKeepsSmallStressStepsAndCountsTheLBValues()
+        SetSettings()
+        SaveSetting(strSoftwareName, "CP", "UnitSystem", "0")
+        Units.Init()
+        CP.StripStressStep = 0.02441 : CP.SpreadStressStep = 0.04882
+        Dim config As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "Config.txt")
+        Dim saved As String = File.ReadAllText(config)
+        Try
+            Dim f As frmOptions = OpenOptions(0)
+            f.txtXLS.Text = "1,2,4"
+            f.btnOK.PerformClick()
+            Assert.Equal({0.02441!, 0.04882!}, {CP.StripStressStep, CP.SpreadStressStep})
+            Assert.Contains("N=3", File.ReadAllLines(config))
+            f = OpenOptions(0)
+            Assert.Equal("1,2,4", f.txtXLS.Text)
+            f.Close()
+        Finally
+            File.WriteAllText(config, saved)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ResourceStringsFollowTheLanguage()
         SetLanguage("en-CA")

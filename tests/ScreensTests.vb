@@ -126,6 +126,9 @@ Public Class ScreensTests
         Assert.Contains("Kp=3", f.lblKcolumb.Text)
         Assert.Equal(0.333, f.c1chartKae.ChartGroups(0).ChartData(0).Y(0), 3)
         Assert.True(f.C1ChartKpe.ChartGroups(0).ChartData(5).Y.Length > 0)
+        ' 6 Kv x 11 Kh (0 to 1) detail rows below the header
+        Assert.Equal(67, f.dgDetails.Rows.Count)
+        For r = 11 To 66 Step 11 : Assert.Equal(1.0, CDbl(f.dgDetails.GetData(r, 1))) : Next
     End Sub
 
     <Fact>
