@@ -129,14 +129,15 @@ Partial Class frmLiquefaction
         '
         Me.dgSPT.Dock = System.Windows.Forms.DockStyle.Fill
         Me.dgSPT.AllowAddNew = True
-        Me.dgSPT.ColumnInfo = "|#|30;N(Field)|Depth|90;Unit|N|90;|;|;|;|;|;|;|;|;|;|;|;|;|;Z_N1_N2|Correction depth|110;Z_corr_factor|Correction factor|110"
+        Me.dgSPT.ColumnInfo = "|#|30;N(Field)|Depth|90|Double;Unit|N|90|Double;|;|;|;|;|;|;|;|;|;|;|;|;|;Z_N1_N2|Correction depth|110|Double;Z_corr_factor|Correction factor|110|Double"
         For i As Integer = 3 To 15 : Me.dgSPT.Cols(i).Visible = False : Next
         '
         'dgSoilLayers: columns as enmSoilLayers
         '
         Me.dgSoilLayers.Dock = System.Windows.Forms.DockStyle.Fill
         Me.dgSoilLayers.AllowAddNew = True
-        Me.dgSoilLayers.ColumnInfo = "|#|30;Z1|From|80;Z2|To|80;Thickness|Thickness|80;Density|Unit weight|90;FC|FC (%)|70;D50|D50 (mm)|70;Description|Description|120"
+        Me.dgSoilLayers.ColumnInfo = "|#|30;Z1|From|80|Double;Z2|To|80|Double;Thickness|Thickness|80|Double;Density|Unit weight|90|Double;FC|FC (%)|70|Double;D50|D50 (mm)|70|Double;|"
+        Me.dgSoilLayers.Cols(7).Visible = False
         '
         'tabResult
         '

@@ -1,22 +1,23 @@
 Imports System.Reflection
 
 Public Class LiquefactionTests
-    ''' <summary>The screen as btnLIQ opens it, with a job, one sand layer and two SPT readings below the water.</summary>
+    ''' <summary>The screen as btnLIQ opens it, with a job, two sand layers (0-3, 3-10) and two SPT readings below the water, all typed.
+    ''' A layer row is typed across its visible columns, a description ("sand") last where a column is left for it.</summary>
     Private Shared Function OpenWithProfile(pga As String) As frmLiquefaction
         PrepareProgram()
         Dim f As New frmLiquefaction
         CloseDialogs(Sub() f.Show())  ' the hidden queries of LoadProjectData cannot run here
         Dim job As NovoTools.Project = GetType(frmLiquefaction).GetField("thisProject", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
         job.JobTitle = "Liquefaction job" : job.Address = "Site" : job.JobCode = "L-1"
-        With f.dgSoilLayers
-            .Rows.Count = 3
-            .SetData(1, "Z1", 0) : .SetData(1, "Z2", 10) : .SetData(1, "Density", 18) : .SetData(1, "FC", 5) : .SetData(1, "D50", 0.3)
-        End With
-        With f.dgSPT
-            .Rows.Count = 4
-            .SetData(1, "N(Field)", 3) : .SetData(1, "Unit", 15)
-            .SetData(2, "N(Field)", 6) : .SetData(2, "Unit", 20)
-        End With
+        Dim cols = f.dgSoilLayers.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible AndAlso c.Index > 0)
+        For Each layer In {(1, {"0", "3", "3", "18", "5", "0.3", "sand"}), (2, {"3", "10", "7", "18", "5", "0.3", "sand"})}
+            For Each cv In cols.Zip(layer.Item2, Function(c, v) (c.Name, v))
+                UserTypes(f.dgSoilLayers, layer.Item1, cv.Item1, cv.Item2)
+            Next
+        Next
+        For Each reading In {(1, "3", "15"), (2, "6", "20")}
+            UserTypes(f.dgSPT, reading.Item1, "N(Field)", reading.Item2) : UserTypes(f.dgSPT, reading.Item1, "Unit", reading.Item3)
+        Next
         f.txtGWL.Text = "1" : f.txtM.Text = "7.5" : f.txtPGA.Text = pga
         Return f
     End Function
@@ -38,11 +39,15 @@ Public Class LiquefactionTests
     <Fact>
     Public Sub SaveWritesTheInputs()
         Dim f As frmLiquefaction = OpenWithProfile("0.35")
-        Assert.True(f.DoSave())
+        Dim saved As Boolean
+        Assert.Equal(0, CloseDialogs(Sub() saved = f.DoSave()))
+        Assert.True(saved)
         Dim r = DB_GetRecords("SELECT ProjectTitle, PGA, M, Method FROM Liquefaction WHERE ProjectID=" & f.ProjectID)
         Assert.True(r.Read())
         Assert.Equal("Liquefaction job|0.35|7.5|0", r(0) & "|" & r(1) & "|" & r(2) & "|" & r(3))
         r.Close() : Peysanj4_CNN.Close()
+        ' one detail row for each of the two layers
+        Assert.Equal("2", DB_GetScalar("SELECT COUNT(*) FROM LiquefactionDetails WHERE ProjectID=" & f.ProjectID))
         f.blnDeleted = True : f.Close()
     End Sub
 End Class

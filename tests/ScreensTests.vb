@@ -106,15 +106,19 @@ Public Class ScreensTests
         With CType(GetType(frmPMT).GetField("thisProject", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), NovoTools.Project)
             .JobTitle = "Job" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
         End With
-        f.txtV0.Text = "535" : f.txtDepth.Text = "2" : f.txtMu.Text = "0.33"
-        Dim p = {0, 0.5, 1, 2, 3, 4, 5, 6, 7, 8}, v = {0, 40, 80, 120, 160, 200, 240, 300, 380, 480}
-        f.dgPV.Rows.Count = p.Length + 2
-        For i = 0 To p.Length - 1 : f.dgPV.SetData(i + 1, "p", p(i)) : f.dgPV.SetData(i + 1, "v", v(i)) : Next
-        f.dgCal.Rows.Count = 5
-        For i = 0 To 2 : f.dgCal.SetData(i + 1, "p", i * 0.1) : f.dgCal.SetData(i + 1, "v", i * 300) : Next
+        f.cmbProbeType.SelectedIndex = 1 : f.txtDepth.Text = "1.5" : f.txtMu.Text = "0.33"
+        ' BX probe at 1.5 m, readings and calibration typed as P:V
+        For Each g In {(f.dgPV, "0:0 0.5:32 1:47 1.5:56 2:64 2.5:73 3:83 3.5:94 4:118 4.5:165 5:255 5.5:410"), (f.dgCal, "0:0 0.2:100 0.35:200 0.45:300 0.5:400 0.55:500 0.6:600 0.65:700")}
+            Dim pv = g.Item2.Split(" "c)
+            For i = 0 To pv.Length - 1
+                UserTypes(g.Item1, i + 1, "p", pv(i).Split(":"c)(0)) : UserTypes(g.Item1, i + 1, "v", pv(i).Split(":"c)(1))
+            Next
+        Next
         f.DoCalculate()
         Assert.Matches("Menard Modulus \(Em\) = [0-9.]+ ", f.lblResult.Text)
         Assert.Equal(2, f.chPMT.ChartGroups(0).ChartData(2).X.Length)
+        ' 2nd reading: 0.5 - 0.064 (membrane, from the calibration at V 32) + 1.5005 (water column of 1.5 m)
+        Assert.Equal(1.94, CDbl(f.dgPV.GetData(2, "pcorr")), 2)
     End Sub
 
     <Fact>

@@ -58,6 +58,14 @@ Public Module TestSetup
         Return f
     End Function
 
+    ''' <summary>Types text into a grid cell the way a user does: through the cell's editor.</summary>
+    Public Sub UserTypes(g As DataGridView, row As Integer, col As String, text As String)
+        g.CurrentCell = g.Rows(row).Cells(g.Columns(col).Index)
+        g.BeginEdit(True)
+        g.EditingControl.Text = text
+        g.EndEdit()
+    End Sub
+
     ''' <summary>Runs an action while a timer closes each modal dialog it opens (after look has seen it); returns how many it closed.</summary>
     Public Function CloseDialogs(action As Action, Optional look As Action(Of Form) = Nothing) As Integer
         Dim closed As Integer = 0

@@ -220,7 +220,7 @@ Namespace C1.Win.C1FlexGrid
             Throw New ArgumentException("No column named '" & name & "'.")
         End Function
 
-        ''' <summary>Columns as "name|caption|width;..." from column 0; the caption goes into row 0.</summary>
+        ''' <summary>Columns as "name|caption|width|type;..." from column 0; the caption goes into row 0, the type (e.g. Double) is what a user's edit in the column is stored as.</summary>
         Public Property ColumnInfo As String
             Get
                 Return String.Join(";", Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name & "|" & CStr(If(RowCount > 0, GetData(0, c.Index), "")) & "|" & c.Width))
@@ -233,6 +233,7 @@ Namespace C1.Win.C1FlexGrid
                     Columns(i).Name = p(0)
                     If p.Length > 1 AndAlso RowCount > 0 Then SetData(0, i, p(1))
                     If p.Length > 2 AndAlso p(2).Trim <> "" Then Columns(i).Width = CInt(p(2))
+                    Columns(i).Tag = If(p.Length > 3, Type.GetType("System." & p(3)), Nothing)
                 Next
             End Set
         End Property
@@ -385,10 +386,13 @@ Namespace C1.Win.C1FlexGrid
             MyBase.OnCellBeginEdit(e)
         End Sub
 
-        ''' <summary>A user's edit raises CellChanged; an edit in the new-row line first adds a row and raises AfterAddRow.</summary>
+        ''' <summary>A user's edit raises CellChanged; an edit in the new-row line first adds a row and raises AfterAddRow.
+        ''' In a column with a type, edited text that is a number is stored in that type first (Mono's grid neither parses it nor raises CellParsing); other text stays as typed.</summary>
         Protected Overrides Sub OnCellValueChanged(e As DataGridViewCellEventArgs)
             MyBase.OnCellValueChanged(e)
             If _settingData OrElse e.RowIndex < 0 Then Exit Sub
+            Dim t = TryCast(Columns(e.ColumnIndex).Tag, Type), d As Double
+            If t IsNot Nothing AndAlso Double.TryParse(TryCast(GetData(e.RowIndex, e.ColumnIndex), String), d) Then SetData(e.RowIndex, e.ColumnIndex, Convert.ChangeType(d, t))
             If _addNew AndAlso e.RowIndex = RowCount - 1 AndAlso Not RowIsEmpty(e.RowIndex) Then
                 RowCount += 1
                 RaiseEvent AfterAddRow(Me, New RowColEventArgs(e.RowIndex))
