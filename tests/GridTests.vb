@@ -155,11 +155,4 @@ Public Class GridTests
         Peysanj4_CNN.Close()
     End Sub
 
-    Private Sub UserTypes(g As DataGridView, row As Integer, col As String, text As String)
-        g.CurrentCell = g.Rows(row).Cells(g.Columns(col).Index)
-        g.BeginEdit(True)
-        g.EditingControl.Text = text
-        g.EndEdit()
-    End Sub
-
 End Class
