@@ -80,7 +80,7 @@ Public Class GridTests
         File.Copy(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "peysanj4.mdb"), GetSetting(strSoftwareName, "CP", "Access_FilePath"), True)
         RibbonItem(main, "btnPLT").PerformClick()
         Dim f As frmPLT = main.MdiChildren.OfType(Of frmPLT).Last()
-        With CType(GetType(frmPLT).GetField("thisProject", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), NovoTools.Project)
+        With ScreenJob(f)
             .JobTitle = "PLT" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
         End With
         f.txtDepth.Text = "1.5" : f.txtPLTdia.Text = "0.3" : f.txtGaugeFactor.Text = "0.01" : f.chkModify.Checked = True
@@ -122,7 +122,7 @@ Public Class GridTests
         PrepareProgram()
         Dim f As New frmPMT
         f.Show()
-        With CType(GetType(frmPMT).GetField("thisProject", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), NovoTools.Project)
+        With ScreenJob(f)
             .JobTitle = "V0" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
         End With
         f.cmbProbeType.SelectedIndex = 1

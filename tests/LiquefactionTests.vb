@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class LiquefactionTests
     ''' <summary>The screen as btnLIQ opens it, with a job, two sand layers (0-3, 3-10) and two SPT readings below the water, all typed.
     ''' A layer row is typed across its visible columns, a description ("sand") last where a column is left for it.</summary>
@@ -7,7 +5,7 @@ Public Class LiquefactionTests
         PrepareProgram()
         Dim f As New frmLiquefaction
         CloseDialogs(Sub() f.Show())  ' the hidden queries of LoadProjectData cannot run here
-        Dim job As NovoTools.Project = GetType(frmLiquefaction).GetField("thisProject", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+        Dim job As NovoTools.Project = ScreenJob(f)
         job.JobTitle = "Liquefaction job" : job.Address = "Site" : job.JobCode = "L-1"
         Dim cols = f.dgSoilLayers.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible AndAlso c.Index > 0)
         For Each layer In {(1, {"0", "3", "3", "18", "5", "0.3", "sand"}), (2, {"3", "10", "7", "18", "5", "0.3", "sand"})}

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Analysis screens opened from the main form's ribbon, laid out by their .resx and calculated from typed input.
 Public Class ScreensTests
     Implements IDisposable
@@ -103,7 +101,7 @@ Public Class ScreensTests
     <Fact>
     Public Sub PressuremeterTest()
         Dim f = Open(Of frmPMT)("btnPMT")
-        With CType(GetType(frmPMT).GetField("thisProject", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), NovoTools.Project)
+        With ScreenJob(f)
             .JobTitle = "Job" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
         End With
         f.cmbProbeType.SelectedIndex = 1 : f.txtDepth.Text = "1.5" : f.txtMu.Text = "0.33"

@@ -58,6 +58,11 @@ Public Module TestSetup
         Return f
     End Function
 
+    ''' <summary>A screen's own job info (its private thisProject), which its save and calculate check.</summary>
+    Public Function ScreenJob(screen As Form) As NovoTools.Project
+        Return screen.GetType().GetField("thisProject", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen)
+    End Function
+
     ''' <summary>Types text into a grid cell the way a user does: through the cell's editor.</summary>
     Public Sub UserTypes(g As DataGridView, row As Integer, col As String, text As String)
         g.CurrentCell = g.Rows(row).Cells(g.Columns(col).Index)
