@@ -27,6 +27,7 @@ Public Class frmAllowable
     End Sub
 
     Private Sub frmAllowable_Deactivate(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Deactivate
+        If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
         EnableCommands(False)
         frmMain.tbProjects.Selected = True
     End Sub

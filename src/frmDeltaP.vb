@@ -38,6 +38,7 @@ Public Class frmDeltaP
     End Sub
 
     Private Sub frmAllowable_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+        If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
         With frmMain
             .btnDelete.Enabled = False
             .btnDetail.Enabled = False

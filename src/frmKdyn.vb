@@ -32,6 +32,7 @@ Public Class frmKdyn
     End Sub
 
     Private Sub frmAllowable_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
+        If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
         Dim mfMain As frmMain = frmMain
         With mfMain
             .btnDelete.Enabled = False

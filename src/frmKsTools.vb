@@ -22,6 +22,7 @@ Public Class frmKsTools
 
 	End Sub
 	Private Sub frmAllowable_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
+		If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
 		With frmMain
 			.btnDelete.Enabled = False
 			.btnDetail.Enabled = False

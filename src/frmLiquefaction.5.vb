@@ -119,6 +119,7 @@ Partial Public Class frmLiquefaction
     End Sub
 
     Private Sub frmAllowable_Deactivate(sender As System.Object, e As System.EventArgs) Handles Me.Deactivate
+        If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
         With frmMain
             .btnDelete.Enabled = False
             .btnDetail.Enabled = False

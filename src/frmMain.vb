@@ -197,8 +197,11 @@ Public Class frmMain
 
 	Private Sub frmMain_MdiChildActivate(sender As Object, e As EventArgs) Handles Me.MdiChildActivate
 		On Error Resume Next
-		' Every ribbon command acts on xChildForm, so it follows the active MDI child here.
+		' Every ribbon command acts on xChildForm, so it follows the active MDI child here, and on the
+		' child's own Activated too: Mono raises no MdiChildActivate for a click on another child or a close.
 		xChildForm = Me.ActiveMdiChild
+		RemoveHandler Me.ActiveMdiChild.Activated, AddressOf frmMain_MdiChildActivate
+		AddHandler Me.ActiveMdiChild.Activated, AddressOf frmMain_MdiChildActivate
 	End Sub
 
 	Private Sub btnCalc_Click(sender As Object, e As EventArgs) Handles btnCalc.Click

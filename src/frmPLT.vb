@@ -295,6 +295,7 @@ Public Class frmPLT
     End Sub
 
     Private Sub frmAllowable_Deactivate(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Deactivate
+        If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
         With frmMain
             .btnDelete.Enabled = False
             .btnDetail.Enabled = False

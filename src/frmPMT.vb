@@ -44,6 +44,7 @@ Public Class frmPMT
     End Sub
 
     Private Sub frmAllowable_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+        If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
 
         ' Deactivation disables them again and switches to the Projects tab.
         With frmMain

@@ -31,6 +31,7 @@ Public Class frmSlope
     End Sub
 
     Private Sub frmAllowable_Deactivate(sender As Object, e As EventArgs) Handles MyBase.Deactivate
+        If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
         With frmMain
             .btnDelete.Enabled = False
             .btnDetail.Enabled = False

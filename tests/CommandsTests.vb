@@ -61,4 +61,40 @@ Public Class CommandsTests
         Assert.True(IsTrialVersion)
         Assert.Equal("", myProject.getCustomer())
     End Sub
+
+    <Fact>
+    Public Sub WithTwoScreensTheCommandsActOnTheOneInFront()
+        Dim main As frmMain = OpenMain()
+        main.Activate()
+        RibbonItem(main, "btnPMT").PerformClick()
+        Application.DoEvents()
+        Dim pmt As frmPMT = main.MdiChildren.OfType(Of frmPMT).Last()
+        ' The next command is clicked on the ribbon, which takes the focus from the screen.
+        main.c1R1.Select()
+        RibbonItem(main, "btnSlope").PerformClick()
+        Application.DoEvents()
+        Dim slope As frmSlope = main.MdiChildren.OfType(Of frmSlope).Last()
+        Assert.True(main.tbCommands.Selected)
+        Assert.True(main.btnCalc.Enabled)
+        Assert.False(main.btnSave.Enabled)
+        ' A click on the pressuremeter window's title bar, beside the slope screen.
+        Dim p As Point = pmt.RectangleToScreen(pmt.ClientRectangle).Location + New Size(pmt.ClientSize.Width - 40, -8)
+        Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1").WaitForExit()
+        For i As Integer = 1 To 20 : Application.DoEvents() : Threading.Thread.Sleep(20) : Next
+        Assert.True(main.btnSave.Enabled)
+        Assert.Equal(1, CloseDialogs(Sub() RibbonItem(main, "btnJobInfo").PerformClick(),
+                                     Sub(d)
+                                         d.Controls("txt0").Text = "In front"
+                                         d.DialogResult = DialogResult.OK
+                                     End Sub))
+        Assert.Equal("In front", ScreenJob(pmt).JobTitle)
+        Assert.Equal("", ScreenJob(slope).JobTitle)
+        ' Closing it (without saving) hands the commands to the slope screen.
+        Assert.Equal(1, CloseDialogs(Sub() RibbonItem(main, "btnClosePage").PerformClick(), Sub(d) d.DialogResult = DialogResult.No))
+        Application.DoEvents()
+        Assert.True(pmt.IsDisposed)
+        Assert.True(main.btnCalc.Enabled)
+        Assert.False(main.btnSave.Enabled)
+        Assert.Same(slope, xChildForm)
+    End Sub
 End Class
