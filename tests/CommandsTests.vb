@@ -62,6 +62,12 @@ Public Class CommandsTests
         Assert.Equal("", myProject.getCustomer())
     End Sub
 
+    ''' <summary>A real click (xdotool) at a point of the screen, then the events it raises.</summary>
+    Private Shared Sub ClickAt(p As Point)
+        Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1").WaitForExit()
+        For i As Integer = 1 To 20 : Application.DoEvents() : Threading.Thread.Sleep(20) : Next
+    End Sub
+
     <Fact>
     Public Sub WithTwoScreensTheCommandsActOnTheOneInFront()
         Dim main As frmMain = OpenMain()
@@ -69,19 +75,20 @@ Public Class CommandsTests
         RibbonItem(main, "btnPMT").PerformClick()
         Application.DoEvents()
         Dim pmt As frmPMT = main.MdiChildren.OfType(Of frmPMT).Last()
-        ' The next command is clicked on the ribbon, which takes the focus from the screen.
-        main.c1R1.Select()
         RibbonItem(main, "btnSlope").PerformClick()
         Application.DoEvents()
         Dim slope As frmSlope = main.MdiChildren.OfType(Of frmSlope).Last()
         Assert.True(main.tbCommands.Selected)
         Assert.True(main.btnCalc.Enabled)
         Assert.False(main.btnSave.Enabled)
+        ' Clicks on the ribbon's Commands tab leave the keyboard with the screen.
+        Dim tabs As TabControl = main.c1R1.Controls.OfType(Of TabControl).First()
+        Dim commandsTab As Rectangle = tabs.GetTabRect(main.c1R1.Tabs.IndexOf(main.tbCommands))
+        ClickAt(tabs.PointToScreen(commandsTab.Location + New Size(10, 5)))
         ' A click on the pressuremeter window's title bar, beside the slope screen.
-        Dim p As Point = pmt.RectangleToScreen(pmt.ClientRectangle).Location + New Size(pmt.ClientSize.Width - 40, -8)
-        Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1").WaitForExit()
-        For i As Integer = 1 To 20 : Application.DoEvents() : Threading.Thread.Sleep(20) : Next
+        ClickAt(pmt.RectangleToScreen(pmt.ClientRectangle).Location + New Size(pmt.ClientSize.Width - 40, -8))
         Assert.True(main.btnSave.Enabled)
+        ClickAt(tabs.PointToScreen(commandsTab.Location + New Size(10, 5)))
         Assert.Equal(1, CloseDialogs(Sub() RibbonItem(main, "btnJobInfo").PerformClick(),
                                      Sub(d)
                                          d.Controls("txt0").Text = "In front"

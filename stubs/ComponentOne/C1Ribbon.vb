@@ -345,12 +345,20 @@ Namespace C1.Win.C1Ribbon
         Public Property Name As String
     End Class
 
+    ''' <summary>The ribbon's TabControl; a click on a tab leaves the keyboard focus with the screen.</summary>
+    Friend Class RibbonPages
+        Inherits TabControl
+        Public Sub New()
+            SetStyle(ControlStyles.Selectable, False)
+        End Sub
+    End Class
+
     ''' <summary>The ribbon, docked at the top: a bar (application menu, quick access links, config toolbar) above a TabControl of the tabs.</summary>
     Public Class C1Ribbon
         Inherits Control
         Implements ISupportInitialize
         Private ReadOnly bar As New ToolStrip With {.Dock = DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden, .Visible = False}
-        Private ReadOnly pages As New TabControl With {.Dock = DockStyle.Fill}
+        Private ReadOnly pages As New RibbonPages With {.Dock = DockStyle.Fill}
         Private _config As RibbonConfigToolBar
         Public ReadOnly Property Tabs As RibbonCollection(Of RibbonTab)
         Public Property VisualStyle As VisualStyle
