@@ -83,12 +83,12 @@ Public Class CommandsTests
         Assert.False(main.btnSave.Enabled)
         ' Clicks on the ribbon's Commands tab leave the keyboard with the screen.
         Dim tabs As TabControl = main.c1R1.Controls.OfType(Of TabControl).First()
-        Dim commandsTab As Rectangle = tabs.GetTabRect(main.c1R1.Tabs.IndexOf(main.tbCommands))
-        ClickAt(tabs.PointToScreen(commandsTab.Location + New Size(10, 5)))
+        Dim commandsTab As Point = tabs.PointToScreen(tabs.GetTabRect(main.c1R1.Tabs.IndexOf(main.tbCommands)).Location + New Size(10, 5))
+        ClickAt(commandsTab)
         ' A click on the pressuremeter window's title bar, beside the slope screen.
         ClickAt(pmt.RectangleToScreen(pmt.ClientRectangle).Location + New Size(pmt.ClientSize.Width - 40, -8))
         Assert.True(main.btnSave.Enabled)
-        ClickAt(tabs.PointToScreen(commandsTab.Location + New Size(10, 5)))
+        ClickAt(commandsTab)
         Assert.Equal(1, CloseDialogs(Sub() RibbonItem(main, "btnJobInfo").PerformClick(),
                                      Sub(d)
                                          d.Controls("txt0").Text = "In front"
