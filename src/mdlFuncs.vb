@@ -556,7 +556,7 @@ Public Module mdlFuncs
 
 			Settl_Consol = Settl_Consol + Gs
 		Next i
-		ProcessText = ProcessText & "|" & Math.Round(ConvTo_cm(Settl_Consol / 100), 2)
+		ProcessText = ProcessText & "|" & Math.Round(Settl_Consol / IIf(Units.CurrentUnitSystem = enUnitSystems.Imperial, 2.54, 1), 2)
 	End Function
 
 	Public Function StressDepth(ByVal F As Foundation, ByVal S() As Soil, Optional ByVal iRatio As Single = 0.15) As Integer
@@ -1212,7 +1212,7 @@ Public Module mdlFuncs
 
 				.Rows(0).Style.Font = New Font("tahoma", 7, FontStyle.Bold)
 				For i As Integer = 0 To .Cols.Count - 1
-					.Cols(i).Width = grd.Cols(i).WidthDisplay / grd.Width * _width
+					If _width <> 0 Then .Cols(i).Width = grd.Cols(i).WidthDisplay / grd.Width * _width
 
 					.Cols(i).Visible = grd.Cols(i).Visible
 					.Cols(i).Style.Borders.Left = New C1.C1Preview.LineDef("1pt", Color.Gray)
@@ -1259,6 +1259,7 @@ Public Module mdlFuncs
 			If Peysanj4_CNN.State <> ConnectionState.Open Then Peysanj4_CNN.Open()
 			Dim comm As New OleDbCommand(strCommand, Peysanj4_CNN)
 			comm.ExecuteNonQuery()
+			Return True
 		Catch ex As Exception : MsgBox(ex.Message, MsgBoxStyle.Exclamation, "DB_ExecuteCommand")
 		Finally
 		End Try
@@ -1288,7 +1289,7 @@ Public Module mdlFuncs
 			If Peysanj4_CNN.ConnectionString = "" Then Peysanj4_CNN.ConnectionString = GetConnectionString()
 			If Peysanj4_CNN.State <> ConnectionState.Open Then Peysanj4_CNN.Open()
 
-			If Not ShowSettingForm Then MsgBox(getResourceString("db_ok"), MsgBoxStyle.Information)
+			If ShowMessage And Not ShowSettingForm Then MsgBox(getResourceString("db_ok"), MsgBoxStyle.Information)
 			Return True
 		Catch ex As Exception
 			MsgBox(getResourceString("db_notfound") & vbNewLine & ex.Message & vbNewLine & vbNewLine & "Please note that ACE12 Data Provider is required for 64bit Windows operating systems. In order to obtain this package please contact us.", MsgBoxStyle.Critical)
@@ -1333,9 +1334,11 @@ Public Module mdlFuncs
 		End If
 	End Function
 	Public Function CopyDetailsTable(ByVal _PrjID As Long, ByVal _PrevPrjID As Long, ByVal _Table As String) As Boolean
+		Dim r As OleDbDataReader = Nothing
 		Try
 			Dim strSQL As String = ""
-			Dim r As OleDbDataReader = DB_GetRecords("SELECT * FROM " & _Table & " WHERE ProjectID=" & _PrevPrjID)
+			CopyDetailsTable = True
+			r = DB_GetRecords("SELECT * FROM " & _Table & " WHERE ProjectID=" & _PrevPrjID)
 			Do While r.Read
 				strSQL = "INSERT INTO " & _Table & "("
 				' The insert column list skips field 0. Field 1 gets the new project id, and
@@ -1359,14 +1362,14 @@ Public Module mdlFuncs
 				Next i
 				Try
 					comm.ExecuteNonQuery()
-				Catch exInsert As Exception : MsgBox(exInsert.Message, MsgBoxStyle.Exclamation, "DB_ExecuteCommand")
+				Catch exInsert As Exception : MsgBox(exInsert.Message, MsgBoxStyle.Exclamation, "DB_ExecuteCommand") : CopyDetailsTable = False
 				End Try
 			Loop
-			r.Close()
-			' The shared connection is closed once every row is copied.
-			Peysanj4_CNN.Close()
-			Return True
 		Catch ex As Exception : MsgBox(ex.Message, MsgBoxStyle.Critical) : Return False
+		Finally
+			' The reader and the shared connection are closed whether or not every row was copied.
+			If r IsNot Nothing Then r.Close()
+			Peysanj4_CNN.Close()
 		End Try
 	End Function
 	Public Sub updatePublicProjectInfo(ByVal objLocalProject As NovoTools.Project)

@@ -22,8 +22,11 @@ Public Class DatabaseTests
         Peysanj4_CNN.ConnectionString = GetConnectionString()
     End Sub
 
+    ' A command that runs reports True.
     Private Shared Sub Exec(ByVal sql As String)
-        Assert.Equal(0, CloseDialogs(Sub() DB_ExecuteCommand(sql)))
+        Dim ok As Boolean
+        Assert.Equal(0, CloseDialogs(Sub() ok = DB_ExecuteCommand(sql)))
+        Assert.True(ok)
     End Sub
 
     Private Shared Function Scalar(ByVal sql As String) As String

@@ -30,6 +30,21 @@ Public Class PreviewTests
         f.Dispose()
     End Sub
 
+    ''' <summary>A grid printed with the table width left at its default keeps its columns' text on one line.</summary>
+    <Fact>
+    Public Sub GridTableWithDefaultWidthShowsItsColumns()
+        Dim g As New C1.Win.C1FlexGrid.C1FlexGrid With {.Width = 300}
+        g.Cols.Count = 2 : g.Rows.Count = 2
+        g.SetData(0, 0, "Depth (m)") : g.SetData(0, 1, "delta P (kPa)")
+        g.SetData(1, 0, "1.5") : g.SetData(1, 1, "68.57")
+        Dim doc As New C1PrintDocument
+        doc.Body.Children.Add(CreatTableFromFlexgrid(g, 2, 3))
+        doc.Generate()
+        Dim lines = doc.Pages(0).Text.Split(CChar(vbLf))
+        Assert.Contains("Depth (m)", lines)
+        Assert.Contains("delta P (kPa)", lines)
+    End Sub
+
     ''' <summary>
     ''' Page rules of Generate: breaks after one object and before the next ones (an empty text
     ''' between, as frmLiquefaction adds) make one page break,
