@@ -24,6 +24,16 @@ Public Class ChartTests
         f.Dispose()
     End Sub
 
+    ' A spline through points on a line, with end slopes the end secants, is that line.
+    <Fact>
+    Public Sub SplineThroughPointsOnALineFollowsTheLine()
+        Dim x() As Single = {1, 2, 3, 4, 0}, y() As Single = {3, 5, 7, 9, 0}
+        Func4Spline(x, y)
+        Assert.Equal(4.0, GetSPLINEy(x, y, 1.5), 3)
+        Assert.Equal(6.0, GetSPLINEy(x, y, 2.5), 3)
+        Assert.Equal(8.6, GetSPLINEy(x, y, 3.8), 3)
+    End Sub
+
     <Fact>
     Public Sub ChartImageIsNotBlankWhereTheSeriesRuns()
         Dim c As New C1Chart With {.Size = New Size(400, 300), .PropBag = "Line;#X|Y"}
