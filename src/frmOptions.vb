@@ -155,7 +155,7 @@ Public Class frmOptions
 
         strSQL_ServerName = IIf(optDB_Access.Checked = False, txtServer.Text, "(local)")
         SaveSetting(strSoftwareName, "CP", "ServerName", strSQL_ServerName)
-        SaveSetting(strSoftwareName, "CP", "Access_FilePath", txtServer.Text.Trim())
+        If optDB_Access.Checked Then SaveSetting(strSoftwareName, "CP", "Access_FilePath", txtServer.Text.Trim())
         If optDB_Access.Checked Then DBtype = enDBtype.Access
         If optDBSQL2000.Checked Then DBtype = enDBtype.SQL2000
         If optDBMySQL.Checked Then DBtype = enDBtype.MySQL
@@ -245,7 +245,7 @@ Public Class frmOptions
         myWriter.WriteLine("[L/B FOR EXCEL]")
         If UBound(strl) > 4 Then MsgBox("Only 5 L/B values are allowed for Excel exporting.", MsgBoxStyle.Information)
         myWriter.WriteLine("N=" & Math.Min(UBound(strl) + 1, 5))
-        For i = 0 To UBound(strl)
+        For i = 0 To Math.Min(UBound(strl), 4)
             myWriter.WriteLine("LB" & (i + 1) & "=" & Val(Trim(strl(i))))
         Next
         myWriter.Close()
@@ -318,6 +318,7 @@ Public Class frmOptions
     Private Sub btnTestCnn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnTestCnn.Click
         If optDB_Access.Checked Then DBtype = enDBtype.Access
         If optDBSQL2000.Checked Then DBtype = enDBtype.SQL2000
+        If optDBMySQL.Checked Then DBtype = enDBtype.MySQL
 
         TestConnection(True, False)
     End Sub

@@ -85,6 +85,28 @@ Public Class OptionsTests
         Assert.Equal("ft", getUnitStr_Length())
     End Sub
 
+    ' With SQL Server chosen, OK keeps the Access database path: choosing Access again shows it.
+    <Fact>
+    Public Sub OkWithSqlServerKeepsTheAccessPath()
+        SetSettings()
+        Dim accessPath As String = GetSetting(strSoftwareName, "CP", "Access_FilePath", "")
+        Dim oldServer As String = strSQL_ServerName
+        Try
+            Dim f As frmOptions = OpenOptions(2)
+            f.optDBSQL2000.Checked = True
+            f.txtServer.Text = "SERVER1"
+            f.btnOK.PerformClick()
+            Assert.Equal("SERVER1", GetSetting(strSoftwareName, "CP", "ServerName", ""))
+            Assert.Equal(accessPath, GetSetting(strSoftwareName, "CP", "Access_FilePath", ""))
+            f = OpenOptions(2)
+            f.optDB_Access.Checked = True
+            Assert.Equal(accessPath, f.txtServer.Text)
+            f.Close()
+        Finally
+            DBtype = enDBtype.Access : strSQL_ServerName = oldServer
+        End Try
+    End Sub
+
     ' In kg/cm2 the default stress steps keep their value through OK; Config.txt counts the L/B values given.
     <Fact>
     Public Sub OkKeepsSmallStressStepsAndCountsTheLBValues()
