@@ -189,11 +189,11 @@ Public Class frmDeltaP
                         ' dimensionless, so the raw text can be used in either unit system. The
                         ' load per foot or per metre is divided by 30.48 or 100 to give kgf per
                         ' cm. Example: 1000 kgf/m becomes 10 kgf/cm.
-                        sngDelta = DeltaPWall(1, ConvTo_cm(Val(txtWallH.Text)), Val(txtX.Text) / Val(txtWallH.Text), sngDelta_2 / ConvTo_cm(Val(txtWallH.Text)), ConvTo_kgf(Val(txtWallQ.Text)) / IIf(Units.CurrentUnitSystem = enUnitSystems.Imperial, 30.48, 100), 0, "")
+                        sngDelta = DeltaPWall(1, ConvTo_cm(Val(txtWallH.Text)), Val(txtX.Text) / Val(txtWallH.Text), sngDelta_2 / ConvTo_cm(Val(txtWallH.Text)), ConvTo_kgf(Val(txtWallQ.Text)) / IIf(Units.CurrentUnitSystem = enUnitSystems.Imperial, 30.48, 100), 0, strProcess)
                     Else
                         ' Strip load: distances and depth are in cm and q is in kg/cm². This
                         ' matches the units DeltaPWall expects for load type 2.
-                        sngDelta = DeltaPWall(2, ConvTo_cm(Val(txtWallH.Text)), ConvTo_cm(Val(txtX.Text)), sngDelta_2, ConvTo_kgcm2(Val(txtWallQ.Text)), ConvTo_cm(Val(txtWallB.Text)), "")
+                        sngDelta = DeltaPWall(2, ConvTo_cm(Val(txtWallH.Text)), ConvTo_cm(Val(txtX.Text)), sngDelta_2, ConvTo_kgcm2(Val(txtWallQ.Text)), ConvTo_cm(Val(txtWallB.Text)), strProcess)
                     End If
                     ' Rankine active coefficient Ka = tan²(45° − φ/2), with φ entered in degrees.
                     ' Pressure = Ka·γ·z, with γ in kg/cm³ and z in cm, giving kg/cm². Example: φ =
@@ -370,9 +370,9 @@ Public Class frmDeltaP
         rr.Body.Children.Add(tableParams)
         '-- add in the notes
         textParagraph = New C1.C1Preview.RenderText(strNotes)
-        ' Wall notes are written only for a strip load; otherwise the placeholder is blanked
-        ' before printing.
-        If Not blnIsFootingStress And strNotes.StartsWith("{") Then
+        ' Wall notes are written only for a strip load; otherwise, and for a footing, the
+        ' placeholder is blanked before printing.
+        If strNotes.StartsWith("{") Then
             textParagraph.Text = ""
         End If
         With textParagraph
@@ -406,7 +406,7 @@ Public Class frmDeltaP
         ShowChartTool(c1chartDP)
     End Sub
 
-    Private Function DeltaPWall(ByVal intLoadType As Integer, ByVal sngH As Single, ByVal sngPar1 As Single, ByVal sngPar2 As Single, ByVal sngQ As Single, Optional ByVal sngB As Single = 0, Optional ByVal ProcessText As String = "") As Single
+    Private Function DeltaPWall(ByVal intLoadType As Integer, ByVal sngH As Single, ByVal sngPar1 As Single, ByVal sngPar2 As Single, ByVal sngQ As Single, Optional ByVal sngB As Single = 0, Optional ByRef ProcessText As String = "") As Single
         If intLoadType = 1 Then
             If sngPar1 > 2 / 5 Then
                 DeltaPWall = 4 * sngQ / Math.PI / sngH * (sngPar1 ^ 2) * sngPar2 / (sngPar1 ^ 2 + sngPar2 ^ 2) ^ 2
@@ -415,15 +415,17 @@ Public Class frmDeltaP
                 ' Both branches divide by H in cm, so the result is in kg/cm².
                 DeltaPWall = 0.203 * sngQ * sngPar2 / (sngH * (0.16 + sngPar2 ^ 2) ^ 2)
             End If
-            ProcessText = "a=" & Math.Round(ConvCm_To(sngPar1), 2) & vbCrLf & "b=" & Math.Round(ConvCm_To(sngPar2), 2)
+            ' a and b are the ratios X/H and z/H, so they are shown as they are.
+            ProcessText = "a=" & Math.Round(sngPar1, 2) & vbCrLf & "b=" & Math.Round(sngPar2, 2)
 
         Else
             Dim sngAlpha As Single
             Dim sngBeta As Single
             ' α runs to the strip centre and β is the angle the strip subtends at depth z. At z =
-            ' 0 with X > 0 both arctangents tend to π/2, so β = 0 and the pressure is zero.
-            sngAlpha = Math.Atan((sngPar1 + sngB / 2) / sngPar2)
-            sngBeta = Math.Atan((sngPar1 + sngB) / sngPar2) - Math.Atan(sngPar1 / sngPar2)
+            ' 0 with X > 0 both arctangents tend to π/2, so β = 0 and the pressure is zero; with
+            ' X = 0, Atan2 gives the limit down the wall (β = π/2) instead of 0/0.
+            sngAlpha = Math.Atan2(sngPar1 + sngB / 2, sngPar2)
+            sngBeta = Math.Atan2(sngPar1 + sngB, sngPar2) - Math.Atan2(sngPar1, sngPar2)
             DeltaPWall = 2 * sngQ * (sngBeta - Math.Sin(sngBeta) * Math.Cos(2 * sngAlpha)) / Math.PI
             ProcessText = "alpha=" & Math.Round(sngAlpha * 180 / Math.PI, 2) & " deg." & vbCrLf & "beta=" & Math.Round(sngBeta * 180 / Math.PI, 2) & " deg."
         End If

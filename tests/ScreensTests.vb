@@ -77,6 +77,11 @@ Public Class ScreensTests
             Assert.Equal(18 / 9806.65 * 200 / 0.0102, .Item(2).X(20), 2)
             Assert.Equal(.Item(1).X(10) + .Item(2).X(10), .Item(0).X(10), 4)
         End With
+        ' A strip load that starts at the wall (X = 0): at the top, the limit down the wall, q (1 + 2/pi).
+        f.optWallSpread.Checked = True : f.txtWallB.Text = "2" : f.txtX.Text = "0"
+        f.btnCalc.PerformClick()
+        Assert.Equal(10 * (1 + 2 / Math.PI), f.c1chartDP.ChartGroups(0).ChartData(1).X(0), 2)
+        Assert.Equal(Math.Round(10 * (1 + 2 / Math.PI), 2), CDbl(f.dgDetails.GetData(1, 3)), 2)
     End Sub
 
     <Fact>
