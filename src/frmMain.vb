@@ -209,9 +209,12 @@ Public Class frmMain
 		Me.Cursor = Cursors.WaitCursor
 		' Disabling the tab keeps the commands from starting again while DoCalculate runs.
 		Me.tbCommands.Enabled = False
-		xChildForm.DoCalculate()
-		Me.tbCommands.Enabled = True
-		Me.Cursor = Cursors.Default
+		Try
+			xChildForm.DoCalculate()
+		Finally
+			Me.tbCommands.Enabled = True
+			Me.Cursor = Cursors.Default
+		End Try
 	End Sub
 
 	Private Sub btnClosePage_Click(sender As Object, e As EventArgs) Handles btnClosePage.Click
@@ -224,10 +227,10 @@ Public Class frmMain
 	Private Sub btnDetail_Click(sender As Object, e As EventArgs) Handles btnDetail.Click
 		If xChildForm Is Nothing Then Exit Sub
 		Try
-			' A non-zero fixed column count is taken to mean the analysis has not finished. Any
-			' failure while reading the grid, including a null dgDetails, leaves without a
-			' message.
-			If xChildForm.dgDetails.cols.fixed <> 0 Then
+			' A non-zero fixed column count is taken to mean the analysis has not finished. A screen
+			' without a details grid goes on to show its notes alone; any failure while reading the
+			' grid leaves without a message.
+			If xChildForm.dgDetails IsNot Nothing AndAlso xChildForm.dgDetails.cols.fixed <> 0 Then
 				MsgBox("Please complete the analysis and try again!", MsgBoxStyle.Exclamation)
 				Exit Sub
 			End If
@@ -452,10 +455,11 @@ Public Class frmMain
 	End Sub
 
 	Private Sub ReadCustomOptions()
+		Dim sr As System.IO.StreamReader = Nothing
 		Try
 			' The True argument lets the reader detect the encoding from a byte order mark. Lines
 			' are "key=value", and keys are trimmed and compared in lower case.
-			Dim sr As System.IO.StreamReader = New System.IO.StreamReader(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Custom.txt", True)
+			sr = New System.IO.StreamReader(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Custom.txt", True)
 			Dim st As String
 			Do Until sr.EndOfStream
 				st = sr.ReadLine
@@ -469,9 +473,10 @@ Public Class frmMain
 						blnIgnore_FoxIndex_IF = CBool(st.Split("=")(1).ToLower.Trim)
 				End Select
 			Loop
-			sr.Close()
 		Catch ex As Exception
 			blnIgnore_AllDepthfacors_BearingCapacity = False
+		Finally
+			If sr IsNot Nothing Then sr.Close()
 		End Try
 
 	End Sub
@@ -492,7 +497,7 @@ Public Class frmMain
 		With dlgSavef
 			' FilterIndex is 1-based and points into the filter list loaded from resources.
 			.FilterIndex = 8
-			.ShowDialog()
+			If .ShowDialog() <> DialogResult.OK Then Exit Sub
 			If .FileName <> "" Then
 				Dim sr As New System.IO.StreamWriter(dlgSavef.FileName)
 				Dim grp As C1.Win.C1Chart.ChartGroup = c1EditChart.ChartGroups(0)

@@ -131,7 +131,7 @@ Public Class frmPreview
 
                     'column 3
                     If IO.File.Exists(myProject.CompanyLogoPath) Then
-                        .Cols.Item(3).Style.BackgroundImage = Image.FromFile(myProject.CompanyLogoPath)
+                        .Cols.Item(3).Style.BackgroundImage = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(myProject.CompanyLogoPath)))
                     End If
 
                     'ROWS
@@ -149,7 +149,7 @@ Public Class frmPreview
                 'logo
                 If System.IO.File.Exists(objProject.CompanyLogoPath) Then
                     Dim im As New RenderImage()
-                    im.Image = Image.FromFile(objProject.CompanyLogoPath)
+                    im.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(objProject.CompanyLogoPath)))
                     im.Style.Borders.All = New C1.C1Preview.LineDef(New C1.C1Preview.Unit("0.1mm"), Color.DarkGray)
                     im.Height = New C1.C1Preview.Unit("1.8cm")
                     im.X = 14.5

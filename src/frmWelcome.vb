@@ -31,6 +31,7 @@ Public Class frmWelcome
         Dim f As New frmOptions
         f.TabControl1.SelectedIndex = 0
         f.ShowDialog()
+        f.Dispose()
 
     End Sub
 
