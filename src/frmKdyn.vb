@@ -244,7 +244,7 @@ Public Class frmKdyn
                 Return False
             End If
             'Check beta
-            If Val(txtB.Text) < 0 Or Val(txtB.Text) > 90 Then
+            If Val(txtB.Text) <= 0 Or Val(txtB.Text) > 90 Then
                 MsgBox("Wall batter angle invalid", MsgBoxStyle.Critical)
                 txtB.Select()
                 Return False

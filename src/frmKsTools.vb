@@ -189,9 +189,7 @@ Public Class frmKsTools
 				KsMod = ModifyKs(Val(txtKs.Text) * 101.9717683773 / 1000000)
 
 			Case enUnitSystems.Metric_Asia
-				' Only the Metric_Asia result is rounded to a whole number; the other systems show
-				' the unrounded Single.
-				KsMod = Math.Round(ModifyKs(Val(txtKs.Text)))
+				KsMod = ModifyKs(Val(txtKs.Text))
 
 		End Select
 

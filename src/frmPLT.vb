@@ -32,13 +32,13 @@ Public Class frmPLT
                 cmbCond.SelectedIndex = rs("Cond")
                 strParts = rs("PartsString")
                 If IsDBNull(rs("GaugeFactor")) = True Then
-                    txtGaugeFactor.Text = 0.01
+                    txtGaugeFactor.Text = IIf(Units.CurrentUnitSystem = enUnitSystems.Imperial, "0.001", "0.01")
                 Else
                     txtGaugeFactor.Text = rs("GaugeFactor")
                 End If
                 ' No flag column is read. Modification is considered on when the stored Ks and
-                ' modified Ks differ.
-                chkModify.Checked = IIf(rs("KsModified") <> rs("Ks"), True, False)
+                ' modified Ks differ; with either one null (not saved) it is off.
+                chkModify.Checked = Not IsDBNull(rs("Ks")) AndAlso Not IsDBNull(rs("KsModified")) AndAlso rs("KsModified") <> rs("Ks")
             End If
             rs.Close()
             Peysanj4_CNN.Close()
@@ -69,6 +69,7 @@ Public Class frmPLT
             Peysanj4_CNN.Close()
 
         Catch ex As OleDb.OleDbException
+            Peysanj4_CNN.Close()
             MsgBox(ex.Message)
         End Try
 
@@ -198,7 +199,6 @@ Public Class frmPLT
         ' close.
         If ValidateData() = False Then Exit Function
 
-        Dim oldProjectID As Long = ProjectID
         Dim str As String
 
         If blnSaveAs = True Then
@@ -242,26 +242,23 @@ Public Class frmPLT
             DB_ExecuteCommand(str)
 
             'Delete preveous Test Data:
-            DB_ExecuteCommand("DELETE * FROM PLTdetail Where ProjectID=" & oldProjectID)
+            DB_ExecuteCommand("DELETE * FROM PLTdetail Where ProjectID=" & ProjectID)
 
             ' Row 0 is the header and the last row is the add-new row, so both are skipped.
             For ii = 1 To dgTest.Rows.Count - 2
-                strDetail = "INSERT INTO PLTdetail(ProjectID,P,S1,S2,S3) VALUES("
-                ' Readings are rewritten under the old ID and then copied to the new ID for Save
-                ' As, so both projects keep the same data.
-                strDetail &= oldProjectID & "," & Val(dgTest.GetData(ii, "f")) & ","
+                strDetail = "INSERT INTO PLTdetail(ProjectID,P,S1,S2,S3) VALUES(?,?,?,?,?)"
+                ' Readings are rewritten under the saved project's ID, so Save As writes them to the
+                ' new project and leaves the old one as it was. Values go in as parameters.
+                Dim cmd As New OleDb.OleDbCommand(strDetail, Peysanj4_CNN)
+                cmd.Parameters.AddWithValue("?", ProjectID) : cmd.Parameters.AddWithValue("?", Val(dgTest.GetData(ii, "f")))
                 ' An empty gauge cell is stored as null so that it stays distinct from a zero
                 ' reading.
-                strDetail &= IIf(dgTest.GetData(ii, "s1") Is Nothing, "null", Val(dgTest.GetData(ii, "s1"))) & ","
-                strDetail &= IIf(dgTest.GetData(ii, "s2") Is Nothing, "null", Val(dgTest.GetData(ii, "s2"))) & ","
-                strDetail &= IIf(dgTest.GetData(ii, "s3") Is Nothing, "null", Val(dgTest.GetData(ii, "s3"))) & ")"
-                DB_ExecuteCommand(strDetail)
+                cmd.Parameters.AddWithValue("?", IIf(dgTest.GetData(ii, "s1") Is Nothing, DBNull.Value, Val(dgTest.GetData(ii, "s1"))))
+                cmd.Parameters.AddWithValue("?", IIf(dgTest.GetData(ii, "s2") Is Nothing, DBNull.Value, Val(dgTest.GetData(ii, "s2"))))
+                cmd.Parameters.AddWithValue("?", IIf(dgTest.GetData(ii, "s3") Is Nothing, DBNull.Value, Val(dgTest.GetData(ii, "s3"))))
+                cmd.ExecuteNonQuery()
             Next
 
-
-            If blnSaveAs = True Then
-                CopyDetailsTable(ProjectID, oldProjectID, "PLTdetail")
-            End If
 
             Me.Cursor = Cursors.Default
             DoSave = True

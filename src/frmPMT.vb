@@ -292,9 +292,9 @@ Public Class frmPMT
                     found = True : Exit For
                 End If
             Next
-            If Not found Then 'the measured volume is beyound calibration range, use last value
+            If Not found Then 'the measured volume is beyound calibration range, extend the last segment
                 '**********************************************************************************
-                j = dgCal.Rows.Count - 2
+                j = dgCal.Rows.Count - 3
                 Dp = arrData(j - 1, 4) + _
                     ((arrData(i - 1, 1) - arrData(j - 1, 5)) / _
                     (arrData(j, 5) - arrData(j - 1, 5))) * _
@@ -323,7 +323,8 @@ Public Class frmPMT
         Exit Sub
 L0:
         Debugger.Break()
-        Resume
+        ' The error goes on to DoCalculate, which shows it.
+        Throw Err.GetException()
     End Sub
 
     Private Sub SelectElasticPhase(ByRef arrData(,) As Object)
@@ -453,7 +454,7 @@ L0:
         ' Exit Function here returns False.
         If Not ValidateData() Then Exit Function
         Cursor = Cursors.WaitCursor
-        Dim strSQL As String : Dim oldProjID As Long = ProjectID
+        Dim strSQL As String
         ' Every statement after Then on this line runs only on save-as. ProjectID -1 makes the
         ' SELECT find no row, so the INSERT path takes a new ID.
         If blnSaveAs Then ProjectID = -1 : MsgBox(getResourceString("saveas"), MsgBoxStyle.Exclamation) : DoEditJobInfo()
@@ -491,24 +492,21 @@ L0:
             DB_ExecuteCommand(strSQL)
 
 
-            ' Detail and calibration rows are deleted and re-inserted under the ID the form was
-            ' loaded with. On save-as, CopyDetailsTable is then given the new and the old ID.
-            DB_ExecuteCommand("DELETE * FROM PMTdetail Where ProjectID=" & oldProjID)
+            ' Detail and calibration rows are deleted and re-inserted under the saved project's ID,
+            ' so save-as writes them to the new project and leaves the old one as it was. Cells go
+            ' in as parameters through Val, so an empty or text cell is stored as 0.
+            DB_ExecuteCommand("DELETE * FROM PMTdetail Where ProjectID=" & ProjectID)
             For i As Integer = 1 To dgPV.Rows.Count - 2
-                strDetail = "INSERT INTO PMTdetail(ProjectID,P,V) VALUES("
-                strDetail &= oldProjID & "," & dgPV.GetData(i, "p") & "," & dgPV.GetData(i, "v") & ")"
-                DB_ExecuteCommand(strDetail)
+                Dim cmd As New OleDb.OleDbCommand("INSERT INTO PMTdetail(ProjectID,P,V) VALUES(?,?,?)", Peysanj4_CNN)
+                cmd.Parameters.AddWithValue("?", ProjectID) : cmd.Parameters.AddWithValue("?", Val(dgPV.GetData(i, "p"))) : cmd.Parameters.AddWithValue("?", Val(dgPV.GetData(i, "v")))
+                cmd.ExecuteNonQuery()
             Next
-            DB_ExecuteCommand("DELETE * FROM PMTcalibr Where ProjectID=" & oldProjID)
+            DB_ExecuteCommand("DELETE * FROM PMTcalibr Where ProjectID=" & ProjectID)
             For i As Integer = 1 To dgCal.Rows.Count - 2
-                strDetail = "INSERT INTO PMTcalibr(ProjectID,P,V) VALUES("
-                strDetail &= oldProjID & "," & dgCal.GetData(i, "p") & "," & dgCal.GetData(i, "v") & ")"
-                DB_ExecuteCommand(strDetail)
+                Dim cmd As New OleDb.OleDbCommand("INSERT INTO PMTcalibr(ProjectID,P,V) VALUES(?,?,?)", Peysanj4_CNN)
+                cmd.Parameters.AddWithValue("?", ProjectID) : cmd.Parameters.AddWithValue("?", Val(dgCal.GetData(i, "p"))) : cmd.Parameters.AddWithValue("?", Val(dgCal.GetData(i, "v")))
+                cmd.ExecuteNonQuery()
             Next
-            If blnSaveAs Then
-                CopyDetailsTable(ProjectID, oldProjID, "PMTdetail")
-                CopyDetailsTable(ProjectID, oldProjID, "PMTcalibr")
-            End If
             Cursor = Cursors.Default : Return True
 
         Catch ex As Exception
@@ -681,6 +679,8 @@ L0:
     Private Sub ThisFormClosing(ByVal sender As Object, _
         ByVal e As System.Windows.Forms.FormClosingEventArgs) _
         Handles MyBase.FormClosing
+        ' After a delete there is nothing left to save, so the prompt is skipped.
+        If blnDeleted Then Exit Sub
         ' AbortRetryIgnore Or OkCancel is 2 Or 1 = 3, the Yes/No/Cancel button set the answers
         ' below test for.
         Dim ans As Integer = MsgBox(getResourceString("save_close") _
@@ -755,8 +755,8 @@ L0:
             DB_ExecuteCommand("DELETE FROM PMTproj WHERE ProjectID=" & ProjectID)
             DB_ExecuteCommand("DELETE FROM PMTdetail WHERE ProjectID=" & ProjectID)
             DB_ExecuteCommand("DELETE FROM PMTcalibr WHERE ProjectID=" & ProjectID)
+            ' This tells the closing handler not to offer a save.
             blnDeleted = True
-            ' Me.Close still raises FormClosing and its save prompt.
             Me.Close()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)

@@ -9,6 +9,8 @@ Public Class frmSlope
     Private strMessage As String
     Private sngAlpha As Single
     Private sngBeta As Single
+    ' The drawing's fonts, made once rather than on every paint.
+    Private Shared ReadOnly fntSymbol As New Font("Symbol", 12, FontStyle.Bold, GraphicsUnit.Pixel), fntVerdana As New Font("Verdana", 10, FontStyle.Bold, GraphicsUnit.Pixel)
     Dim thisProject As New Project(False)
 
     ''' <summary>
@@ -96,6 +98,11 @@ Public Class frmSlope
             txtSlopeH.Select()
             Return False
         End If
+        If Val(txtSafetyFactor.Text) <= 0 Then
+            MsgBox(getResourceString("fos_invalid"), MsgBoxStyle.Exclamation)
+            txtSafetyFactor.Select()
+            Return False
+        End If
 
         Return True
     End Function
@@ -129,7 +136,7 @@ Public Class frmSlope
         ' Lengths, unit weight and cohesion are converted to cm and kg first so the stability
         ' number has no units. For example, 1000 cm × 0.0018 kg/cm³ ÷ 0.2 kg/cm² gives Ns = 9.
         Ns = HSlope * Gamma / Cohesion
-        ' The safety factor scales Ns up. Val of an empty box is 0, which makes Ns 0.
+        ' The safety factor scales Ns up. ValidateData refuses an empty or zero box.
         Ns *= Val(txtSafetyFactor.Text)
         ' NOTE> At first read 4 data for 4 different points (right and left side of condition beta>fi)
         Dim sngBetaAde, sngBetaOder, sngBetaFiDnAdeDn, sngBetaFiDnAdeUP As Single
@@ -232,16 +239,19 @@ Public Class frmSlope
         Dim graSlope As Drawing2D.GraphicsPath
         With picMAPslope
             ' Without a Graphics from Paint or from the report, the method draws straight onto the
-            ' picture box.
+            ' picture box, through a Graphics it disposes afterwards.
             If e Is Nothing Then
-                e = .CreateGraphics()
+                Using g As Graphics = .CreateGraphics()
+                    DrawMAP(g)
+                End Using
+                Exit Sub
             End If
             H = .Height - 100
             W = .Width - 100
 
-            ' Below 45 degrees the slope spans the full width. Otherwise it spans the full height,
-            ' so it stays inside the 50-pixel margins.
-            If sngBeta < 45 Then
+            ' The slope spans the full width where its height then fits. Otherwise it spans the full
+            ' height, so it stays inside the 50-pixel margins.
+            If W * Math.Tan(sngBeta * Math.PI / 180) <= H Then
                 SlopeLen = W
                 sngSlopeHight = SlopeLen * Math.Tan(sngBeta * Math.PI / 180)
             Else
@@ -276,17 +286,17 @@ Public Class frmSlope
 
 
             ' In the Symbol font, "b" and "a" show as the Greek beta and alpha.
-            e.DrawString(IIf(sngBeta = 35, "b<", "b=") & Math.Round(sngBeta, 1), New Font("Symbol", 12, FontStyle.Bold, GraphicsUnit.Pixel), Brushes.Green, graSlope.PathPoints(1).X + 15, graSlope.PathPoints(1).Y - 15)
-            e.DrawString("a=" & Math.Round(sngAlpha, 1), New Font("Symbol", 12, FontStyle.Bold, GraphicsUnit.Pixel), Brushes.Green, graSlope.PathPoints(2).X + 5, graSlope.PathPoints(2).Y)
+            e.DrawString(IIf(sngBeta = 35, "b<", "b=") & Math.Round(sngBeta, 1), fntSymbol, Brushes.Green, graSlope.PathPoints(1).X + 15, graSlope.PathPoints(1).Y - 15)
+            e.DrawString("a=" & Math.Round(sngAlpha, 1), fntSymbol, Brushes.Green, graSlope.PathPoints(2).X + 5, graSlope.PathPoints(2).Y)
             e.DrawLine(Pens.Blue, (graSlope.PathPoints(0).X + graSlope.PathPoints(1).X) / 2, graSlope.PathPoints(1).Y, (graSlope.PathPoints(0).X + graSlope.PathPoints(1).X) / 2, graSlope.PathPoints(2).Y)
             e.DrawLine(Pens.Blue, (graSlope.PathPoints(0).X + graSlope.PathPoints(1).X) / 2 - 4, graSlope.PathPoints(1).Y + 4, (graSlope.PathPoints(0).X + graSlope.PathPoints(1).X) / 2 + 4, graSlope.PathPoints(1).Y - 4)
             e.DrawLine(Pens.Blue, (graSlope.PathPoints(0).X + graSlope.PathPoints(1).X) / 2 - 4, graSlope.PathPoints(2).Y + 4, (graSlope.PathPoints(0).X + graSlope.PathPoints(1).X) / 2 + 4, graSlope.PathPoints(2).Y - 4)
-            e.DrawString("H=" & Math.Round(Val(txtSlopeH.Text), 2) & " " & getUnitStr_Length(), New Font("Verdana", 10, FontStyle.Bold, GraphicsUnit.Pixel), Brushes.Blue, (graSlope.PathPoints(0).X + graSlope.PathPoints(1).X) / 2, (graSlope.PathPoints(1).Y + graSlope.PathPoints(2).Y) / 2 - 10, New Drawing.StringFormat(StringFormatFlags.DirectionVertical))
+            e.DrawString("H=" & Math.Round(Val(txtSlopeH.Text), 2) & " " & getUnitStr_Length(), fntVerdana, Brushes.Blue, (graSlope.PathPoints(0).X + graSlope.PathPoints(1).X) / 2, (graSlope.PathPoints(1).Y + graSlope.PathPoints(2).Y) / 2 - 10, New Drawing.StringFormat(StringFormatFlags.DirectionVertical))
             If sngBeta < 90 Then
                 e.DrawLine(Pens.Blue, graSlope.PathPoints(1).X, graSlope.PathPoints(1).Y + 20, graSlope.PathPoints(2).X, graSlope.PathPoints(1).Y + 20)
                 e.DrawLine(Pens.Blue, graSlope.PathPoints(1).X - 3, graSlope.PathPoints(1).Y + 23, graSlope.PathPoints(1).X + 3, graSlope.PathPoints(1).Y + 17)
                 e.DrawLine(Pens.Blue, graSlope.PathPoints(2).X - 3, graSlope.PathPoints(1).Y + 23, graSlope.PathPoints(2).X + 3, graSlope.PathPoints(1).Y + 17)
-                e.DrawString(IIf(sngBeta = 35, "W>", "W=") & Math.Round(Val(txtSlopeH.Text) / Math.Tan(sngBeta * Math.PI / 180), 2) & " " & getUnitStr_Length, New Font("Verdana", 10, FontStyle.Bold, GraphicsUnit.Pixel), Brushes.Blue, (graSlope.PathPoints(1).X + graSlope.PathPoints(2).X) / 2 - 20, graSlope.PathPoints(0).Y + 24)
+                e.DrawString(IIf(sngBeta = 35, "W>", "W=") & Math.Round(Val(txtSlopeH.Text) / Math.Tan(sngBeta * Math.PI / 180), 2) & " " & getUnitStr_Length, fntVerdana, Brushes.Blue, (graSlope.PathPoints(1).X + graSlope.PathPoints(2).X) / 2 - 20, graSlope.PathPoints(0).Y + 24)
             End If
         End With
     End Sub
@@ -329,7 +339,7 @@ Public Class frmSlope
             Call DrawMAP(rndGrahic.Graphics)
             rndGrahic.BreakAfter = BreakEnum.Line
             rndGrahic.X = 6 : rndGrahic.Y = 17
-            rndGrahic.Width = 8 : rndGrahic.Width = 8
+            rndGrahic.Width = 8 : rndGrahic.Height = 8
             .Body.Children.Add(rndGrahic)
 
             rndImage = New RenderImage(My.Resources.Resources.SlopeFigure)

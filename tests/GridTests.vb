@@ -71,6 +71,58 @@ Public Class GridTests
         Assert.Equal({"10", "20", "30", Nothing}, got.Select(Function(v) CStr(v)))
     End Sub
 
+    ' PLT: a project whose Ks columns are null (none saved) loads its readings, with modification off.
+    <Fact>
+    Public Sub PltLoadsAProjectWithoutSavedKs()
+        PrepareProgram()
+        Dim id As Integer = DB_GetScalar("SELECT MAX(ProjectID)+1 FROM PLTproj")
+        Insert("INSERT INTO PLTproj (ProjectID, Title, Client, Location, Code, Depth, Diameter, Cond, GaugeFactor, PartsString, Ks, KsModified) VALUES (?, 'T', 'C', 'L', 'K', 1, 30, 0, 0.01, '1', NULL, NULL)", id)
+        Insert("INSERT INTO PLTdetail (ProjectID, P, S1, S2, S3) VALUES (?, 10, 1, 2, 3)", id)
+        Dim f As New frmPLT With {.ProjectID = id}
+        f.Show()
+        Dim got = {CStr(f.dgTest.GetData(1, "f")), CStr(f.chkModify.Checked)}
+        f.Dispose()
+        Assert.Equal({"10", "False"}, got)
+    End Sub
+
+    ' PLT: in imperial units a project saved without a gauge factor takes the imperial default, 0.001 in.
+    <Fact>
+    Public Sub PltLoadsTheImperialGaugeFactorWhenNoneIsSaved()
+        PrepareProgram()
+        Dim oldUnits As String = GetSetting(strSoftwareName, "CP", "UnitSystem", "1")
+        SaveSetting(strSoftwareName, "CP", "UnitSystem", "2") : Units.Init()
+        Try
+            Dim id As Integer = DB_GetScalar("SELECT MAX(ProjectID)+1 FROM PLTproj")
+            Insert("INSERT INTO PLTproj (ProjectID, Title, Client, Location, Code, Depth, Diameter, Cond, GaugeFactor, PartsString) VALUES (?, 'T', 'C', 'L', 'K', 1, 12, 0, NULL, '1')", id)
+            Dim f As New frmPLT With {.ProjectID = id}
+            f.Show()
+            Dim factor = f.txtGaugeFactor.Text
+            f.Dispose()
+            Assert.Equal("0.001", factor)
+        Finally
+            SaveSetting(strSoftwareName, "CP", "UnitSystem", oldUnits) : Units.Init()
+        End Try
+    End Sub
+
+    ' PLT: save as writes the edited readings to the new project and leaves the original's as saved.
+    <Fact>
+    Public Sub PltSaveAsLeavesTheOriginalReadings()
+        PrepareProgram()
+        Dim id As Integer = DB_GetScalar("SELECT MAX(ProjectID)+1 FROM PLTproj")
+        Insert("INSERT INTO PLTproj (ProjectID, Title, Client, Location, Code, Depth, Diameter, Cond, GaugeFactor, PartsString) VALUES (?, 'T', 'C', 'L', 'K', 1, 30, 0, 0.01, '1')", id)
+        For Each p In {10, 20}
+            Insert("INSERT INTO PLTdetail (ProjectID, P, S1, S2, S3) VALUES (?, ?, 1, 2, 3)", id, p)
+        Next
+        Dim f As New frmPLT With {.ProjectID = id}
+        f.Show()
+        f.dgTest.SetData(2, "f", 25)
+        Dim saved As Boolean
+        Assert.Equal(2, CloseDialogs(Sub() saved = f.DoSave(True)))
+        f.Dispose()
+        Assert.True(saved)
+        Assert.Equal({"10.0,20.0", "10.0,25.0"}, {id, f.ProjectID}.Select(Function(i) DB_GetScalar("SELECT group_concat(P) FROM PLTdetail WHERE ProjectID=" & i)))
+    End Sub
+
     ' Open projects: on a fresh database holding only a saved plate load test, Open shows the dialog, lists the
     ' project on its tab (an empty tab lists nothing) and loads it ticked as saved, to the same Es.
     <Fact>
@@ -141,6 +193,64 @@ Public Class GridTests
         Assert.Equal(f.lblResult.Text, g.lblResult.Text)
         f.Dispose() : g.Dispose()
         Assert.Equal("560", v0)
+    End Sub
+
+    ''' <summary>A pressuremeter project saved with ten test points and three calibration points.</summary>
+    Private Shared Function SavedPmt() As frmPMT
+        PrepareProgram()
+        Dim f As New frmPMT
+        f.Show()
+        With ScreenJob(f)
+            .JobTitle = "PMT" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
+        End With
+        f.txtDepth.Text = "1.5"
+        Dim p = {0, 0.5, 1, 2, 3, 4, 5, 6, 7, 8}, v = {0, 40, 80, 120, 160, 200, 240, 300, 380, 480}
+        f.dgPV.Rows.Count = p.Length + 2
+        For i = 0 To p.Length - 1 : f.dgPV.SetData(i + 1, "p", p(i)) : f.dgPV.SetData(i + 1, "v", v(i)) : Next
+        f.dgCal.Rows.Count = 5
+        For i = 0 To 2 : f.dgCal.SetData(i + 1, "p", i * 0.1) : f.dgCal.SetData(i + 1, "v", i * 300) : Next
+        Assert.True(f.DoSave())
+        Return f
+    End Function
+
+    ''' <summary>A project's saved rows of PMTdetail or PMTcalibr as "P:V,P:V,...".</summary>
+    Private Shared Function SavedRows(table As String, id As Long) As String
+        Return DB_GetScalar("SELECT group_concat(P || ':' || V) FROM " & table & " WHERE ProjectID=" & id)
+    End Function
+
+    ' PMT: save as writes the edited points to the new project and leaves the original's as saved.
+    <Fact>
+    Public Sub PmtSaveAsLeavesTheOriginalPoints()
+        Dim f = SavedPmt(), id = f.ProjectID
+        Dim before = {SavedRows("PMTdetail", id), SavedRows("PMTcalibr", id)}
+        f.dgPV.SetData(2, "v", 45) : f.dgCal.SetData(2, "v", 320)
+        Dim saved As Boolean
+        Assert.Equal(2, CloseDialogs(Sub() saved = f.DoSave(True)))
+        f.Dispose()
+        Assert.True(saved)
+        Assert.Equal(before, {SavedRows("PMTdetail", id), SavedRows("PMTcalibr", id)})
+        Assert.Equal({before(0).Replace("0.5:40.0", "0.5:45.0"), before(1).Replace("0.1:300.0", "0.1:320.0")}, {SavedRows("PMTdetail", f.ProjectID), SavedRows("PMTcalibr", f.ProjectID)})
+    End Sub
+
+    ' PMT: a point whose volume cell is left empty is saved with the others, its volume as 0.
+    <Fact>
+    Public Sub PmtSavesAPointWithAnEmptyCell()
+        Dim f = SavedPmt()
+        f.dgPV.SetData(3, "v", Nothing)
+        Dim saved As Boolean
+        Assert.Equal(0, CloseDialogs(Sub() saved = f.DoSave()))
+        f.Dispose()
+        Assert.True(saved)
+        Assert.Equal("0.0:0.0,0.5:40.0,1.0:0.0,2.0:120.0,3.0:160.0,4.0:200.0,5.0:240.0,6.0:300.0,7.0:380.0,8.0:480.0", SavedRows("PMTdetail", f.ProjectID))
+    End Sub
+
+    ' PMT: a deleted project stays deleted when the screen closes (no save prompt).
+    <Fact>
+    Public Sub PmtDeletedProjectStaysDeleted()
+        Dim f = SavedPmt()
+        Assert.Equal(1, CloseDialogs(Sub() f.DoDelete(), Sub(d) d.DialogResult = DialogResult.Yes))
+        f.Dispose()
+        Assert.Equal("0", DB_GetScalar("SELECT COUNT(*) FROM PMTproj WHERE ProjectID=" & f.ProjectID))
     End Sub
 
     ' The program's OleDb types (not System.Data's) do the work; both are in reach here, hence the late binding.

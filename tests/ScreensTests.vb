@@ -119,6 +119,42 @@ Public Class ScreensTests
         Assert.Equal(1.94, CDbl(f.dgPV.GetData(2, "pcorr")), 2)
     End Sub
 
+    ' PMT: a test volume above the last calibration volume takes its membrane pressure from the last calibration segment, extended.
+    <Fact>
+    Public Sub PressuremeterTestBeyondTheCalibration()
+        Dim f = Open(Of frmPMT)("btnPMT")
+        With ScreenJob(f)
+            .JobTitle = "Job" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
+        End With
+        f.cmbProbeType.SelectedIndex = 1 : f.txtDepth.Text = "1.5" : f.txtMu.Text = "0.33"
+        For Each g In {(f.dgPV, "0:0 0.5:32 1:47 1.5:56 2:64 2.5:73 3:83 3.5:94 4:118 4.5:165 5:255 5.5:410"), (f.dgCal, "0:0 0.2:100 0.35:200")}
+            Dim pv = g.Item2.Split(" "c)
+            For i = 0 To pv.Length - 1
+                UserTypes(g.Item1, i + 1, "p", pv(i).Split(":"c)(0)) : UserTypes(g.Item1, i + 1, "v", pv(i).Split(":"c)(1))
+            Next
+        Next
+        f.DoCalculate()
+        ' 11th reading: 5 - (0.2 + (255 - 100) / (200 - 100) * (0.35 - 0.2)) + 1.5005
+        Assert.Equal(6.07, CDbl(f.dgPV.GetData(11, "pcorr")), 2)
+    End Sub
+
+    ' PMT: a reading typed with a letter stops the calculation with a message; the screen goes on.
+    <Fact>
+    Public Sub PressuremeterTestWithALetterInAReading()
+        Dim f = Open(Of frmPMT)("btnPMT")
+        With ScreenJob(f)
+            .JobTitle = "Job" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
+        End With
+        f.cmbProbeType.SelectedIndex = 1 : f.txtDepth.Text = "1.5" : f.txtMu.Text = "0.33"
+        For Each g In {(f.dgPV, "0:0 0.5:32 1:4o 1.5:56 2:64 2.5:73 3:83 3.5:94"), (f.dgCal, "0:0 0.2:100 0.35:200 0.45:300")}
+            Dim pv = g.Item2.Split(" "c)
+            For i = 0 To pv.Length - 1
+                UserTypes(g.Item1, i + 1, "p", pv(i).Split(":"c)(0)) : UserTypes(g.Item1, i + 1, "v", pv(i).Split(":"c)(1))
+            Next
+        Next
+        Assert.Equal(1, CloseDialogs(Sub() f.DoCalculate()))
+    End Sub
+
     <Fact>
     Public Sub SeismicEarthPressure()
         Dim f = Open(Of frmKdyn)("btnK")
@@ -131,6 +167,16 @@ Public Class ScreensTests
         ' 6 Kv x 11 Kh (0 to 1) detail rows below the header
         Assert.Equal(67, f.dgDetails.Rows.Count)
         For r = 11 To 66 Step 11 : Assert.Equal(1.0, CDbl(f.dgDetails.GetData(r, 1))) : Next
+    End Sub
+
+    ' Seismic: a wall batter angle left at 0 is refused with a message; no coefficient is shown or charted.
+    <Fact>
+    Public Sub SeismicEarthPressureWithoutWallBatter()
+        Dim f = Open(Of frmKdyn)("btnK")
+        f.txtFi.Text = "30" : f.txtA.Text = "0" : f.txtB.Text = "0" : f.txtDelta.Text = "0"
+        Assert.Equal(1, CloseDialogs(Sub() f.btnCalculate.PerformClick()))
+        Assert.Equal("", f.lblKcolumb.Text)
+        Assert.Equal(0, f.c1chartKae.ChartGroups(0).ChartData(0).Y.Length)
     End Sub
 
     <Fact>
@@ -152,5 +198,15 @@ Public Class ScreensTests
         f.btnCalculate.PerformClick()
         Assert.Equal("Ns = 9 (see ref.)", f.lblNs.Text)
         Assert.Matches("^b ~ [0-9.]+$", f.lblBeta.Text)
+    End Sub
+
+    ' Slope: an empty safety factor is refused with a message instead of giving a vertical cut.
+    <Fact>
+    Public Sub SlopeAngleWithoutSafetyFactor()
+        Dim f = Open(Of frmSlope)("btnSlope")
+        f.txtSoilFi.Text = "30" : f.txtBackslopeAlpha.Text = "0" : f.txtSoilDensity.Text = "18"
+        f.txtSoilCoh.Text = "20" : f.txtSlopeH.Text = "10" : f.txtSafetyFactor.Text = ""
+        Assert.Equal(1, CloseDialogs(Sub() f.btnCalculate.PerformClick()))
+        Assert.Equal("V : 1H", f.lblVH.Text)
     End Sub
 End Class
