@@ -213,6 +213,8 @@ Public Class frmPLT
             Me.Cursor = Cursors.WaitCursor
 
             ' The first cycle's Ks and the Ks that Es uses: the load ticks chkModify when they differ.
+            ' A loaded project shows no results until it is calculated, so they are worked out here.
+            If dgResults.Rows.Count <= 1 Then DoCalculate()
             Dim ks As Double = 0, ksUsed As Double = 0
             If dgResults.Rows.Count > 1 Then ks = Val(dgResults.GetData(1, "ks")) : ksUsed = Val(dgResults.GetData(1, IIf(chkModify.Checked, "ks_mod", "ks")))
             Dim rs As OleDb.OleDbDataReader = DB_GetRecords("SELECT * FROM PLTproj WHERE ProjectID=" & ProjectID)

@@ -85,6 +85,27 @@ Public Class GridTests
         Assert.Equal({"10", "False"}, got)
     End Sub
 
+    ' PLT: a project opened with 'modify' on and saved again without a new calculation still opens with it on.
+    <Fact>
+    Public Sub PltSavedAgainKeepsModify()
+        PrepareProgram()
+        Dim id As Integer = DB_GetScalar("SELECT MAX(ProjectID)+1 FROM PLTproj")
+        Insert("INSERT INTO PLTproj (ProjectID, Title, Client, Location, Code, Depth, Diameter, Cond, GaugeFactor, PartsString, Ks, KsModified) VALUES (?, 'T', 'C', 'L', 'K', 1, 0.3, 0, 0.01, '1', 1, 2)", id)
+        Dim loads = {0, 7, 14, 7, 14, 21, 10}, reads = {0, 100, 300, 250, 320, 500, 450}
+        For i = 0 To loads.Length - 1
+            Insert("INSERT INTO PLTdetail (ProjectID, P, S1, S2, S3) VALUES (?, ?, ?, ?, ?)", id, loads(i), reads(i), reads(i), reads(i))
+        Next
+        Dim f As New frmPLT With {.ProjectID = id}
+        f.Show()
+        Assert.True(f.DoSave())
+        f.Dispose()
+        Dim g As New frmPLT With {.ProjectID = id}
+        g.Show()
+        Dim modify = g.chkModify.Checked
+        g.Dispose()
+        Assert.True(modify)
+    End Sub
+
     ' PLT: in imperial units a project saved without a gauge factor takes the imperial default, 0.001 in.
     <Fact>
     Public Sub PltLoadsTheImperialGaugeFactorWhenNoneIsSaved()
