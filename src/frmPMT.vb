@@ -341,12 +341,12 @@ L0:
             ' maxPoints is the array index of the last test point. The window loop only runs when
             ' maxPoints is 6 or more, that is, with at least seven test points. With fewer, mstr
             ' and kEnd stay 0 and both ends of the range are point 0. A forced count above data
-            ' rows - 3 is cut to data rows - 4; with 10 test points a request of 8 becomes 6.
+            ' rows - 4, the longest window, is cut to it; with 10 test points a request of 7 becomes 6.
             With dgDetails
                 .Rows.Count = 1 ''remove previously listed values
             End With
             '-------------------------------------------------------------------------------------------
-            If chkForce.Checked And Val(txtPoints.Text) > (dgPV.Rows.Count - 5) Then txtPoints.Text = dgPV.Rows.Count - 6
+            If chkForce.Checked And Val(txtPoints.Text) > (dgPV.Rows.Count - 6) Then txtPoints.Text = dgPV.Rows.Count - 6
             '-------------------------------------------------------------------------------------------
             Dim maxPoints As Integer = dgPV.Rows.Count - 3
             '-------------------------------------------------------------------------------------------

@@ -155,6 +155,28 @@ Public Class ScreensTests
         Assert.Equal(1, CloseDialogs(Sub() f.DoCalculate()))
     End Sub
 
+    ' PMT: a forced elastic range one point longer than the longest window is cut to that window, as a longer one is.
+    <Fact>
+    Public Sub PressuremeterTestWithForcedPoints()
+        Dim f = Open(Of frmPMT)("btnPMT")
+        With ScreenJob(f)
+            .JobTitle = "Job" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
+        End With
+        f.cmbProbeType.SelectedIndex = 1 : f.txtDepth.Text = "1.5" : f.txtMu.Text = "0.33"
+        For Each g In {(f.dgPV, "0:0 0.5:32 1:47 1.5:56 2:64 2.5:73 3:83 3.5:94 4:118 4.5:165 5:255 5.5:410"), (f.dgCal, "0:0 0.2:100 0.35:200 0.45:300 0.5:400 0.55:500 0.6:600 0.65:700")}
+            Dim pv = g.Item2.Split(" "c)
+            For i = 0 To pv.Length - 1
+                UserTypes(g.Item1, i + 1, "p", pv(i).Split(":"c)(0)) : UserTypes(g.Item1, i + 1, "v", pv(i).Split(":"c)(1))
+            Next
+        Next
+        f.chkForce.Checked = True
+        f.txtPoints.Text = "9"
+        f.DoCalculate()
+        ' 12 test points: windows of 3 to 8 points
+        Assert.Equal("8", f.txtPoints.Text)
+        Assert.Matches("Menard Modulus \(Em\) = [0-9.]+ ", f.lblResult.Text)
+    End Sub
+
     <Fact>
     Public Sub SeismicEarthPressure()
         Dim f = Open(Of frmKdyn)("btnK")
