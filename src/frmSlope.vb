@@ -144,6 +144,8 @@ Public Class frmSlope
         sngBetaOder = getBeta(Ns, fiUP, AlphaDn)
         sngBetaFiDnAdeUP = getBeta(Ns, fiDn, AlphaUP)
         sngBetaFiDnAdeDn = getBeta(Ns, fiDn, AlphaDn)
+        ' -1000 means a chart row could not be read (getBeta has shown why), so no angle is given.
+        If sngBetaAde = -1000 Or sngBetaOder = -1000 Or sngBetaFiDnAdeUP = -1000 Or sngBetaFiDnAdeDn = -1000 Then Me.Cursor = Cursors.Default : Exit Sub
 
         ' -2 means the chart has no row for that fi, for example fiDn = 50 when fi = 45. The fiUP
         ' values are reused in its place.
@@ -216,8 +218,7 @@ Public Class frmSlope
                         End If
                     Next
                 Catch ex As Exception
-                    ' -1000 flags a failed read. The value still goes through the interpolation in
-                    ' DoCalculate.
+                    ' -1000 flags a failed read, and DoCalculate then stops.
                     Beta = -1000
                     MsgBox(ex.Message & vbCrLf & "fi=" & fi & vbCrLf & "alpha=" & Alpha)
                 Finally
