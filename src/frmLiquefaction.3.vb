@@ -20,7 +20,7 @@ Partial Public Class frmLiquefaction
         If Not (ValidateData()) Then Return False
         Cursor = Cursors.WaitCursor
         ' This is kept before save-as clears ProjectID; the detail deletes and inserts below use
-        ' this value.
+        ' this value, or the new ID when a plain save inserts a new record.
         Dim lngOldID As Long = Me.ProjectID
         If blnSaveAs = True Then
             ' With -1 the lookup below finds no row, so save-as always takes the insert path.
@@ -58,6 +58,7 @@ Partial Public Class frmLiquefaction
                 Peysanj4_CNN.Close()
                 ' The new ID is one above the highest stored ID.
                 Me.ProjectID = CLng(DB_GetScalar("SELECT Max(ProjectID)+1 from Liquefaction"))
+                If Not blnSaveAs Then lngOldID = Me.ProjectID
                 sSQL = "INSERT INTO Liquefaction (ProjectID,ProjectTitle,Client,Address,JobCode," & _
                             "CheckedBy,CalculatedBy,Remarks,GWL," & _
                             "PGA,MinSF,Method,M," & _
@@ -108,7 +109,9 @@ Partial Public Class frmLiquefaction
                     DB_ExecuteCommand(strDetail)
                 End If
             Next
-            If blnSaveAs = True Then
+            ' Save-as of a project never saved gets its own ID back (the next free one, as at load),
+            ' and its rows are already written under it: copying them onto it would never end.
+            If blnSaveAs = True And ProjectID <> lngOldID Then
                 CopyDetailsTable(ProjectID, lngOldID, "LiquefactionDetails")
                 CopyDetailsTable(ProjectID, lngOldID, "LiquefactionCorr")
             End If

@@ -1,9 +1,9 @@
 Public Class LiquefactionTests
     ''' <summary>The screen as btnLIQ opens it, with a job, two sand layers (0-3, 3-10) and two SPT readings below the water, all typed.
     ''' A layer row is typed across its visible columns, a description ("sand") last where a column is left for it.</summary>
-    Private Shared Function OpenWithProfile(pga As String) As frmLiquefaction
+    Private Shared Function OpenWithProfile(pga As String, Optional id As Long = 0) As frmLiquefaction
         PrepareProgram()
-        Dim f As New frmLiquefaction
+        Dim f As New frmLiquefaction With {.ProjectID = id}
         CloseDialogs(Sub() f.Show())  ' the hidden queries of LoadProjectData cannot run here
         Dim job As NovoTools.Project = ScreenJob(f)
         job.JobTitle = "Liquefaction job" : job.Address = "Site" : job.JobCode = "L-1"
@@ -45,6 +45,26 @@ Public Class LiquefactionTests
         Assert.Equal("Liquefaction job|0.35|7.5|0", r(0) & "|" & r(1) & "|" & r(2) & "|" & r(3))
         r.Close() : Peysanj4_CNN.Close()
         ' one detail row for each of the two layers
+        Assert.Equal("2", DB_GetScalar("SELECT COUNT(*) FROM LiquefactionDetails WHERE ProjectID=" & f.ProjectID))
+        f.blnDeleted = True : f.Close()
+    End Sub
+
+    ' A screen opened for a project with no stored record (as Open hands over an ID) saves it as a new one, layers too.
+    <Fact>
+    Public Sub SaveOfAnUnstoredProjectKeepsItsLayers()
+        Dim f As frmLiquefaction = OpenWithProfile("0.35", CLng(DB_GetScalar("SELECT MAX(ProjectID)+1 FROM Liquefaction")) + 100)
+        Assert.Equal(0, CloseDialogs(Sub() f.DoSave()))
+        Assert.Equal("2", DB_GetScalar("SELECT COUNT(*) FROM LiquefactionDetails WHERE ProjectID=" & f.ProjectID))
+        f.blnDeleted = True : f.Close()
+    End Sub
+
+    ' Save as on a new screen (the save-as message and job info closed as they come) stores the project once, with its two layers.
+    <Fact>
+    Public Sub SaveAsOfANewProjectStoresItsLayersOnce()
+        Dim f As frmLiquefaction = OpenWithProfile("0.35")
+        Dim saved As Boolean
+        CloseDialogs(Sub() saved = f.DoSave(True))
+        Assert.True(saved)
         Assert.Equal("2", DB_GetScalar("SELECT COUNT(*) FROM LiquefactionDetails WHERE ProjectID=" & f.ProjectID))
         f.blnDeleted = True : f.Close()
     End Sub
