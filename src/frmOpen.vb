@@ -58,16 +58,9 @@ Public Class frmOpen
                         Peysanj4_CNN.Close()
                         Return False
                     End Try
-                    ' The unit label goes into the "rem" column, which btnSave writes back to
-                    ' Remarks. Values other than 0, 1 or 2 leave it empty.
-                    Select Case Val(.GetData(.Rows.Count - 1, "units").ToString)
-                        Case 0
-                            .SetData(.Rows.Count - 1, "rem", "Metric (kg,cm)")
-                        Case 1
-                            .SetData(.Rows.Count - 1, "rem", "Metric (kN,m)")
-                        Case 2
-                            .SetData(.Rows.Count - 1, "rem", "US Customary (lb,ft)")
-                    End Select
+                    ' The stored remarks go into the "rem" column, which btnSave writes back to
+                    ' Remarks.
+                    .SetData(.Rows.Count - 1, "rem", DBReader.Item("remarks"))
                 Loop
             End With
             DBReader.Close()

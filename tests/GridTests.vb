@@ -55,6 +55,21 @@ Public Class GridTests
         Assert.Equal({titles(1), titles(0), "Street 1"}, got)
     End Sub
 
+    ' Open projects: a bearing project's remarks are listed as stored, and saving the list keeps them.
+    <Fact>
+    Public Sub OpenListsAndSavesTheStoredRemarks()
+        PrepareProgram()
+        Dim title = "Remarks " & Guid.NewGuid.ToString("N")
+        Insert("INSERT INTO Allowable (ProjectID, Title, Client, Location, Code, Remarks, Units) VALUES ((SELECT IFNULL(MAX(ProjectID), 0) + 1 FROM Allowable), ?, 'Client', 'Street 1', 'C-1', 'Dense sand', 1)", title)
+        Dim f As New frmOpen
+        f.Show()
+        Dim listed = f.dgInfo1.GetData(1, "rem")
+        f.btnSave.PerformClick()
+        f.Dispose()
+        Assert.Equal("Dense sand", listed)
+        Assert.Equal("Dense sand", DB_GetScalar("SELECT Remarks FROM Allowable WHERE Title='" & title & "'"))
+    End Sub
+
     ' PLT: a saved project's readings all come back into the grid, below the header and above the new-row line.
     <Fact>
     Public Sub PltLoadsEverySavedReading()
