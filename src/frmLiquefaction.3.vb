@@ -129,7 +129,7 @@ Partial Public Class frmLiquefaction
     Private Function getCRR_Vs(ByVal sngFC As Single, ByVal sngVs As Single, ByVal sngZ As Single) As Single
         ' The power binds before the division, so Vs is divided by the fourth root of the stress.
         ' Vs_cor is a form field and is overwritten on every call.
-        Vs_cor = sngVs / SoilStress(CInt(Val(txtGWL.Text) * 100), MySoil, sngZ * 100, True) ^ 0.25
+        Vs_cor = sngVs / SoilStress(ConvTo_cm(Val(txtGWL.Text)), MySoil, sngZ * 100, True) ^ 0.25
         Dim Vs_Threshold As Single
 
         ' The threshold steps down as fines rise: below 5 gives 220, 5 to under 35 gives 210, and

@@ -86,8 +86,8 @@ Partial Public Class frmLiquefaction
         getCRR = Temp
     End Function
     Private Function getCSR(ByVal Z As Single) As Single
-        Dim sngSigma As Single = SoilStress(Val(txtGWL.Text) * 100, MySoil, Z * 100, False)
-        Dim sngSigmaEff As Single = SoilStress(Val(txtGWL.Text) * 100, MySoil, Z * 100, True)
+        Dim sngSigma As Single = SoilStress(ConvTo_cm(Val(txtGWL.Text)), MySoil, Z * 100, False)
+        Dim sngSigmaEff As Single = SoilStress(ConvTo_cm(Val(txtGWL.Text)), MySoil, Z * 100, True)
         Dim RD As Single
         ' Method Idriss (1999)
         If Z <= 9.15 Then

@@ -34,6 +34,26 @@ Public Class LiquefactionTests
         Next
     End Sub
 
+    ' In US Customary units (feet, pcf) each CSR is 0.65 PGA rd times the total over the effective stress the screen lists.
+    <Fact>
+    Public Sub CsrInFeetFollowsTheListedStresses()
+        Dim before = GetSetting(strSoftwareName, "CP", "UnitSystem", "1")
+        SaveSetting(strSoftwareName, "CP", "UnitSystem", "2")
+        Try
+            Dim f As frmLiquefaction = OpenWithProfile("0.35")
+            UserTypes(f.dgSoilLayers, 1, "Density", "115") : UserTypes(f.dgSoilLayers, 2, "Density", "115")
+            Assert.Equal(0, CloseDialogs(Sub() f.DoCalculate()))
+            For r As Integer = 1 To 2
+                Dim z As Double = CDbl(f.dgDetails.GetData(r, 0)) * 0.3048
+                Dim ratio As Double = CDbl(f.dgDetails.GetData(r, 1)) / CDbl(f.dgDetails.GetData(r, 2))
+                Assert.Equal(0.65 * 0.35 * ratio * (1 - 0.00765 * z), CDbl(f.dgDetails.GetData(r, 9)), 0.003)
+            Next
+            f.blnDeleted = True : f.Close()
+        Finally
+            SaveSetting(strSoftwareName, "CP", "UnitSystem", before) : Units.Init()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub SaveWritesTheInputs()
         Dim f As frmLiquefaction = OpenWithProfile("0.35")
