@@ -141,9 +141,9 @@ Partial Public Class frmLiquefaction
         Else : Vs_Threshold = 200
         End If
         ' The curve rises steeply as Vs_cor nears the threshold. For FC 3 and Vs_cor 180,
-        ' 0.03*2.2^2 + 0.9/40 - 0.9/220 gives about 0.164. When Vs_cor equals the threshold, the
+        ' 0.03*1.8^2 + 0.9/40 - 0.9/220 gives about 0.116. When Vs_cor equals the threshold, the
         ' middle term divides by zero, and above the threshold that term turns negative.
-        Return 0.03 * ((Vs_Threshold / 100) ^ 2) + 0.9 / (Vs_Threshold - Vs_cor) - 0.9 / Vs_Threshold
+        Return 0.03 * ((Vs_cor / 100) ^ 2) + 0.9 / (Vs_Threshold - Vs_cor) - 0.9 / Vs_Threshold
     End Function
 
     Private Function getEquivalentSPT(ByVal N_becker As Single) As Single

@@ -34,6 +34,22 @@ Public Class LiquefactionTests
         Next
     End Sub
 
+    ' Shear wave velocities (120 and 150 m/s, fines 5%): CRR = SF x CSR follows 0.03 (Vs1/100)^2 + 0.9/(210 - Vs1) - 0.9/210,
+    ' Vs1 being Vs over the fourth root of the listed effective stress in kg/cm2.
+    <Fact>
+    Public Sub ShearWaveResistanceFollowsTheCorrectedVelocity()
+        Dim f As frmLiquefaction = OpenWithProfile("0.35")
+        CloseDialogs(Sub() f.optVs.Checked = True)
+        UserTypes(f.dgSPT, 1, "Unit", "120") : UserTypes(f.dgSPT, 2, "Unit", "150")
+        Assert.Equal(0, CloseDialogs(Sub() f.DoCalculate()))
+        For r As Integer = 1 To 2
+            Dim vs1 As Double = {120, 150}(r - 1) / (CDbl(f.dgDetails.GetData(r, 2)) / 98.0665) ^ 0.25
+            Dim crr As Double = CDbl(f.dgDetails.GetData(r, 10)) * CDbl(f.dgDetails.GetData(r, 9))
+            Assert.Equal(0.03 * (vs1 / 100) ^ 2 + 0.9 / (210 - vs1) - 0.9 / 210, crr, 0.005)
+        Next
+        f.blnDeleted = True : f.Close()
+    End Sub
+
     ' In US Customary units (feet, pcf) each CSR is 0.65 PGA rd times the total over the effective stress the screen lists.
     <Fact>
     Public Sub CsrInFeetFollowsTheListedStresses()
