@@ -226,6 +226,8 @@ Public Class frmOpen
                 NewMdiChild = New frmPMT
             Case "PLTproj"
                 NewMdiChild = New frmPLT
+            Case "LEQUIproj"
+                NewMdiChild = New frmLiquefaction
         End Select
         NewMdiChild.MdiParent = frmMain
         ' The project ID is set before Show.

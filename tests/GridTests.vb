@@ -127,6 +127,24 @@ Public Class GridTests
         g.Dispose()
     End Sub
 
+    ' Open projects: a project listed on the liquefaction tab opens in the liquefaction screen, under its ID
+    ' (the screen's hidden load queries report that they failed; that message is closed here).
+    <Fact>
+    Public Sub OpenLoadsALiquefactionProject()
+        Dim main As frmMain = OpenMain()
+        Dim id As Integer = DB_GetScalar("SELECT MAX(ProjectID)+1 FROM LEQUIproj")
+        Insert("INSERT INTO LEQUIproj (ProjectID, Title, Client, Location, Code, Units) VALUES (?, 'Liquefaction', 'Client', 'Here', 'L-1', ?)", id, CInt(Units.CurrentUnitSystem))
+        Dim o As New frmOpen
+        o.Show()
+        o.btnLIQ.PerformClick()
+        o.dgInfo1.CurrentCell = o.dgInfo1(o.dgInfo1.Columns("title").Index, 1)
+        CloseDialogs(Sub() o.btnLoadProject.PerformClick())
+        o.Dispose()
+        Dim opened = main.MdiChildren.OfType(Of frmLiquefaction).Where(Function(l) l.ProjectID = id).ToList()
+        opened.ForEach(Sub(l) l.Dispose())
+        Assert.Single(opened)
+    End Sub
+
     Private Shared Function Es(f As frmPLT) As String
         Return String.Join("|", Enumerable.Range(1, f.dgResults.Rows.Count - 1).Select(Function(r) f.dgResults.GetData(r, "es")))
     End Function
