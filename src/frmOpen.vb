@@ -123,8 +123,8 @@ Public Class frmOpen
             Dim lngProjID As Short
             lngProjID = Me.dgInfo1.GetData(Me.dgInfo1.Row, "projectid")
 
-            ' Bearing capacity projects also own rows in Soil, and PMT projects rows in two detail
-            ' tables. LEQUIproj has no case, so nothing is deleted for it.
+            ' Bearing capacity projects also own rows in Soil, PMT projects rows in two detail
+            ' tables, and a liquefaction project the liquefaction screen's rows under its ID.
             Select Case strProjTypeTable
                 Case "Allowable"
                     DB_ExecuteCommand("DELETE * FROM Allowable WHERE ProjectID=" & lngProjID)
@@ -137,6 +137,11 @@ Public Class frmOpen
                 Case "PLTproj"
                     DB_ExecuteCommand("DELETE * FROM PLTproj WHERE ProjectID=" & lngProjID)
                     DB_ExecuteCommand("DELETE * FROM PLTdetail WHERE ProjectID=" & lngProjID)
+                Case "LEQUIproj"
+                    DB_ExecuteCommand("DELETE * FROM LEQUIproj WHERE ProjectID=" & lngProjID)
+                    DB_ExecuteCommand("DELETE * FROM Liquefaction WHERE ProjectID=" & lngProjID)
+                    DB_ExecuteCommand("DELETE * FROM LiquefactionDetails WHERE ProjectID=" & lngProjID)
+                    DB_ExecuteCommand("DELETE * FROM LiquefactionCorr WHERE ProjectID=" & lngProjID)
 
             End Select
 

@@ -145,6 +145,31 @@ Public Class GridTests
         Assert.Single(opened)
     End Sub
 
+    ' Open projects: a liquefaction project deleted from its tab, once confirmed, leaves the list and the database
+    ' with the liquefaction screen's rows under its ID.
+    <Fact>
+    Public Sub OpenDeletesALiquefactionProject()
+        PrepareProgram()
+        Dim id As Integer = DB_GetScalar("SELECT MAX(ProjectID)+1 FROM (SELECT ProjectID FROM LEQUIproj UNION ALL SELECT ProjectID FROM Liquefaction)")
+        Insert("INSERT INTO LEQUIproj (ProjectID, Title, Client, Location, Code, Units) VALUES (?, 'Liquefaction', 'Client', 'Here', 'L-1', 1)", id)
+        Insert("INSERT INTO Liquefaction (ProjectID, ProjectTitle, Address, JobCode) VALUES (?, 'Liquefaction', 'Here', 'L-1')", id)
+        Insert("INSERT INTO LiquefactionDetails (ProjectID, Z, N_60) VALUES (?, 3, 18)", id)
+        Dim o As New frmOpen
+        o.Show()
+        o.btnLIQ.PerformClick()
+        Dim before = o.dgInfo1.Rows.Count
+        o.dgInfo1.CurrentCell = o.dgInfo1(o.dgInfo1.Columns("title").Index, 1)
+        Dim clicked = GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        CloseDialogs(Sub() clicked.Invoke(o.lnkDelete, {New LinkLabelLinkClickedEventArgs(o.lnkDelete.Links(0))}),
+                     Sub(d) d.Controls.OfType(Of Button)().Where(Function(b) b.Text.Replace("&", "") = "Yes").ToList().ForEach(Sub(b) b.PerformClick()))
+        Dim after = o.dgInfo1.Rows.Count
+        o.Dispose()
+        Assert.Equal(before - 1, after)
+        For Each t In {"LEQUIproj", "Liquefaction", "LiquefactionDetails"}
+            Assert.Equal("0", DB_GetScalar("SELECT COUNT(*) FROM " & t & " WHERE ProjectID=" & id))
+        Next
+    End Sub
+
     Private Shared Function Es(f As frmPLT) As String
         Return String.Join("|", Enumerable.Range(1, f.dgResults.Rows.Count - 1).Select(Function(r) f.dgResults.GetData(r, "es")))
     End Function
