@@ -70,23 +70,23 @@ Partial Public Class frmLiquefaction
 
             dr = DB_GetRecords(StringDecoder.GetString(16026) & ProjectID)
             With dgSoilLayers
-                ' Each record is written at Rows.Count - 2 before a row is added; the spare row is
-                ' removed after the loop. With 3 records Rows.Count goes 2, 5, then 4.
+                ' As in the SPT grid below, records fill the last row, starting at row 1; the spare
+                ' row is removed after the loop.
                 .Rows.Count = 2
 
                 Do While dr.Read
 
-                    .SetData(.Rows.Count - 2, StringDecoder.GetString(2040), dr(StringDecoder.GetString(2040)))
+                    .SetData(.Rows.Count - 1, StringDecoder.GetString(2040), dr(StringDecoder.GetString(2040)))
                     ' Difference of the two fields, rounded to 2 decimals, e.g. 4.5 and 1.25 give
                     ' 3.25.
-                    .SetData(.Rows.Count - 2, StringDecoder.GetString(2090), Math.Round(dr(StringDecoder.GetString(2098)) - dr(StringDecoder.GetString(2106)), 2))
-                    .SetData(.Rows.Count - 2, StringDecoder.GetString(2106), dr(StringDecoder.GetString(2106)))
+                    .SetData(.Rows.Count - 1, StringDecoder.GetString(2090), Math.Round(dr(StringDecoder.GetString(2098)) - dr(StringDecoder.GetString(2106)), 2))
+                    .SetData(.Rows.Count - 1, StringDecoder.GetString(2106), dr(StringDecoder.GetString(2106)))
 
-                    .SetData(.Rows.Count - 2, StringDecoder.GetString(2098), dr(StringDecoder.GetString(2098)))
+                    .SetData(.Rows.Count - 1, StringDecoder.GetString(2098), dr(StringDecoder.GetString(2098)))
 
-                    .SetData(.Rows.Count - 2, StringDecoder.GetString(2122), dr(StringDecoder.GetString(2122)))
-                    .SetData(.Rows.Count - 2, StringDecoder.GetString(16114), dr(StringDecoder.GetString(16114)))
-                    .SetData(.Rows.Count - 2, StringDecoder.GetString(16122), dr(StringDecoder.GetString(16122)))
+                    .SetData(.Rows.Count - 1, StringDecoder.GetString(2122), dr(StringDecoder.GetString(2122)))
+                    .SetData(.Rows.Count - 1, StringDecoder.GetString(16114), dr(StringDecoder.GetString(16114)))
+                    .SetData(.Rows.Count - 1, StringDecoder.GetString(16122), dr(StringDecoder.GetString(16122)))
 
 
                     .Rows.Count += 1
