@@ -43,15 +43,15 @@ Partial Public Class frmLiquefaction
                         "',CheckedBy='" & SqlText(thisProject.CheckedBy) & _
                         "',CalculatedBy='" & SqlText(thisProject.CalculatedBy) & _
                         "',Remarks='" & SqlText(thisProject.Remarks) & _
-                        "',GWL=" & Val(txtGWL.Text) & _
-                        ",PGA=" & Val(txtPGA.Text) & _
-                        ",MinSF=" & Val(txtMinSF.Text) & _
+                        "',GWL=" & SqlNumber(Val(txtGWL.Text)) & _
+                        ",PGA=" & SqlNumber(Val(txtPGA.Text)) & _
+                        ",MinSF=" & SqlNumber(Val(txtMinSF.Text)) & _
                         ",Method=" & cmbMethod.SelectedIndex & _
-                        ",M=" & Val(txtM.Text) & _
+                        ",M=" & SqlNumber(Val(txtM.Text)) & _
                         ",MSF_cor=" & cmbMSF.SelectedIndex & _
                         ",inpType=" & IIf(optSPT.Checked, 0, IIf(optVs.Checked, 1, 2)) & _
                         ",FreeFaceStat=" & IIf(optFreeFace.Checked, 0, 1) & _
-                        ",DispParam=" & Val(txtDispParam.Text)
+                        ",DispParam=" & SqlNumber(Val(txtDispParam.Text))
                 sSQL = sSQL & " WHERE ProjectID=" & Me.ProjectID
             Else
                 DS.Close()
@@ -72,14 +72,14 @@ Partial Public Class frmLiquefaction
                             SqlText(thisProject.CalculatedBy) & "','" & _
                             SqlText(thisProject.Remarks) & "','" & _
                             SqlText(txtGWL.Text) & "'," & _
-                            Val(txtPGA.Text) & "," & _
-                            Val(txtMinSF.Text) & "," & _
+                            SqlNumber(Val(txtPGA.Text)) & "," & _
+                            SqlNumber(Val(txtMinSF.Text)) & "," & _
                             Val(cmbMethod.SelectedIndex) & "," & _
-                            Val(txtM.Text) & "," & _
+                            SqlNumber(Val(txtM.Text)) & "," & _
                             cmbMSF.SelectedIndex & "," & _
                             IIf(optSPT.Checked, 0, IIf(optVs.Checked, 1, 2)) & "," & _
                             IIf(optFreeFace.Checked, 0, 1) & "," & _
-                            Val(txtDispParam.Text) & ")"
+                            SqlNumber(Val(txtDispParam.Text)) & ")"
             End If
             DB_ExecuteCommand(sSQL)
             DB_ExecuteCommand("DELETE FROM LiquefactionDetails WHERE ProjectID=" & lngOldID)
