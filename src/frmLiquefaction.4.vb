@@ -275,7 +275,7 @@ Partial Public Class frmLiquefaction
     ''' <summary>
     ''' Vertical strain is a density-dependent coefficient times the shear strain. The coefficient
     ''' falls linearly from 0.55 at Dr 40 to 0.43125 at 50, 0.3375 at 60, 0.2625 at 70, 0.2 at 80
-    ''' and toward 0.15625 near 90. For example, Dr 45 gives 0.4906, and with gamma 4 the result is
+    ''' and 0.15625 at 90. For example, Dr 45 gives 0.4906, and with gamma 4 the result is
     ''' about 1.96.
     ''' </summary>
     Private Function getVertStrain(ByVal sngGammaMax As Single, ByVal sngDr As Single) As Single
@@ -298,7 +298,7 @@ Partial Public Class frmLiquefaction
             sngVertStrain = sngDr70To80 + (sngDr - 60) / 10 * (sngDr60To70 - sngDr70To80)
         ElseIf sngDr >= 70 And sngDr < 80 Then
             sngVertStrain = sngDr60To70 + (sngDr - 70) / 10 * (sngDr50To60 - sngDr60To70)
-        ElseIf sngDr >= 80 And sngDr < 90 Then
+        ElseIf sngDr >= 80 And sngDr <= 90 Then
             sngVertStrain = sngDr50To60 + (sngDr - 80) / 10 * (sngDr40To50 - sngDr50To60)
         End If
         sngVertStrain = sngVertStrain * sngGammaMax
