@@ -118,9 +118,8 @@ Public Class frmOpen
                 Exit Sub
             End If
 
-            ' ProjectID is held as a Short, so a value outside -32768..32767 throws here and the
-            ' Catch reports it.
-            Dim lngProjID As Short
+            ' ProjectID is held as a Long, as the projects' IDs are.
+            Dim lngProjID As Long
             lngProjID = Me.dgInfo1.GetData(Me.dgInfo1.Row, "projectid")
 
             ' Bearing capacity projects also own rows in Soil, PMT projects rows in two detail
