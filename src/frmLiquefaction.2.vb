@@ -120,6 +120,8 @@ Partial Public Class frmLiquefaction
             UpdateFormCaption()
 
         Catch ex As Exception
+            ' Closing the shared connection also releases a reader left open by the failure.
+            Peysanj4_CNN.Close()
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, StringDecoder.GetString(16230))
         End Try
 
