@@ -137,10 +137,12 @@ Public Class frmOpen
                     DB_ExecuteCommand("DELETE * FROM PLTproj WHERE ProjectID=" & lngProjID)
                     DB_ExecuteCommand("DELETE * FROM PLTdetail WHERE ProjectID=" & lngProjID)
                 Case "LEQUIproj"
-                    DB_ExecuteCommand("DELETE * FROM LEQUIproj WHERE ProjectID=" & lngProjID)
-                    DB_ExecuteCommand("DELETE * FROM Liquefaction WHERE ProjectID=" & lngProjID)
-                    DB_ExecuteCommand("DELETE * FROM LiquefactionDetails WHERE ProjectID=" & lngProjID)
-                    DB_ExecuteCommand("DELETE * FROM LiquefactionCorr WHERE ProjectID=" & lngProjID)
+                    For Each strTable As String In {"LEQUIproj", "Liquefaction", "LiquefactionDetails", "LiquefactionCorr"}
+                        If Peysanj4_CNN.State <> ConnectionState.Open Then Peysanj4_CNN.Open()
+                        Dim comm As New OleDb.OleDbCommand("DELETE * FROM " & strTable & " WHERE ProjectID=?", Peysanj4_CNN)
+                        comm.Parameters.AddWithValue("@ProjectID", lngProjID)
+                        comm.ExecuteNonQuery()
+                    Next
 
             End Select
 
