@@ -6,13 +6,14 @@ Partial Public Class frmLiquefaction
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Returns the D50 of the soil layer whose z1 to "to" range contains depth Z.
+    ''' Returns the D50 of the soil layer whose z1 to "to" range contains depth Z (in metres, as
+    ''' DoCalculate passes it; the layer depths are in the screen's length unit).
     ''' </summary>
     Private Function getD50(Z As Single) As Single
         Dim D50A, D50B As Single
         For i As Integer = 1 To dgSoilLayers.Rows.Count - 1
-            D50B = Val(dgSoilLayers.GetData(i, enmSoilLayers.z1))
-            D50A = Val(dgSoilLayers.GetData(i, enmSoilLayers.to))
+            D50B = ConvTo_cm(Val(dgSoilLayers.GetData(i, enmSoilLayers.z1))) / 100
+            D50A = ConvTo_cm(Val(dgSoilLayers.GetData(i, enmSoilLayers.to))) / 100
             ' Bounds are inclusive and the first matching row wins, so a depth on a shared
             ' boundary takes the upper layer's D50. If no row spans Z, the function returns 0. Row
             ' 0 is the header, so the loop starts at 1.
@@ -28,8 +29,8 @@ Partial Public Class frmLiquefaction
     Private Function getFC(Z As Single) As Single
         Dim a1, a2 As Single
         For i As Integer = 1 To dgSoilLayers.Rows.Count - 1
-            a2 = Val(dgSoilLayers.GetData(i, enmSoilLayers.z1))
-            a1 = Val(dgSoilLayers.GetData(i, enmSoilLayers.to))
+            a2 = ConvTo_cm(Val(dgSoilLayers.GetData(i, enmSoilLayers.z1))) / 100
+            a1 = ConvTo_cm(Val(dgSoilLayers.GetData(i, enmSoilLayers.to))) / 100
             If Z >= a2 And Z <= a1 Then
                 getFC = Val(dgSoilLayers.GetData(i, enmSoilLayers.fc))
                 Exit For
