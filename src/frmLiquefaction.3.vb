@@ -20,7 +20,7 @@ Partial Public Class frmLiquefaction
         If Not (ValidateData()) Then Return False
         Cursor = Cursors.WaitCursor
         ' This is kept before save-as clears ProjectID; the detail deletes and inserts below use
-        ' this value.
+        ' this value, or the new ID when a plain save inserts a new record.
         Dim lngOldID As Long = Me.ProjectID
         If blnSaveAs = True Then
             ' With -1 the lookup below finds no row, so save-as always takes the insert path.
@@ -43,21 +43,22 @@ Partial Public Class frmLiquefaction
                         "',CheckedBy='" & SqlText(thisProject.CheckedBy) & _
                         "',CalculatedBy='" & SqlText(thisProject.CalculatedBy) & _
                         "',Remarks='" & SqlText(thisProject.Remarks) & _
-                        "',GWL=" & Val(txtGWL.Text) & _
-                        ",PGA=" & Val(txtPGA.Text) & _
-                        ",MinSF=" & Val(txtMinSF.Text) & _
+                        "',GWL=" & SqlNumber(Val(txtGWL.Text)) & _
+                        ",PGA=" & SqlNumber(Val(txtPGA.Text)) & _
+                        ",MinSF=" & SqlNumber(Val(txtMinSF.Text)) & _
                         ",Method=" & cmbMethod.SelectedIndex & _
-                        ",M=" & Val(txtM.Text) & _
+                        ",M=" & SqlNumber(Val(txtM.Text)) & _
                         ",MSF_cor=" & cmbMSF.SelectedIndex & _
                         ",inpType=" & IIf(optSPT.Checked, 0, IIf(optVs.Checked, 1, 2)) & _
                         ",FreeFaceStat=" & IIf(optFreeFace.Checked, 0, 1) & _
-                        ",DispParam=" & Val(txtDispParam.Text)
+                        ",DispParam=" & SqlNumber(Val(txtDispParam.Text))
                 sSQL = sSQL & " WHERE ProjectID=" & Me.ProjectID
             Else
                 DS.Close()
                 Peysanj4_CNN.Close()
                 ' The new ID is one above the highest stored ID.
                 Me.ProjectID = CLng(DB_GetScalar("SELECT Max(ProjectID)+1 from Liquefaction"))
+                If Not blnSaveAs Then lngOldID = Me.ProjectID
                 sSQL = "INSERT INTO Liquefaction (ProjectID,ProjectTitle,Client,Address,JobCode," & _
                             "CheckedBy,CalculatedBy,Remarks,GWL," & _
                             "PGA,MinSF,Method,M," & _
@@ -71,14 +72,14 @@ Partial Public Class frmLiquefaction
                             SqlText(thisProject.CalculatedBy) & "','" & _
                             SqlText(thisProject.Remarks) & "','" & _
                             SqlText(txtGWL.Text) & "'," & _
-                            Val(txtPGA.Text) & "," & _
-                            Val(txtMinSF.Text) & "," & _
+                            SqlNumber(Val(txtPGA.Text)) & "," & _
+                            SqlNumber(Val(txtMinSF.Text)) & "," & _
                             Val(cmbMethod.SelectedIndex) & "," & _
-                            Val(txtM.Text) & "," & _
+                            SqlNumber(Val(txtM.Text)) & "," & _
                             cmbMSF.SelectedIndex & "," & _
                             IIf(optSPT.Checked, 0, IIf(optVs.Checked, 1, 2)) & "," & _
                             IIf(optFreeFace.Checked, 0, 1) & "," & _
-                            Val(txtDispParam.Text) & ")"
+                            SqlNumber(Val(txtDispParam.Text)) & ")"
             End If
             DB_ExecuteCommand(sSQL)
             DB_ExecuteCommand("DELETE FROM LiquefactionDetails WHERE ProjectID=" & lngOldID)
@@ -108,7 +109,9 @@ Partial Public Class frmLiquefaction
                     DB_ExecuteCommand(strDetail)
                 End If
             Next
-            If blnSaveAs = True Then
+            ' Save-as of a project never saved gets its own ID back (the next free one, as at load),
+            ' and its rows are already written under it: copying them onto it would never end.
+            If blnSaveAs = True And ProjectID <> lngOldID Then
                 CopyDetailsTable(ProjectID, lngOldID, "LiquefactionDetails")
                 CopyDetailsTable(ProjectID, lngOldID, "LiquefactionCorr")
             End If
@@ -126,7 +129,7 @@ Partial Public Class frmLiquefaction
     Private Function getCRR_Vs(ByVal sngFC As Single, ByVal sngVs As Single, ByVal sngZ As Single) As Single
         ' The power binds before the division, so Vs is divided by the fourth root of the stress.
         ' Vs_cor is a form field and is overwritten on every call.
-        Vs_cor = sngVs / SoilStress(CInt(Val(txtGWL.Text) * 100), MySoil, sngZ * 100, True) ^ 0.25
+        Vs_cor = sngVs / SoilStress(ConvTo_cm(Val(txtGWL.Text)), MySoil, sngZ * 100, True) ^ 0.25
         Dim Vs_Threshold As Single
 
         ' The threshold steps down as fines rise: below 5 gives 220, 5 to under 35 gives 210, and
@@ -138,9 +141,9 @@ Partial Public Class frmLiquefaction
         Else : Vs_Threshold = 200
         End If
         ' The curve rises steeply as Vs_cor nears the threshold. For FC 3 and Vs_cor 180,
-        ' 0.03*2.2^2 + 0.9/40 - 0.9/220 gives about 0.164. When Vs_cor equals the threshold, the
+        ' 0.03*1.8^2 + 0.9/40 - 0.9/220 gives about 0.116. When Vs_cor equals the threshold, the
         ' middle term divides by zero, and above the threshold that term turns negative.
-        Return 0.03 * ((Vs_Threshold / 100) ^ 2) + 0.9 / (Vs_Threshold - Vs_cor) - 0.9 / Vs_Threshold
+        Return 0.03 * ((Vs_cor / 100) ^ 2) + 0.9 / (Vs_Threshold - Vs_cor) - 0.9 / Vs_Threshold
     End Function
 
     Private Function getEquivalentSPT(ByVal N_becker As Single) As Single

@@ -58,16 +58,9 @@ Public Class frmOpen
                         Peysanj4_CNN.Close()
                         Return False
                     End Try
-                    ' The unit label goes into the "rem" column, which btnSave writes back to
-                    ' Remarks. Values other than 0, 1 or 2 leave it empty.
-                    Select Case Val(.GetData(.Rows.Count - 1, "units").ToString)
-                        Case 0
-                            .SetData(.Rows.Count - 1, "rem", "Metric (kg,cm)")
-                        Case 1
-                            .SetData(.Rows.Count - 1, "rem", "Metric (kN,m)")
-                        Case 2
-                            .SetData(.Rows.Count - 1, "rem", "US Customary (lb,ft)")
-                    End Select
+                    ' The stored remarks go into the "rem" column, which btnSave writes back to
+                    ' Remarks.
+                    .SetData(.Rows.Count - 1, "rem", DBReader.Item("remarks"))
                 Loop
             End With
             DBReader.Close()
@@ -125,13 +118,12 @@ Public Class frmOpen
                 Exit Sub
             End If
 
-            ' ProjectID is held as a Short, so a value outside -32768..32767 throws here and the
-            ' Catch reports it.
-            Dim lngProjID As Short
+            ' ProjectID is held as a Long, as the projects' IDs are.
+            Dim lngProjID As Long
             lngProjID = Me.dgInfo1.GetData(Me.dgInfo1.Row, "projectid")
 
-            ' Bearing capacity projects also own rows in Soil, and PMT projects rows in two detail
-            ' tables. LEQUIproj has no case, so nothing is deleted for it.
+            ' Bearing capacity projects also own rows in Soil, PMT projects rows in two detail
+            ' tables, and a liquefaction project the liquefaction screen's rows under its ID.
             Select Case strProjTypeTable
                 Case "Allowable"
                     DB_ExecuteCommand("DELETE * FROM Allowable WHERE ProjectID=" & lngProjID)
@@ -144,6 +136,13 @@ Public Class frmOpen
                 Case "PLTproj"
                     DB_ExecuteCommand("DELETE * FROM PLTproj WHERE ProjectID=" & lngProjID)
                     DB_ExecuteCommand("DELETE * FROM PLTdetail WHERE ProjectID=" & lngProjID)
+                Case "LEQUIproj"
+                    For Each strTable As String In {"LEQUIproj", "Liquefaction", "LiquefactionDetails", "LiquefactionCorr"}
+                        If Peysanj4_CNN.State <> ConnectionState.Open Then Peysanj4_CNN.Open()
+                        Dim comm As New OleDb.OleDbCommand("DELETE * FROM " & strTable & " WHERE ProjectID=?", Peysanj4_CNN)
+                        comm.Parameters.AddWithValue("@ProjectID", lngProjID)
+                        comm.ExecuteNonQuery()
+                    Next
 
             End Select
 
@@ -233,6 +232,8 @@ Public Class frmOpen
                 NewMdiChild = New frmPMT
             Case "PLTproj"
                 NewMdiChild = New frmPLT
+            Case "LEQUIproj"
+                NewMdiChild = New frmLiquefaction
         End Select
         NewMdiChild.MdiParent = frmMain
         ' The project ID is set before Show.

@@ -55,6 +55,21 @@ Public Class GridTests
         Assert.Equal({titles(1), titles(0), "Street 1"}, got)
     End Sub
 
+    ' Open projects: a bearing project's remarks are listed as stored, and saving the list keeps them.
+    <Fact>
+    Public Sub OpenListsAndSavesTheStoredRemarks()
+        PrepareProgram()
+        Dim title = "Remarks " & Guid.NewGuid.ToString("N")
+        Insert("INSERT INTO Allowable (ProjectID, Title, Client, Location, Code, Remarks, Units) VALUES ((SELECT IFNULL(MAX(ProjectID), 0) + 1 FROM Allowable), ?, 'Client', 'Street 1', 'C-1', 'Dense sand', 1)", title)
+        Dim f As New frmOpen
+        f.Show()
+        Dim listed = f.dgInfo1.GetData(1, "rem")
+        f.btnSave.PerformClick()
+        f.Dispose()
+        Assert.Equal("Dense sand", listed)
+        Assert.Equal("Dense sand", DB_GetScalar("SELECT Remarks FROM Allowable WHERE Title='" & title & "'"))
+    End Sub
+
     ' PLT: a saved project's readings all come back into the grid, below the header and above the new-row line.
     <Fact>
     Public Sub PltLoadsEverySavedReading()
@@ -183,6 +198,49 @@ Public Class GridTests
         g.DoCalculate()
         Assert.Equal(before, Es(g))
         g.Dispose()
+    End Sub
+
+    ' Open projects: a project listed on the liquefaction tab opens in the liquefaction screen, under its ID
+    ' (the screen's hidden load queries report that they failed; that message is closed here).
+    <Fact>
+    Public Sub OpenLoadsALiquefactionProject()
+        Dim main As frmMain = OpenMain()
+        Dim id As Integer = DB_GetScalar("SELECT MAX(ProjectID)+1 FROM LEQUIproj")
+        Insert("INSERT INTO LEQUIproj (ProjectID, Title, Client, Location, Code, Units) VALUES (?, 'Liquefaction', 'Client', 'Here', 'L-1', ?)", id, CInt(Units.CurrentUnitSystem))
+        Dim o As New frmOpen
+        o.Show()
+        o.btnLIQ.PerformClick()
+        o.dgInfo1.CurrentCell = o.dgInfo1(o.dgInfo1.Columns("title").Index, 1)
+        CloseDialogs(Sub() o.btnLoadProject.PerformClick())
+        o.Dispose()
+        Dim opened = main.MdiChildren.OfType(Of frmLiquefaction).Where(Function(l) l.ProjectID = id).ToList()
+        opened.ForEach(Sub(l) l.Dispose())
+        Assert.Single(opened)
+    End Sub
+
+    ' Open projects: a liquefaction project deleted from its tab, once confirmed, leaves the list and the database
+    ' with the liquefaction screen's rows under its ID.
+    <Fact>
+    Public Sub OpenDeletesALiquefactionProject()
+        PrepareProgram()
+        Dim id As Integer = DB_GetScalar("SELECT MAX(ProjectID)+1 FROM (SELECT ProjectID FROM LEQUIproj UNION ALL SELECT ProjectID FROM Liquefaction)")
+        Insert("INSERT INTO LEQUIproj (ProjectID, Title, Client, Location, Code, Units) VALUES (?, 'Liquefaction', 'Client', 'Here', 'L-1', 1)", id)
+        Insert("INSERT INTO Liquefaction (ProjectID, ProjectTitle, Address, JobCode) VALUES (?, 'Liquefaction', 'Here', 'L-1')", id)
+        Insert("INSERT INTO LiquefactionDetails (ProjectID, Z, N_60) VALUES (?, 3, 18)", id)
+        Dim o As New frmOpen
+        o.Show()
+        o.btnLIQ.PerformClick()
+        Dim before = o.dgInfo1.Rows.Count
+        o.dgInfo1.CurrentCell = o.dgInfo1(o.dgInfo1.Columns("title").Index, 1)
+        Dim clicked = GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        CloseDialogs(Sub() clicked.Invoke(o.lnkDelete, {New LinkLabelLinkClickedEventArgs(o.lnkDelete.Links(0))}),
+                     Sub(d) d.Controls.OfType(Of Button)().Where(Function(b) b.Text.Replace("&", "") = "Yes").ToList().ForEach(Sub(b) b.PerformClick()))
+        Dim after = o.dgInfo1.Rows.Count
+        o.Dispose()
+        Assert.Equal(before - 1, after)
+        For Each t In {"LEQUIproj", "Liquefaction", "LiquefactionDetails"}
+            Assert.Equal("0", DB_GetScalar("SELECT COUNT(*) FROM " & t & " WHERE ProjectID=" & id))
+        Next
     End Sub
 
     Private Shared Function Es(f As frmPLT) As String
