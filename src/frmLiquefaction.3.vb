@@ -19,9 +19,6 @@ Partial Public Class frmLiquefaction
         ' Invalid input stops the save before the cursor changes or any record is touched.
         If Not (ValidateData()) Then Return False
         Cursor = Cursors.WaitCursor
-        ' This is kept before save-as clears ProjectID; the detail deletes and inserts below use
-        ' this value, or the new ID when a plain save inserts a new record.
-        Dim lngOldID As Long = Me.ProjectID
         If blnSaveAs = True Then
             ' With -1 the lookup below finds no row, so save-as always takes the insert path.
             Me.ProjectID = -1
@@ -58,7 +55,6 @@ Partial Public Class frmLiquefaction
                 Peysanj4_CNN.Close()
                 ' The new ID is one above the highest stored ID.
                 Me.ProjectID = CLng(DB_GetScalar("SELECT Max(ProjectID)+1 from Liquefaction"))
-                If Not blnSaveAs Then lngOldID = Me.ProjectID
                 sSQL = "INSERT INTO Liquefaction (ProjectID,ProjectTitle,Client,Address,JobCode," & _
                             "CheckedBy,CalculatedBy,Remarks,GWL," & _
                             "PGA,MinSF,Method,M," & _
@@ -82,7 +78,9 @@ Partial Public Class frmLiquefaction
                             SqlNumber(Val(txtDispParam.Text)) & ")"
             End If
             DB_ExecuteCommand(sSQL)
-            DB_ExecuteCommand("DELETE FROM LiquefactionDetails WHERE ProjectID=" & lngOldID)
+            ' The details are written under the saved record's ID, so save-as writes them to the
+            ' new project and leaves the old one as it was.
+            DB_ExecuteCommand("DELETE FROM LiquefactionDetails WHERE ProjectID=" & Me.ProjectID)
             ' Row 0 and the last grid row are never saved. A row is written only when columns 2
             ' and 4 both hold data.
             For l As Int32 = 1 To dgSoilLayers.Rows.Count - 2
@@ -90,13 +88,13 @@ Partial Public Class frmLiquefaction
                     strDetail = "INSERT INTO LiquefactionDetails (ProjectID,ID1,ID2,detailCode,Z,N_60) VALUES ("
                     ' Columns map as ID1=6, ID2=5, detailCode=7, Z=4, N_60=3; empty cells become
                     ' NULL.
-                    strDetail &= lngOldID & "," & SqlNumber(dgSoilLayers.GetData(l, 6)) & "," & SqlNumber(dgSoilLayers.GetData(l, 5)) & "," & SqlNumber(dgSoilLayers.GetData(l, 7)) & _
+                    strDetail &= Me.ProjectID & "," & SqlNumber(dgSoilLayers.GetData(l, 6)) & "," & SqlNumber(dgSoilLayers.GetData(l, 5)) & "," & SqlNumber(dgSoilLayers.GetData(l, 7)) & _
                                  "," & SqlNumber(dgSoilLayers.GetData(l, 4)) & "," & SqlNumber(dgSoilLayers.GetData(l, 3)) & ")"
 
                     DB_ExecuteCommand(strDetail)
                 End If
             Next
-            DB_ExecuteCommand("DELETE FROM LiquefactionCorr WHERE ProjectID=" & lngOldID)
+            DB_ExecuteCommand("DELETE FROM LiquefactionCorr WHERE ProjectID=" & Me.ProjectID)
 
             ' The same rule applies as for the layer grid: only rows with both columns 16 and 17
             ' filled are stored.
@@ -104,17 +102,11 @@ Partial Public Class frmLiquefaction
                 If dgSPT.GetData(l, 16) IsNot Nothing And dgSPT.GetData(l, 17) IsNot Nothing Then
                     strDetail = "INSERT INTO LiquefactionCorr (ProjectID,Z_N1_N2,Z_corr_factor) VALUES ("
 
-                    strDetail &= lngOldID & "," & SqlNumber(dgSPT.GetData(l, 16)) & "," & SqlNumber(dgSPT.GetData(l, 17)) & ")"
+                    strDetail &= Me.ProjectID & "," & SqlNumber(dgSPT.GetData(l, 16)) & "," & SqlNumber(dgSPT.GetData(l, 17)) & ")"
 
                     DB_ExecuteCommand(strDetail)
                 End If
             Next
-            ' Save-as of a project never saved gets its own ID back (the next free one, as at load),
-            ' and its rows are already written under it: copying them onto it would never end.
-            If blnSaveAs = True And ProjectID <> lngOldID Then
-                CopyDetailsTable(ProjectID, lngOldID, "LiquefactionDetails")
-                CopyDetailsTable(ProjectID, lngOldID, "LiquefactionCorr")
-            End If
             Cursor = Cursors.Default
             Return True
         Catch ex As Exception

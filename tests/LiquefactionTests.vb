@@ -110,7 +110,8 @@ Public Class LiquefactionTests
         f.blnDeleted = True : f.Close()
     End Sub
 
-    ' Save as on a new screen (the save-as message and job info closed as they come) stores the project once, with its two layers.
+    ' Save as on a new screen (the save-as message and job info closed as they come) stores the project once, with its two layers;
+    ' a layer then edited and saved as another project leaves the first one's layers as they were.
     <Fact>
     Public Sub SaveAsOfANewProjectStoresItsLayersOnce()
         Dim f As frmLiquefaction = OpenWithProfile("0.35")
@@ -118,6 +119,11 @@ Public Class LiquefactionTests
         CloseDialogs(Sub() saved = f.DoSave(True))
         Assert.True(saved)
         Assert.Equal("2", DB_GetScalar("SELECT COUNT(*) FROM LiquefactionDetails WHERE ProjectID=" & f.ProjectID))
+        Dim first As Long = f.ProjectID, layers As String = "SELECT group_concat(Z) FROM LiquefactionDetails WHERE ProjectID="
+        f.dgSoilLayers.SetData(1, 4, 19)
+        CloseDialogs(Sub() saved = f.DoSave(True))
+        Assert.True(saved)
+        Assert.Equal({"18.0,18.0", "19.0,18.0"}, {DB_GetScalar(layers & first), DB_GetScalar(layers & f.ProjectID)})
         f.blnDeleted = True : f.Close()
     End Sub
 End Class
