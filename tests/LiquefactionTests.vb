@@ -34,22 +34,6 @@ Public Class LiquefactionTests
         Next
     End Sub
 
-    ' In feet, an SPT reading at 6 ft takes the D50 of the layer from 3 to 10 ft.
-    <Fact>
-    Public Sub LayerInFeetIsFoundAtEachDepth()
-        Dim before = GetSetting(strSoftwareName, "CP", "UnitSystem", "1")
-        SaveSetting(strSoftwareName, "CP", "UnitSystem", "2")
-        Try
-            Dim f As frmLiquefaction = OpenWithProfile("0.35")
-            UserTypes(f.dgSoilLayers, 1, "Density", "115") : UserTypes(f.dgSoilLayers, 2, "Density", "115") : UserTypes(f.dgSoilLayers, 2, "D50", "0.5")
-            Assert.Equal(0, CloseDialogs(Sub() f.DoCalculate()))
-            Assert.Equal({0.3, 0.5}, {Math.Round(CDbl(f.dgDetails.GetData(1, 3)), 2), Math.Round(CDbl(f.dgDetails.GetData(2, 3)), 2)})
-            f.blnDeleted = True : f.Close()
-        Finally
-            SaveSetting(strSoftwareName, "CP", "UnitSystem", before) : Units.Init()
-        End Try
-    End Sub
-
     ' Shear wave velocities (120 and 150 m/s, fines 5%): CRR = SF x CSR follows 0.03 (Vs1/100)^2 + 0.9/(210 - Vs1) - 0.9/210,
     ' Vs1 being Vs over the fourth root of the listed effective stress in kg/cm2.
     <Fact>
@@ -66,15 +50,17 @@ Public Class LiquefactionTests
         f.blnDeleted = True : f.Close()
     End Sub
 
-    ' In US Customary units (feet, pcf) each CSR is 0.65 PGA rd times the total over the effective stress the screen lists.
+    ' In US Customary units (feet, pcf) each CSR is 0.65 PGA rd times the total over the effective stress the screen lists,
+    ' and an SPT reading at 6 ft takes the D50 of the layer from 3 to 10 ft.
     <Fact>
     Public Sub CsrInFeetFollowsTheListedStresses()
         Dim before = GetSetting(strSoftwareName, "CP", "UnitSystem", "1")
         SaveSetting(strSoftwareName, "CP", "UnitSystem", "2")
         Try
             Dim f As frmLiquefaction = OpenWithProfile("0.35")
-            UserTypes(f.dgSoilLayers, 1, "Density", "115") : UserTypes(f.dgSoilLayers, 2, "Density", "115")
+            UserTypes(f.dgSoilLayers, 1, "Density", "115") : UserTypes(f.dgSoilLayers, 2, "Density", "115") : UserTypes(f.dgSoilLayers, 2, "D50", "0.5")
             Assert.Equal(0, CloseDialogs(Sub() f.DoCalculate()))
+            Assert.Equal({0.3, 0.5}, {Math.Round(CDbl(f.dgDetails.GetData(1, 3)), 2), Math.Round(CDbl(f.dgDetails.GetData(2, 3)), 2)})
             For r As Integer = 1 To 2
                 Dim z As Double = CDbl(f.dgDetails.GetData(r, 0)) * 0.3048
                 Dim ratio As Double = CDbl(f.dgDetails.GetData(r, 1)) / CDbl(f.dgDetails.GetData(r, 2))

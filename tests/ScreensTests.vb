@@ -103,20 +103,26 @@ Public Class ScreensTests
         Assert.InRange(CDbl(f.dgResults.GetData(1, "ks_mod")) / ((0.5 + 0.75 * ks) * 9806.65), 0.999, 1.001)
     End Sub
 
-    <Fact>
-    Public Sub PressuremeterTest()
+    ''' <summary>The pressuremeter screen with a job, a BX probe at 1.5 m, and its readings and calibration typed as P:V.</summary>
+    Private Shared Function TypedPmt(Optional readings As String = "0:0 0.5:32 1:47 1.5:56 2:64 2.5:73 3:83 3.5:94 4:118 4.5:165 5:255 5.5:410",
+                                     Optional calibration As String = "0:0 0.2:100 0.35:200 0.45:300 0.5:400 0.55:500 0.6:600 0.65:700") As frmPMT
         Dim f = Open(Of frmPMT)("btnPMT")
         With ScreenJob(f)
             .JobTitle = "Job" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
         End With
         f.cmbProbeType.SelectedIndex = 1 : f.txtDepth.Text = "1.5" : f.txtMu.Text = "0.33"
-        ' BX probe at 1.5 m, readings and calibration typed as P:V
-        For Each g In {(f.dgPV, "0:0 0.5:32 1:47 1.5:56 2:64 2.5:73 3:83 3.5:94 4:118 4.5:165 5:255 5.5:410"), (f.dgCal, "0:0 0.2:100 0.35:200 0.45:300 0.5:400 0.55:500 0.6:600 0.65:700")}
+        For Each g In {(f.dgPV, readings), (f.dgCal, calibration)}
             Dim pv = g.Item2.Split(" "c)
             For i = 0 To pv.Length - 1
                 UserTypes(g.Item1, i + 1, "p", pv(i).Split(":"c)(0)) : UserTypes(g.Item1, i + 1, "v", pv(i).Split(":"c)(1))
             Next
         Next
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub PressuremeterTest()
+        Dim f = TypedPmt()
         f.DoCalculate()
         Assert.Matches("Menard Modulus \(Em\) = [0-9.]+ ", f.lblResult.Text)
         Assert.Equal(2, f.chPMT.ChartGroups(0).ChartData(2).X.Length)
@@ -127,17 +133,7 @@ Public Class ScreensTests
     ' PMT: a test volume above the last calibration volume takes its membrane pressure from the last calibration segment, extended.
     <Fact>
     Public Sub PressuremeterTestBeyondTheCalibration()
-        Dim f = Open(Of frmPMT)("btnPMT")
-        With ScreenJob(f)
-            .JobTitle = "Job" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
-        End With
-        f.cmbProbeType.SelectedIndex = 1 : f.txtDepth.Text = "1.5" : f.txtMu.Text = "0.33"
-        For Each g In {(f.dgPV, "0:0 0.5:32 1:47 1.5:56 2:64 2.5:73 3:83 3.5:94 4:118 4.5:165 5:255 5.5:410"), (f.dgCal, "0:0 0.2:100 0.35:200")}
-            Dim pv = g.Item2.Split(" "c)
-            For i = 0 To pv.Length - 1
-                UserTypes(g.Item1, i + 1, "p", pv(i).Split(":"c)(0)) : UserTypes(g.Item1, i + 1, "v", pv(i).Split(":"c)(1))
-            Next
-        Next
+        Dim f = TypedPmt(calibration:="0:0 0.2:100 0.35:200")
         f.DoCalculate()
         ' 11th reading: 5 - (0.2 + (255 - 100) / (200 - 100) * (0.35 - 0.2)) + 1.5005
         Assert.Equal(6.07, CDbl(f.dgPV.GetData(11, "pcorr")), 2)
@@ -146,34 +142,14 @@ Public Class ScreensTests
     ' PMT: a reading typed with a letter stops the calculation with a message; the screen goes on.
     <Fact>
     Public Sub PressuremeterTestWithALetterInAReading()
-        Dim f = Open(Of frmPMT)("btnPMT")
-        With ScreenJob(f)
-            .JobTitle = "Job" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
-        End With
-        f.cmbProbeType.SelectedIndex = 1 : f.txtDepth.Text = "1.5" : f.txtMu.Text = "0.33"
-        For Each g In {(f.dgPV, "0:0 0.5:32 1:4o 1.5:56 2:64 2.5:73 3:83 3.5:94"), (f.dgCal, "0:0 0.2:100 0.35:200 0.45:300")}
-            Dim pv = g.Item2.Split(" "c)
-            For i = 0 To pv.Length - 1
-                UserTypes(g.Item1, i + 1, "p", pv(i).Split(":"c)(0)) : UserTypes(g.Item1, i + 1, "v", pv(i).Split(":"c)(1))
-            Next
-        Next
+        Dim f = TypedPmt("0:0 0.5:32 1:4o 1.5:56 2:64 2.5:73 3:83 3.5:94", "0:0 0.2:100 0.35:200 0.45:300")
         Assert.Equal(1, CloseDialogs(Sub() f.DoCalculate()))
     End Sub
 
     ' PMT: a forced elastic range one point longer than the longest window is cut to that window, as a longer one is.
     <Fact>
     Public Sub PressuremeterTestWithForcedPoints()
-        Dim f = Open(Of frmPMT)("btnPMT")
-        With ScreenJob(f)
-            .JobTitle = "Job" : .Client = "Client" : .Address = "Here" : .JobCode = "1"
-        End With
-        f.cmbProbeType.SelectedIndex = 1 : f.txtDepth.Text = "1.5" : f.txtMu.Text = "0.33"
-        For Each g In {(f.dgPV, "0:0 0.5:32 1:47 1.5:56 2:64 2.5:73 3:83 3.5:94 4:118 4.5:165 5:255 5.5:410"), (f.dgCal, "0:0 0.2:100 0.35:200 0.45:300 0.5:400 0.55:500 0.6:600 0.65:700")}
-            Dim pv = g.Item2.Split(" "c)
-            For i = 0 To pv.Length - 1
-                UserTypes(g.Item1, i + 1, "p", pv(i).Split(":"c)(0)) : UserTypes(g.Item1, i + 1, "v", pv(i).Split(":"c)(1))
-            Next
-        Next
+        Dim f = TypedPmt()
         f.chkForce.Checked = True
         f.txtPoints.Text = "9"
         f.DoCalculate()
