@@ -372,7 +372,7 @@ Public Module mdlFuncs
 					Settl_Elastic = F.B * GT_Stress / (AveSoil.Es * F.ErEs) * (1 - AveSoil.Mu ^ 2) * coef
 					Settl_Elastic = Settl_Elastic + F.B * (F.Stress - GT_Stress) / AveSoil.Es * (1 - AveSoil.Mu ^ 2) * coef
 				End If
-				ProcessText = ProcessText & "|" & Math.Round(AveSoil.Mu, 2) & "|" & Math.Round(ConvCm_To(Val(F.influH)), 2)
+				ProcessText = ProcessText & "|" & Math.Round(AveSoil.Mu, 2) & "|" & Math.Round(ConvCm_To(F.influH), 2)
 				ProcessText = ProcessText & "|" & Math.Round(I1, 3) & "|" & Math.Round(I2, 3) & "|" & Math.Round((I1 + I2) / Math.PI, 3) & "|-"
 
 			Case calcMethods.S_Rigid
@@ -396,7 +396,7 @@ Public Module mdlFuncs
 					Settl_Elastic = F.B * GT_Stress / (AveSoil.Es * F.ErEs) * (1 - AveSoil.Mu ^ 2) * coef
 					Settl_Elastic = Settl_Elastic + F.B * (F.Stress - GT_Stress) / AveSoil.Es * (1 - AveSoil.Mu ^ 2) * coef
 				End If
-				ProcessText = ProcessText & "|" & Math.Round(AveSoil.Mu, 2) & "|" & Math.Round(ConvCm_To(Val(F.influH)), 2)
+				ProcessText = ProcessText & "|" & Math.Round(AveSoil.Mu, 2) & "|" & Math.Round(ConvCm_To(F.influH), 2)
 				ProcessText = ProcessText & "|" & Math.Round(I1, 3) & "|" & Math.Round(I2, 3) & "|" & Math.Round((I1 + I2) / Math.PI, 3) & "|-"
 
 			Case calcMethods.S_Stein
@@ -442,10 +442,10 @@ Public Module mdlFuncs
 
 		ProcessText = ProcessText & "H=" & ConvCm_To(influH) & " " & getUnitStr_Length() & vbNewLine
 
-		Dim t, z, Gs, s1, s2, evaluate_z1, evaluate_z2, evaluate_Up_z1, evaluate_Up_z2 As Single
+		Dim t, z, dSc, s1, s2, evaluate_z1, evaluate_z2, evaluate_Up_z1, evaluate_Up_z2 As Single
 
 		For i As Integer = 1 To UBound(S)
-			Gs = 0 : s1 = 0 : s2 = 0
+			dSc = 0 : s1 = 0 : s2 = 0
 			If S(i).Cc > 0 Then
 				t = S(i).Z1
 				z = S(i).Z2
@@ -545,16 +545,16 @@ Public Module mdlFuncs
 
 				' Per-layer settlement in cm. It stays 0 for layers with Cc <= 0, which are
 				' skipped.
-				Gs = s1 + s2
+				dSc = s1 + s2
 
 				If evaluate_Up_z1 = -1 And evaluate_Up_z2 = -1 And evaluate_z1 = -1 And evaluate_z2 = -1 Then
 					ProcessText = ProcessText & "N/A" & vbNewLine
 				Else
-					ProcessText = ProcessText & "dSc=" & Math.Round(Gs / IIf(Units.CurrentUnitSystem = enUnitSystems.Imperial, 2.54, 1), 2) & IIf(Units.CurrentUnitSystem = enUnitSystems.Imperial, " inch", " cm") & vbNewLine
+					ProcessText = ProcessText & "dSc=" & Math.Round(dSc / IIf(Units.CurrentUnitSystem = enUnitSystems.Imperial, 2.54, 1), 2) & IIf(Units.CurrentUnitSystem = enUnitSystems.Imperial, " inch", " cm") & vbNewLine
 				End If 'NOT evaluate
 			End If 'Cc >0
 
-			Settl_Consol = Settl_Consol + Gs
+			Settl_Consol = Settl_Consol + dSc
 		Next i
 		ProcessText = ProcessText & "|" & Math.Round(Settl_Consol / IIf(Units.CurrentUnitSystem = enUnitSystems.Imperial, 2.54, 1), 2)
 	End Function
@@ -1028,10 +1028,10 @@ Public Module mdlFuncs
 			With CP
 				' Settings read as 0 fall below each group's first value and are replaced with
 				' that group's default.
-				If .SPT_Corr_Borehole < 451 Then .SPT_Corr_Borehole = calcMethods.L_BoreholeCorSPT_Method1
-				If .SPT_Corr_Depth < 301 Then .SPT_Corr_Depth = calcMethods.L_DepthCorSPT_Method2
-				If .SPT_Corr_Rod < 351 Then .SPT_Corr_Rod = calcMethods.L_RodCorSPT_Method1
-				If .SPT_Corr_Sampling < 401 Then .SPT_Corr_Sampling = calcMethods.L_SamplingCorSPT_Method1
+				If .SPT_Corr_Borehole < calcMethods.L_BoreholeCorSPT_Method1 Then .SPT_Corr_Borehole = calcMethods.L_BoreholeCorSPT_Method1
+				If .SPT_Corr_Depth < calcMethods.L_DepthCorSPT_Method1 Then .SPT_Corr_Depth = calcMethods.L_DepthCorSPT_Method2
+				If .SPT_Corr_Rod < calcMethods.L_RodCorSPT_Method1 Then .SPT_Corr_Rod = calcMethods.L_RodCorSPT_Method1
+				If .SPT_Corr_Sampling < calcMethods.L_SamplingCorSPT_Method1 Then .SPT_Corr_Sampling = calcMethods.L_SamplingCorSPT_Method1
 				If .Settl_Consol < calcMethods.S_Consol_DAS Then .Settl_Consol = calcMethods.S_Consol_DAS
 				' The default elastic method is Stein, not the first value of its group.
 				If .Settl_Elastic < calcMethods.S_ElasticAve Then .Settl_Elastic = calcMethods.S_Stein

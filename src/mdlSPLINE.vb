@@ -85,23 +85,23 @@ Module mdlSPLINE
     ''' Changes the caller's matrix. Exit Sub leaves Solx as it was.
     ''' </summary>
     Private Sub SolveEquation(ByVal t(,) As Single, ByVal n As Integer)
-        Dim N1 As Integer, I, J, K, L, K6 As Integer, M As Integer, Max1 As Single, Max2 As Integer
+        Dim N1 As Integer, I, J, K, L, RowOffset As Integer, M As Integer, Det As Single, PivotCol As Integer
         Dim S As Single
         ''SolvebyLinearEqution
         N1 = n - 1
         For J = 1 To N1
             While t(J, J) = 0 ''避免主元为零
-                K6 = K6 + 1
-                If K6 + 1 > n Then Exit Sub
+                RowOffset = RowOffset + 1
+                If RowOffset + 1 > n Then Exit Sub
                 For I = 1 To n + 1
                     S = t(J, I)
-                    t(J, I) = t(J + K6, I)
-                    t(J + K6, I) = S
+                    t(J, I) = t(J + RowOffset, I)
+                    t(J + RowOffset, I) = S
                 Next I
                 L = L + 1
             End While
             ''Dele with X(J+1)~X(n)
-            K6 = 0
+            RowOffset = 0
             For K = J + 1 To n
                 ' Runs right to left so t(K,J) keeps its value until every later column has used
                 ' it.
@@ -112,20 +112,20 @@ Module mdlSPLINE
         Next J
 
         ''Clander
-        Max1 = 1
+        Det = 1
         For I = 1 To n
-            Max1 = Max1 * t(I, I)
+            Det = Det * t(I, I)
         Next I
-        K6 = 0
+        RowOffset = 0
         For K = n To 2 Step -1
             While t(K, K) = 0 ''Avoid main element 0
-                K6 = K6 + 1
-                If K6 + K - 1 > n Then Exit Sub
+                RowOffset = RowOffset + 1
+                If RowOffset + K - 1 > n Then Exit Sub
 
                 For I = 1 To n + 1
                     S = t(K, I)
-                    t(K, I) = t(K - K6, I)
-                    t(K - K6, I) = S
+                    t(K, I) = t(K - RowOffset, I)
+                    t(K - RowOffset, I) = S
                 Next I
             End While
 
@@ -133,13 +133,13 @@ Module mdlSPLINE
                 For I = 1 To n + 1
                     If I = K Then
                         S = J
-                        Max2 = I
+                        PivotCol = I
                     Else
                         t(J, I) = t(J, I) - t(K, I) * (t(J, K) / t(K, K))
                     End If
                 Next I
                 ' Cleared after the row, because each update above reads t(J,K).
-                t(S, Max2) = 0
+                t(S, PivotCol) = 0
             Next J
         Next K
         ''End
