@@ -20,7 +20,7 @@ Public Class frmDeltaP
     ''' Enables the main-form commands that act on this form while it is active; Deactivate disables
     ''' them again.
     ''' </summary>
-    Private Sub frmAllowable_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub frmDeltaP_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         With frmMain
             .grpActions.Enabled = True
             .tbCommands.Selected = True
@@ -37,7 +37,7 @@ Public Class frmDeltaP
 
     End Sub
 
-    Private Sub frmAllowable_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+    Private Sub frmDeltaP_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
         If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
         With frmMain
             .btnDelete.Enabled = False

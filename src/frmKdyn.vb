@@ -31,7 +31,7 @@ Public Class frmKdyn
         mfMain = Nothing
     End Sub
 
-    Private Sub frmAllowable_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
+    Private Sub frmKdyn_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
         If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
         Dim mfMain As frmMain = frmMain
         With mfMain

@@ -5,7 +5,7 @@ Public Class frmKsTools
 	Private thisProject As New NovoTools.Project(False)
 	Public strNotes As String = "{no notes}"
 
-	Private Sub frmAllowable_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+	Private Sub frmKsTools_Activated(sender As Object, e As EventArgs) Handles Me.Activated
 		With frmMain
 			.grpActions.Enabled = True
 			.tbCommands.Selected = True
@@ -21,7 +21,7 @@ Public Class frmKsTools
 		End With
 
 	End Sub
-	Private Sub frmAllowable_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
+	Private Sub frmKsTools_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
 		If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
 		With frmMain
 			.btnDelete.Enabled = False

@@ -103,7 +103,7 @@ Partial Public Class frmLiquefaction
     ''' Enables the main window's commands while this form is active; Deactivate turns them off
     ''' again and switches to the projects tab.
     ''' </summary>
-    Private Sub frmAllowable_Activated(sender As System.Object, e As System.EventArgs) Handles Me.Activated
+    Private Sub frmLiquefaction_Activated(sender As System.Object, e As System.EventArgs) Handles Me.Activated
         With frmMain
             .grpActions.Enabled = True
             .tbCommands.Selected = True
@@ -119,7 +119,7 @@ Partial Public Class frmLiquefaction
         End With
     End Sub
 
-    Private Sub frmAllowable_Deactivate(sender As System.Object, e As System.EventArgs) Handles Me.Deactivate
+    Private Sub frmLiquefaction_Deactivate(sender As System.Object, e As System.EventArgs) Handles Me.Deactivate
         If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
         With frmMain
             .btnDelete.Enabled = False

@@ -277,7 +277,7 @@ Public Class frmPLT
     ''' <summary>
     ''' Enables the main form's commands while this form is active. Deactivate turns them off again.
     ''' </summary>
-    Private Sub frmAllowable_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
+    Private Sub frmPLT_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
         With frmMain
             .grpActions.Enabled = True
             .tbCommands.Selected = True
@@ -293,7 +293,7 @@ Public Class frmPLT
         End With
     End Sub
 
-    Private Sub frmAllowable_Deactivate(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Deactivate
+    Private Sub frmPLT_Deactivate(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Deactivate
         If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
         With frmMain
             .btnDelete.Enabled = False
@@ -411,10 +411,10 @@ Public Class frmPLT
         frmPreview.Show()
     End Sub
 
-    Private Sub C1ChartPLT_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chPLT.MouseUp
+    Private Sub chPLT_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chPLT.MouseUp
         ShowChartTool(chPLT)
     End Sub
-    Private Sub C1ChartPLT_ShowTooltip(ByVal sender As Object, ByVal e As C1.Win.C1Chart.ShowTooltipEventArgs) Handles chPLT.ShowTooltip
+    Private Sub chPLT_ShowTooltip(ByVal sender As Object, ByVal e As C1.Win.C1Chart.ShowTooltipEventArgs) Handles chPLT.ShowTooltip
         Dim dp As Point
         Dim x As Double, y As Double
         dp = chPLT.PointToClient(MousePosition)        ' Keep track of the mouse location.
@@ -452,7 +452,7 @@ Public Class frmPLT
 
 #Region "Form Utilities: Edit job details and Export"
 
-    Private Sub dgPV_CellChanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles dgTest.CellChanged
+    Private Sub dgTest_CellChanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles dgTest.CellChanged
         'computing average s
         CalculateRow(e.Row)
     End Sub

@@ -26,7 +26,7 @@ Public Class frmPMT
     '-----------------------------------------------------------------------------------
 
 
-    Private Sub frmAllowable_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub frmPMT_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Ribbon commands stay enabled only while this form is active.
         With frmMain
             .grpActions.Enabled = True
@@ -43,7 +43,7 @@ Public Class frmPMT
         End With
     End Sub
 
-    Private Sub frmAllowable_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+    Private Sub frmPMT_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
         If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
 
         ' Deactivation disables them again and switches to the Projects tab.
@@ -652,13 +652,13 @@ L0:
         frmPreview.Show()
     End Sub
     '--------------------------------------------------------------
-    Private Sub C1Chart1_MouseUp(ByVal sender As Object, _
+    Private Sub chPMT_MouseUp(ByVal sender As Object, _
         ByVal e As System.Windows.Forms.MouseEventArgs) _
         Handles chPMT.MouseUp
         ShowChartTool(chPMT)
     End Sub
 
-    Private Sub C1Chart1_ShowTooltip(ByVal sender As Object, _
+    Private Sub chPMT_ShowTooltip(ByVal sender As Object, _
         ByVal e As C1.Win.C1Chart.ShowTooltipEventArgs) _
         Handles chPMT.ShowTooltip
         '////////////////////////////////////////////////////////////////////////////

@@ -16,7 +16,7 @@ Public Class frmSlope
     ''' <summary>
     ''' The main toolbar buttons for this form are enabled only while it is the active form.
     ''' </summary>
-    Private Sub frmAllowable_Activated(sender As Object, e As System.EventArgs) Handles MyBase.Activated
+    Private Sub frmSlope_Activated(sender As Object, e As System.EventArgs) Handles MyBase.Activated
         With frmMain
             .grpActions.Enabled = True
             .tbCommands.Selected = True
@@ -32,7 +32,7 @@ Public Class frmSlope
         End With
     End Sub
 
-    Private Sub frmAllowable_Deactivate(sender As Object, e As EventArgs) Handles MyBase.Deactivate
+    Private Sub frmSlope_Deactivate(sender As Object, e As EventArgs) Handles MyBase.Deactivate
         If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
         With frmMain
             .btnDelete.Enabled = False
@@ -230,7 +230,7 @@ Public Class frmSlope
         Return Beta
     End Function
 
-    Private Sub picMAP_Paint(sender As Object, e As PaintEventArgs) Handles picMAPslope.Paint
+    Private Sub picMAPslope_Paint(sender As Object, e As PaintEventArgs) Handles picMAPslope.Paint
         DrawMAP(e.Graphics)
     End Sub
 
@@ -302,7 +302,7 @@ Public Class frmSlope
         End With
     End Sub
 
-    Private Sub btnCalc_Click(sender As System.Object, e As System.EventArgs) Handles btnCalculate.Click
+    Private Sub btnCalculate_Click(sender As System.Object, e As System.EventArgs) Handles btnCalculate.Click
         DoCalculate()
     End Sub
 
