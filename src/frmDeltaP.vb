@@ -134,9 +134,9 @@ Public Class frmDeltaP
         Dim sngDepth As Single              '-- depth of calculation, convert to length unit
         Dim sngDelta As Single
 
-        Dim sngDelta_2 As Single
+        Dim sngZ As Single
 
-        Dim sngSiden As Single
+        Dim sngStep As Single
         Dim strProcess As String
         If blnIsloading Then Exit Sub
         If ValidateData() = False Then Exit Sub
@@ -150,30 +150,30 @@ Public Class frmDeltaP
         ClearChart()
 
         With c1chartDP
-            Dim udttFoundation2 As Foundation   '-- foundation information
+            Dim udttFoundation As Foundation   '-- foundation information
 
-            udttFoundation2.B = ConvTo_cm(Val(txtB.Text))
-            udttFoundation2.L = ConvTo_cm(Val(txtL.Text))
-            udttFoundation2.Stress = ConvTo_kgcm2(Val(txtQ.Text))
+            udttFoundation.B = ConvTo_cm(Val(txtB.Text))
+            udttFoundation.L = ConvTo_cm(Val(txtL.Text))
+            udttFoundation.Stress = ConvTo_kgcm2(Val(txtQ.Text))
             ' The footing chart runs to five footing widths below the base; the wall chart runs to
             ' the wall height.
-            sngDepth = IIf(blnIsFootingStress, 5 * udttFoundation2.B, ConvTo_cm(Val(txtWallH.Text)))
+            sngDepth = IIf(blnIsFootingStress, 5 * udttFoundation.B, ConvTo_cm(Val(txtWallH.Text)))
             If sngDepth = 0 Then Exit Sub
 
             ' Twenty steps give 21 depths from 0 to the full depth. Example: H = 600 cm gives a
             ' step of 30 cm.
-            sngSiden = sngDepth / 20
-            For sngDelta_2 = 0 To sngDepth Step sngSiden
-                .ChartGroups(0).ChartData(0).Y.Add(ConvCm_To(sngDelta_2))
+            sngStep = sngDepth / 20
+            For sngZ = 0 To sngDepth Step sngStep
+                .ChartGroups(0).ChartData(0).Y.Add(ConvCm_To(sngZ))
                 With dgDetails
                     .Rows.Count = .Rows.Count + 1
-                    .SetData(.Rows.Count - 1, 0, Math.Round(ConvCm_To(sngDelta_2), 2))
+                    .SetData(.Rows.Count - 1, 0, Math.Round(ConvCm_To(sngZ), 2))
                 End With
 
                 If blnIsFootingStress Then
                     .Legend.Visible = False
                     ' Combo item 0 or 1 maps to method 1 or 2 of DeltaP.
-                    sngDelta = DeltaP(udttFoundation2, cmbMethods.SelectedIndex + 1, sngDelta_2, strProcess)
+                    sngDelta = DeltaP(udttFoundation, cmbMethods.SelectedIndex + 1, sngZ, strProcess)
                     .ChartGroups(0).ChartData(0).X.Add(ConvKgcm2_To(sngDelta, False))
                     With dgDetails
                         '-- print info here
@@ -189,20 +189,20 @@ Public Class frmDeltaP
                         ' dimensionless, so the raw text can be used in either unit system. The
                         ' load per foot or per metre is divided by 30.48 or 100 to give kgf per
                         ' cm. Example: 1000 kgf/m becomes 10 kgf/cm.
-                        sngDelta = DeltaPWall(1, ConvTo_cm(Val(txtWallH.Text)), Val(txtX.Text) / Val(txtWallH.Text), sngDelta_2 / ConvTo_cm(Val(txtWallH.Text)), ConvTo_kgf(Val(txtWallQ.Text)) / IIf(Units.CurrentUnitSystem = enUnitSystems.Imperial, 30.48, 100), 0, strProcess)
+                        sngDelta = DeltaPWall(1, ConvTo_cm(Val(txtWallH.Text)), Val(txtX.Text) / Val(txtWallH.Text), sngZ / ConvTo_cm(Val(txtWallH.Text)), ConvTo_kgf(Val(txtWallQ.Text)) / IIf(Units.CurrentUnitSystem = enUnitSystems.Imperial, 30.48, 100), 0, strProcess)
                     Else
                         ' Strip load: distances and depth are in cm and q is in kg/cm². This
                         ' matches the units DeltaPWall expects for load type 2.
-                        sngDelta = DeltaPWall(2, ConvTo_cm(Val(txtWallH.Text)), ConvTo_cm(Val(txtX.Text)), sngDelta_2, ConvTo_kgcm2(Val(txtWallQ.Text)), ConvTo_cm(Val(txtWallB.Text)), strProcess)
+                        sngDelta = DeltaPWall(2, ConvTo_cm(Val(txtWallH.Text)), ConvTo_cm(Val(txtX.Text)), sngZ, ConvTo_kgcm2(Val(txtWallQ.Text)), ConvTo_cm(Val(txtWallB.Text)), strProcess)
                     End If
                     ' Rankine active coefficient Ka = tan²(45° − φ/2), with φ entered in degrees.
                     ' Pressure = Ka·γ·z, with γ in kg/cm³ and z in cm, giving kg/cm². Example: φ =
                     ' 30° gives Ka = 1/3, so γ = 0.0018 and z = 300 give 0.18.
-                    sngPagh = Math.Tan(Math.PI / 4 - Val(txtFi.Text) * Math.PI / 180 / 2) ^ 2 * sngDelta_2 * ConvTo_kgcm3(Val(txtGamma.Text))
+                    sngPagh = Math.Tan(Math.PI / 4 - Val(txtFi.Text) * Math.PI / 180 / 2) ^ 2 * sngZ * ConvTo_kgcm3(Val(txtGamma.Text))
                     .ChartGroups(0).ChartData(1).X.Add(ConvKgcm2_To(sngDelta, False))
                     .ChartGroups(0).ChartData(2).X.Add(ConvKgcm2_To(sngPagh, False))
-                    .ChartGroups(0).ChartData(1).Y.Add(ConvCm_To(sngDelta_2))
-                    .ChartGroups(0).ChartData(2).Y.Add(ConvCm_To(sngDelta_2))
+                    .ChartGroups(0).ChartData(1).Y.Add(ConvCm_To(sngZ))
+                    .ChartGroups(0).ChartData(2).Y.Add(ConvCm_To(sngZ))
 
                     ' Series 0 is the total, series 1 the surcharge and series 2 the Rankine
                     ' pressure; all three share the same depths.
@@ -336,7 +336,7 @@ Public Class frmDeltaP
         ' Three rows are allocated; footing output uses only the first two.
         Dim tableParams As New C1.C1Preview.RenderTable(3, 2)
         Dim rImg As New C1.C1Preview.RenderImage
-        Dim rr As C1.C1Preview.C1PrintDocument = frmPreview.c1PrnDoc
+        Dim mdoc As C1.C1Preview.C1PrintDocument = frmPreview.c1PrnDoc
         If blnIsFootingStress Then
             frmPreview.InitPrintDoc("Stress Distribution Below Footing", thisProject)
         Else
@@ -363,11 +363,11 @@ Public Class frmDeltaP
             rImg.Y = 8
             rImg.Width = 13
             rImg.BreakBefore = C1.C1Preview.BreakEnum.Page
-            rr.Body.Children.Add(rImg)
+            mdoc.Body.Children.Add(rImg)
 
         End If
         tableParams.BreakBefore = C1.C1Preview.BreakEnum.Page
-        rr.Body.Children.Add(tableParams)
+        mdoc.Body.Children.Add(tableParams)
         '-- add in the notes
         textParagraph = New C1.C1Preview.RenderText(strNotes)
         ' Wall notes are written only for a strip load; otherwise, and for a footing, the
@@ -382,23 +382,23 @@ Public Class frmDeltaP
         textParagraph.BreakBefore = C1.C1Preview.BreakEnum.Page
         textParagraph.BreakAfter = C1.C1Preview.BreakEnum.Column
         textParagraph.Style.Font = New Font("Tahoma", 10, FontStyle.Regular, GraphicsUnit.Pixel)
-        rr.Body.Children.Add(textParagraph)
+        mdoc.Body.Children.Add(textParagraph)
 
         '-- add in details
         tableParams = CreatTableFromFlexgrid(dgDetails, 2, 5.5, 17)
         tableParams.BreakAfter = C1.C1Preview.BreakEnum.Page
-        rr.Body.Children.Add(tableParams)
+        mdoc.Body.Children.Add(tableParams)
 
         Dim rImageGr As New C1.C1Preview.RenderImage(myProject.GenerateImageFromChart(c1chartDP, 1.5, False))
         rImageGr.BreakBefore = C1.C1Preview.BreakEnum.Page
         rImageGr.BreakAfter = C1.C1Preview.BreakEnum.Column
         rImageGr.X = 2.3
         rImageGr.Y = 3.3
-        rr.Body.Children.Add(rImageGr)
+        mdoc.Body.Children.Add(rImageGr)
 
         On Error Resume Next
-        rr.Generate()
-        rr = Nothing
+        mdoc.Generate()
+        mdoc = Nothing
         frmPreview.Show()
     End Sub
 

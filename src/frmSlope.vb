@@ -114,7 +114,7 @@ Public Class frmSlope
 
     Public Sub DoCalculate()
         Dim fiUP, fiDn, AlphaUP, AlphaDn As Single
-        Dim v1, v2, v3, v4 As Single
+        Dim sngBetaFiUp, sngBetaFiDn, v3, v4 As Single
         Dim fi, Alpha As Single
         fi = Val(txtSoilFi.Text)
         ' sngAlpha is kept in a field because DrawMAP and Paint read it later.
@@ -139,26 +139,26 @@ Public Class frmSlope
         ' The safety factor scales Ns up. ValidateData refuses an empty or zero box.
         Ns *= Val(txtSafetyFactor.Text)
         ' NOTE> At first read 4 data for 4 different points (right and left side of condition beta>fi)
-        Dim sngBetaAde, sngBetaOder, sngBetaFiDnAdeDn, sngBetaFiDnAdeUP As Single
-        sngBetaAde = getBeta(Ns, fiUP, AlphaUP)
-        sngBetaOder = getBeta(Ns, fiUP, AlphaDn)
-        sngBetaFiDnAdeUP = getBeta(Ns, fiDn, AlphaUP)
-        sngBetaFiDnAdeDn = getBeta(Ns, fiDn, AlphaDn)
+        Dim sngBetaFiUpAlphaUp, sngBetaFiUpAlphaDn, sngBetaFiDnAlphaDn, sngBetaFiDnAlphaUp As Single
+        sngBetaFiUpAlphaUp = getBeta(Ns, fiUP, AlphaUP)
+        sngBetaFiUpAlphaDn = getBeta(Ns, fiUP, AlphaDn)
+        sngBetaFiDnAlphaUp = getBeta(Ns, fiDn, AlphaUP)
+        sngBetaFiDnAlphaDn = getBeta(Ns, fiDn, AlphaDn)
         ' -1000 means a chart row could not be read (getBeta has shown why), so no angle is given.
-        If sngBetaAde = -1000 Or sngBetaOder = -1000 Or sngBetaFiDnAdeUP = -1000 Or sngBetaFiDnAdeDn = -1000 Then Me.Cursor = Cursors.Default : Exit Sub
+        If sngBetaFiUpAlphaUp = -1000 Or sngBetaFiUpAlphaDn = -1000 Or sngBetaFiDnAlphaUp = -1000 Or sngBetaFiDnAlphaDn = -1000 Then Me.Cursor = Cursors.Default : Exit Sub
 
         ' -2 means the chart has no row for that fi, for example fiDn = 50 when fi = 45. The fiUP
         ' values are reused in its place.
-        If sngBetaFiDnAdeUP = -2 Then sngBetaFiDnAdeUP = sngBetaAde
-        If sngBetaFiDnAdeDn = -2 Then sngBetaFiDnAdeDn = sngBetaOder
+        If sngBetaFiDnAlphaUp = -2 Then sngBetaFiDnAlphaUp = sngBetaFiUpAlphaUp
+        If sngBetaFiDnAlphaDn = -2 Then sngBetaFiDnAlphaDn = sngBetaFiUpAlphaDn
 
         ' NOTE>> interpolating -- first interpolate coupling for alpha, second for fi
-        v1 = sngBetaAde + (sngBetaOder - sngBetaAde) * (sngAlpha - AlphaUP) / (AlphaDn - AlphaUP)
+        sngBetaFiUp = sngBetaFiUpAlphaUp + (sngBetaFiUpAlphaDn - sngBetaFiUpAlphaUp) * (sngAlpha - AlphaUP) / (AlphaDn - AlphaUP)
         ' Both fi rows are interpolated in alpha first. The fi interpolation below then blends
         ' them into one beta.
-        v2 = sngBetaFiDnAdeUP + (sngBetaFiDnAdeDn - sngBetaFiDnAdeUP) * (sngAlpha - AlphaUP) / (AlphaDn - AlphaUP)
+        sngBetaFiDn = sngBetaFiDnAlphaUp + (sngBetaFiDnAlphaDn - sngBetaFiDnAlphaUp) * (sngAlpha - AlphaUP) / (AlphaDn - AlphaUP)
         ' For fi = 32, the weight of the fiDn row is (32 - 30) / 5 = 0.4.
-        sngBeta = v1 + (v2 - v1) * (fi - fiUP) / (fiDn - fiUP)
+        sngBeta = sngBetaFiUp + (sngBetaFiDn - sngBetaFiUp) * (fi - fiUP) / (fiDn - fiUP)
 
         lblNs.Text = "Ns = " & Math.Round(Ns, 2) & " (see ref.)"
         ' -2 survives only when no chart row was found, so it is shown as "?".
