@@ -138,9 +138,8 @@ Partial Public Class frmLiquefaction
   Private Sub ThisFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
     Dim IntReply As Integer
     If blnDeleted Then Exit Sub
-    ' AbortRetryIgnore plus OkCancel adds up to the YesNoCancel buttons. Yes saves, No closes
-    ' without saving, and Cancel keeps the window open.
-    IntReply = MsgBox(mdlFuncs.getResourceString(getResourceString(7830)) + getResourceString(7854), MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.OkCancel + MsgBoxStyle.Question, getResourceString(8044))
+    ' Yes saves, No closes without saving, and Cancel keeps the window open.
+    IntReply = MsgBox(mdlFuncs.getResourceString(getResourceString(7830)) + getResourceString(7854), MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, getResourceString(8044))
     If IntReply = MsgBoxResult.Yes Then
       ' If the save fails, the window stays open.
       e.Cancel = Not DoSave(False)

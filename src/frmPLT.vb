@@ -434,7 +434,7 @@ Public Class frmPLT
         If blnDeleted Then Exit Sub
         Dim ans As Integer = MsgBox(getResourceString("save_close") & vbCrLf & vbCrLf & _
         "YES : Save data and then close" & vbCrLf & "NO : Close without saving" & vbCrLf & _
-        "CANCEL : Do not close the form", MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question, "Close")
+        "CANCEL : Do not close the form", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, "Close")
         If ans = MsgBoxResult.Yes Then
             e.Cancel = Not DoSave()
         ElseIf ans = MsgBoxResult.Cancel Then

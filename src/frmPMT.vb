@@ -681,14 +681,11 @@ L0:
         Handles MyBase.FormClosing
         ' After a delete there is nothing left to save, so the prompt is skipped.
         If blnDeleted Then Exit Sub
-        ' AbortRetryIgnore Or OkCancel is 2 Or 1 = 3, the Yes/No/Cancel button set the answers
-        ' below test for.
         Dim ans As Integer = MsgBox(getResourceString("save_close") _
             & vbCrLf & vbCrLf & "YES : Save data and then close" _
             & vbCrLf & "NO : Close without saving" & vbCrLf & _
             "CANCEL : Do not close the form", _
-            MsgBoxStyle.AbortRetryIgnore Or _
-            MsgBoxStyle.OkCancel Or _
+            MsgBoxStyle.YesNoCancel Or _
             MsgBoxStyle.Question, "Close")
         ' Yes keeps the form open when DoSave fails; No closes without saving.
         If ans = MsgBoxResult.Yes Then
