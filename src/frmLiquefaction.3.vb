@@ -22,7 +22,7 @@ Partial Public Class frmLiquefaction
         If blnSaveAs = True Then
             ' With -1 the lookup below finds no row, so save-as always takes the insert path.
             Me.ProjectID = -1
-            MsgBox(getResourceString(rsVALIDATION_TYPE_JOB_INFO), MsgBoxStyle.Exclamation)
+            MsgBox(getResourceString(rsSaveAs), MsgBoxStyle.Exclamation)
             DoEditJobInfo()
         End If
         Try
@@ -70,7 +70,7 @@ Partial Public Class frmLiquefaction
                             SqlText(txtGWL.Text) & "'," & _
                             SqlNumber(Val(txtPGA.Text)) & "," & _
                             SqlNumber(Val(txtMinSF.Text)) & "," & _
-                            Val(cmbMethod.SelectedIndex) & "," & _
+                            cmbMethod.SelectedIndex & "," & _
                             SqlNumber(Val(txtM.Text)) & "," & _
                             cmbMSF.SelectedIndex & "," & _
                             IIf(optSPT.Checked, 0, IIf(optVs.Checked, 1, 2)) & "," & _
@@ -81,15 +81,15 @@ Partial Public Class frmLiquefaction
             ' The details are written under the saved record's ID, so save-as writes them to the
             ' new project and leaves the old one as it was.
             DB_ExecuteCommand("DELETE FROM LiquefactionDetails WHERE ProjectID=" & Me.ProjectID)
-            ' Row 0 and the last grid row are never saved. A row is written only when columns 2
-            ' and 4 both hold data.
+            ' Row 0 and the last grid row are never saved. A row is written only when the "to"
+            ' and gama columns both hold data.
             For l As Int32 = 1 To dgSoilLayers.Rows.Count - 2
-                If dgSoilLayers.GetData(l, 2) IsNot Nothing And dgSoilLayers.GetData(l, 4) IsNot Nothing Then
+                If dgSoilLayers.GetData(l, enmSoilLayers.to) IsNot Nothing And dgSoilLayers.GetData(l, enmSoilLayers.gama) IsNot Nothing Then
                     strDetail = "INSERT INTO LiquefactionDetails (ProjectID,ID1,ID2,detailCode,Z,N_60) VALUES ("
-                    ' Columns map as ID1=6, ID2=5, detailCode=7, Z=4, N_60=3; empty cells become
-                    ' NULL.
-                    strDetail &= Me.ProjectID & "," & SqlNumber(dgSoilLayers.GetData(l, 6)) & "," & SqlNumber(dgSoilLayers.GetData(l, 5)) & "," & SqlNumber(dgSoilLayers.GetData(l, 7)) & _
-                                 "," & SqlNumber(dgSoilLayers.GetData(l, 4)) & "," & SqlNumber(dgSoilLayers.GetData(l, 3)) & ")"
+                    ' Columns map as ID1=d50, ID2=fc, detailCode=7, Z=gama, N_60=3; empty cells
+                    ' become NULL.
+                    strDetail &= Me.ProjectID & "," & SqlNumber(dgSoilLayers.GetData(l, enmSoilLayers.d50)) & "," & SqlNumber(dgSoilLayers.GetData(l, enmSoilLayers.fc)) & "," & SqlNumber(dgSoilLayers.GetData(l, 7)) & _
+                                 "," & SqlNumber(dgSoilLayers.GetData(l, enmSoilLayers.gama)) & "," & SqlNumber(dgSoilLayers.GetData(l, 3)) & ")"
 
                     DB_ExecuteCommand(strDetail)
                 End If
@@ -222,7 +222,7 @@ Partial Public Class frmLiquefaction
         Return sngC_N * sngC_d * sngC_b * sngC_s
     End Function
     Private Function getCRR_ByFineContent(ByVal sngZ As Single, ByVal sngMy_SPT As Single) As Single
-        Dim sngFineContent As Single
+        Dim sngFcWeight As Single
         Dim CRR_Sand As Single, CRR_ML As Single, CRR_CL As Single
         ' All three curves are evaluated on every call. At a blow count of 0 each one starts near
         ' 0.05.
@@ -234,13 +234,13 @@ Partial Public Class frmLiquefaction
         ElseIf getFC(sngZ) <= 15 Then
             ' The weight runs from 0 at FC 5 to 1 at FC 15, so FC 10 lands halfway between
             ' CRR_Sand and CRR_CL.
-            sngFineContent = (getFC(sngZ) - 5) / 10
-            Return CRR_Sand + sngFineContent * (CRR_CL - CRR_Sand)
+            sngFcWeight = (getFC(sngZ) - 5) / 10
+            Return CRR_Sand + sngFcWeight * (CRR_CL - CRR_Sand)
         ElseIf getFC(sngZ) <= 35 Then
             ' At FC 15 this branch gives CRR_CL, the same as the branch above, so the curve has no
             ' jump.
-            sngFineContent = (getFC(sngZ) - 15) / 20
-            Return CRR_CL + sngFineContent * (CRR_ML - CRR_CL)
+            sngFcWeight = (getFC(sngZ) - 15) / 20
+            Return CRR_CL + sngFcWeight * (CRR_ML - CRR_CL)
         Else
             Return CRR_ML
         End If

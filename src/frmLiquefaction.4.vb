@@ -284,22 +284,22 @@ Partial Public Class frmLiquefaction
         sngDr = Math.Min(90, sngDr)
         sngDr = Math.Max(40, sngDr)
         Dim sngVertStrain As Single
-        Dim sngDr40To50 As Single = 0.15625
-        Dim sngDr50To60 As Single = 0.2
-        Dim sngDr60To70 As Single = 0.2625
-        Dim sngDr70To80 As Single = 0.3375
-        Dim sngDr80To90 As Single = 0.43125
-        Dim sngDr90 As Single = 0.55
+        Dim sngCoefDr90 As Single = 0.15625
+        Dim sngCoefDr80 As Single = 0.2
+        Dim sngCoefDr70 As Single = 0.2625
+        Dim sngCoefDr60 As Single = 0.3375
+        Dim sngCoefDr50 As Single = 0.43125
+        Dim sngCoefDr40 As Single = 0.55
         If sngDr >= 40 And sngDr < 50 Then
-            sngVertStrain = sngDr90 + (sngDr - 40) / 10 * (sngDr80To90 - sngDr90)
+            sngVertStrain = sngCoefDr40 + (sngDr - 40) / 10 * (sngCoefDr50 - sngCoefDr40)
         ElseIf sngDr >= 50 And sngDr < 60 Then
-            sngVertStrain = sngDr80To90 + (sngDr - 50) / 10 * (sngDr70To80 - sngDr80To90)
+            sngVertStrain = sngCoefDr50 + (sngDr - 50) / 10 * (sngCoefDr60 - sngCoefDr50)
         ElseIf sngDr >= 60 And sngDr < 70 Then
-            sngVertStrain = sngDr70To80 + (sngDr - 60) / 10 * (sngDr60To70 - sngDr70To80)
+            sngVertStrain = sngCoefDr60 + (sngDr - 60) / 10 * (sngCoefDr70 - sngCoefDr60)
         ElseIf sngDr >= 70 And sngDr < 80 Then
-            sngVertStrain = sngDr60To70 + (sngDr - 70) / 10 * (sngDr50To60 - sngDr60To70)
+            sngVertStrain = sngCoefDr70 + (sngDr - 70) / 10 * (sngCoefDr80 - sngCoefDr70)
         ElseIf sngDr >= 80 And sngDr <= 90 Then
-            sngVertStrain = sngDr50To60 + (sngDr - 80) / 10 * (sngDr40To50 - sngDr50To60)
+            sngVertStrain = sngCoefDr80 + (sngDr - 80) / 10 * (sngCoefDr90 - sngCoefDr80)
         End If
         sngVertStrain = sngVertStrain * sngGammaMax
         getVertStrain = sngVertStrain

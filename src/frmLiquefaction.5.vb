@@ -10,14 +10,14 @@ Partial Public Class frmLiquefaction
     ''' DoCalculate passes it; the layer depths are in the screen's length unit).
     ''' </summary>
     Private Function getD50(Z As Single) As Single
-        Dim D50A, D50B As Single
+        Dim sngBottom, sngTop As Single
         For i As Integer = 1 To dgSoilLayers.Rows.Count - 1
-            D50B = ConvTo_cm(Val(dgSoilLayers.GetData(i, enmSoilLayers.z1))) / 100
-            D50A = ConvTo_cm(Val(dgSoilLayers.GetData(i, enmSoilLayers.to))) / 100
+            sngTop = ConvTo_cm(Val(dgSoilLayers.GetData(i, enmSoilLayers.z1))) / 100
+            sngBottom = ConvTo_cm(Val(dgSoilLayers.GetData(i, enmSoilLayers.to))) / 100
             ' Bounds are inclusive and the first matching row wins, so a depth on a shared
             ' boundary takes the upper layer's D50. If no row spans Z, the function returns 0. Row
             ' 0 is the header, so the loop starts at 1.
-            If Z >= D50B And Z <= D50A Then
+            If Z >= sngTop And Z <= sngBottom Then
                 getD50 = Val(dgSoilLayers.GetData(i, enmSoilLayers.d50))
                 Exit For
             End If
@@ -27,11 +27,11 @@ Partial Public Class frmLiquefaction
     ''' Same lookup as getD50, returning fines content; also 0 when no layer spans Z.
     ''' </summary>
     Private Function getFC(Z As Single) As Single
-        Dim a1, a2 As Single
+        Dim sngBottom, sngTop As Single
         For i As Integer = 1 To dgSoilLayers.Rows.Count - 1
-            a2 = ConvTo_cm(Val(dgSoilLayers.GetData(i, enmSoilLayers.z1))) / 100
-            a1 = ConvTo_cm(Val(dgSoilLayers.GetData(i, enmSoilLayers.to))) / 100
-            If Z >= a2 And Z <= a1 Then
+            sngTop = ConvTo_cm(Val(dgSoilLayers.GetData(i, enmSoilLayers.z1))) / 100
+            sngBottom = ConvTo_cm(Val(dgSoilLayers.GetData(i, enmSoilLayers.to))) / 100
+            If Z >= sngTop And Z <= sngBottom Then
                 getFC = Val(dgSoilLayers.GetData(i, enmSoilLayers.fc))
                 Exit For
             End If
@@ -146,8 +146,9 @@ Partial Public Class frmLiquefaction
         cmbMethod.SelectedIndex = 0
         cmbMSF.SelectedIndex = 0
 
-        ' A zero ProjectID means none was passed in, so the latest liquefaction record is opened.
-        If ProjectID = 0 Then ProjectID = DB_GetScalar(enmSQL.GetMaxLiquefactionID)
+        ' A zero ProjectID means none was passed in, so the screen opens as a new project under
+        ' the next free ID.
+        If ProjectID = 0 Then ProjectID = DB_GetScalar(enmSQL.GetNextLiquefactionID)
 
         LoadProjectData()
 

@@ -90,9 +90,9 @@ Partial Public Class frmLiquefaction
         Public Const lblto As String = "lyrbottom"
         Public Const gama As String = "density"
     End Class
-    Private Const rsVALIDATION_TYPE_JOB_INFO As String = "saveas"
+    Private Const rsSaveAs As String = "saveas"
     Friend NotInheritable Class enmSQL
-        Public Const GetMaxLiquefactionID As String = "SELECT Max(ProjectID)+1 FROM Liquefaction"
+        Public Const GetNextLiquefactionID As String = "SELECT Max(ProjectID)+1 FROM Liquefaction"
     End Class
 
     Public Sub DoEditJobInfo()
