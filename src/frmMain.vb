@@ -45,7 +45,7 @@ Public Class frmMain
 			Me.Opacity = 100
 
 			LoadLanguageUI()
-			DBtype = Val(GetSetting(strSoftwareName, "CP", "DBtype", 1))
+			DBtype = Val(GetSetting(strSoftwareName, "CP", "DBtype", enDBtype.Access))
 			strSQL_ServerName = GetSetting(strSoftwareName, "CP", "ServerName", "(local)")
 			TestConnection(True, True)
 
@@ -82,27 +82,27 @@ Public Class frmMain
 			CP.StressRatioForDeltaP = Val(GetSetting(strSoftwareName, "CP", "StressRatioForDeltaP", 0.15))
 			If CP.StressRatioForDeltaP = 0 Then CP.StressRatioForDeltaP = 0.15
 
-			CP.DeltaP_for_H = Val(GetSetting(strSoftwareName, "CP", "DeltaP_for_H", 1))
+			CP.DeltaP_for_H = Val(GetSetting(strSoftwareName, "CP", "DeltaP_for_H", calcMethods.Dp_Uniform))
 			If CP.DeltaP_for_H = 0 Then CP.DeltaP_for_H = calcMethods.Dp_Uniform
-			CP.DeltaP_for_Se = Val(GetSetting(strSoftwareName, "CP", "DeltaP_for_Se", 1))
+			CP.DeltaP_for_Se = Val(GetSetting(strSoftwareName, "CP", "DeltaP_for_Se", calcMethods.Dp_Uniform))
 			If CP.DeltaP_for_Se = 0 Then CP.DeltaP_for_Se = calcMethods.Dp_Uniform
-			CP.DeltaP_for_Sc = Val(GetSetting(strSoftwareName, "CP", "DeltaP_for_Sc", 2))
+			CP.DeltaP_for_Sc = Val(GetSetting(strSoftwareName, "CP", "DeltaP_for_Sc", calcMethods.Dp_2_1))
 			If CP.DeltaP_for_Sc = 0 Then CP.DeltaP_for_Sc = calcMethods.Dp_2_1
 
-			CP.Settl_Elastic = Val(GetSetting(strSoftwareName, "CP", "Settl_Elastic", 103))
+			CP.Settl_Elastic = Val(GetSetting(strSoftwareName, "CP", "Settl_Elastic", calcMethods.S_Stein))
 			If CP.Settl_Elastic = 0 Then CP.Settl_Elastic = calcMethods.S_Stein
 			' CBool and CSng throw on a stored string they cannot read. That lands in the handler
 			' below, which ends the program.
 			blnApplySPTcorrections = CBool(GetSetting(strSoftwareName, "CP", "blnApplySPTcorrections", True.ToString))
-			CP.SPT_Corr_Depth = Val(GetSetting(strSoftwareName, "CP", "SPT_Corr_Depth", 301))
-			CP.SPT_Corr_Borehole = Val(GetSetting(strSoftwareName, "CP", "SPT_Corr_Borehole", 451))
-			CP.SPT_Corr_Rod = Val(GetSetting(strSoftwareName, "CP", "SPT_Corr_Rod", 351))
-			CP.SPT_Corr_Sampling = Val(GetSetting(strSoftwareName, "CP", "SPT_Corr_Sampling", 401))
+			CP.SPT_Corr_Depth = Val(GetSetting(strSoftwareName, "CP", "SPT_Corr_Depth", calcMethods.L_DepthCorSPT_Method1))
+			CP.SPT_Corr_Borehole = Val(GetSetting(strSoftwareName, "CP", "SPT_Corr_Borehole", calcMethods.L_BoreholeCorSPT_Method1))
+			CP.SPT_Corr_Rod = Val(GetSetting(strSoftwareName, "CP", "SPT_Corr_Rod", calcMethods.L_RodCorSPT_Method1))
+			CP.SPT_Corr_Sampling = Val(GetSetting(strSoftwareName, "CP", "SPT_Corr_Sampling", calcMethods.L_SamplingCorSPT_Method1))
 
 
-			CP.Settl_Consol = Val(GetSetting(strSoftwareName, "CP", "Settl_Consol", 105))
-			CP.Bearing_SingleLayer = Val(GetSetting(strSoftwareName, "CP", "Bearing_SingleLayer", 201))
-			CP.Bearing_MultiLayer = Val(GetSetting(strSoftwareName, "CP", "Bearing_MultiLayer", 201))
+			CP.Settl_Consol = Val(GetSetting(strSoftwareName, "CP", "Settl_Consol", calcMethods.S_Consol_DAS))
+			CP.Bearing_SingleLayer = Val(GetSetting(strSoftwareName, "CP", "Bearing_SingleLayer", calcMethods.B_Hansen))
+			CP.Bearing_MultiLayer = Val(GetSetting(strSoftwareName, "CP", "Bearing_MultiLayer", calcMethods.B_Hansen))
 			CP.ApplyRbForHansen = CBool(GetSetting(strSoftwareName, "CP", "ApplyRbForHansen", False.ToString))
 			CP.IgnoreSeWhenConsolidation = CBool(GetSetting(strSoftwareName, "CP", "IgnoreSeWhenConsolidation", False.ToString))
 
@@ -172,7 +172,7 @@ Public Class frmMain
 		SaveSetting(strSoftwareName, "CP", "Bearing_MultiLayer", CP.Bearing_MultiLayer)
 
 	End Sub
-	Private Sub btnAboutME_Click(sender As Object, e As EventArgs) Handles btnAboutGallaRa.Click
+	Private Sub btnAboutGallaRa_Click(sender As Object, e As EventArgs) Handles btnAboutGallaRa.Click
 		' With no stored culture the default is empty, which opens the second address.
 		If GetSetting(strSoftwareName, "Language", "UIculture", "") = "fa-IR" Then
 			Process.Start("http://www.vendor-regional.example")
@@ -543,7 +543,7 @@ Public Class frmMain
 	''' IsSaveAs is True when called from the copy button. Resume Next means a missing child form
 	''' still writes the log line and restores the cursor.
 	''' </summary>
-	Private Sub save_1(Optional ByVal IsSaveAs As Boolean = False)
+	Private Sub SaveChildForm(Optional ByVal IsSaveAs As Boolean = False)
 		On Error Resume Next
 		System.IO.File.AppendAllText(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\peysanj.lg2", " ACTION :: Save @ " & Now.TimeOfDay.ToString & vbCrLf)
 		Me.Cursor = Cursors.WaitCursor
@@ -575,7 +575,7 @@ Public Class frmMain
 		Me.Refresh()
 	End Sub
 
-	Private Sub btnUnits_Click(sender As Object, e As EventArgs) Handles lblUnitsSystem.Click
+	Private Sub lblUnitsSystem_Click(sender As Object, e As EventArgs) Handles lblUnitsSystem.Click
 		Try
 			Dim xfrm As New frmOptions
 			xfrm.TabControl1.SelectedIndex = 3
@@ -612,11 +612,11 @@ Public Class frmMain
 	End Sub
 
 	Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
-		save_1()
+		SaveChildForm()
 	End Sub
 
 	Private Sub btnCopy_Click(sender As Object, e As EventArgs) Handles btnCopy.Click
-		save_1(True)
+		SaveChildForm(True)
 	End Sub
 
 	Private Sub mnuLicenseInfo_Click(sender As Object, e As EventArgs) Handles mnuLicenseInfo.Click

@@ -189,11 +189,11 @@ Public Class frmOpen
     Private Function getUnitsSystemText(ByVal int_Units As Byte) As String
         getUnitsSystemText = Nothing
         Select Case int_Units
-            Case 0
+            Case enUnitSystems.Metric_Asia
                 getUnitsSystemText = "Metric (kg,cm)"
-            Case 1
+            Case enUnitSystems.Metric_America
                 getUnitsSystemText = "Metric (kN,m)"
-            Case 2
+            Case enUnitSystems.Imperial
                 getUnitsSystemText = "US Customary (lb,ft)"
         End Select
     End Function

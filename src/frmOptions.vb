@@ -289,7 +289,7 @@ Public Class frmOptions
         End Try
     End Sub
 
-    Private Sub optDBpeysanj_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optDBSQL2000.CheckedChanged, optDB_Access.CheckedChanged, optDBMySQL.CheckedChanged
+    Private Sub optDB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optDBSQL2000.CheckedChanged, optDB_Access.CheckedChanged, optDBMySQL.CheckedChanged
         SetPath()
     End Sub
 
@@ -301,8 +301,7 @@ Public Class frmOptions
                 btnBrowseDB.Enabled = True
                 btnBackup.Enabled = True
                 lblpath.Text = "Access database path :"
-                Dim AccessPath As String = GetSetting(strSoftwareName, "CP", "Access_FilePath", My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\PEYSANJ4.MDB")
-                txtServer.Text = AccessPath
+                txtServer.Text = GetSetting(strSoftwareName, "CP", "Access_FilePath", My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\PEYSANJ4.MDB")
             Else
                 txtServer.ReadOnly = False
                 btnBrowseDB.Enabled = False
@@ -350,7 +349,7 @@ Public Class frmOptions
         End Try
     End Sub
 
-    Private Sub lnkReset_LinkClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackup.Click
+    Private Sub btnBackup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackup.Click
         Try
 
             MsgBox(getResourceString("db_backup"), MsgBoxStyle.Information)
@@ -372,7 +371,7 @@ Public Class frmOptions
     Private Sub cmbUnits_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbUnits.SelectedIndexChanged
 
         Select Case cmbUnits.SelectedIndex
-            Case 0
+            Case enUnitSystems.Metric_Asia
                 txtWmin.Text = 0.3
                 txtWmax.Text = 3
                 txtWstep.Text = 0.3
@@ -380,7 +379,7 @@ Public Class frmOptions
                 txtQmin.Text = 0
                 txtQmax.Text = 3
                 txtQstep2.Text = 0.1
-            Case 1
+            Case enUnitSystems.Metric_America
                 txtWmin.Text = 0.3
                 txtWmax.Text = 3
                 txtWstep.Text = 0.3
@@ -388,7 +387,7 @@ Public Class frmOptions
                 txtQmin.Text = 0
                 txtQmax.Text = 300
                 txtQstep2.Text = 10
-            Case 2
+            Case enUnitSystems.Imperial
                 txtWmin.Text = 2
                 txtWmax.Text = 8
                 txtWstep.Text = 1
@@ -401,8 +400,7 @@ Public Class frmOptions
 
     Private Sub lnkLog_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkLog.LinkClicked
         Try
-            Dim s As String = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Peysanj.LG2"
-            IO.File.Copy(s, My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\_log.txt", True)
+            IO.File.Copy(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Peysanj.LG2", My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\_log.txt", True)
             Process.Start(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\_log.txt")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
