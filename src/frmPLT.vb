@@ -83,7 +83,7 @@ Public Class frmPLT
         If IsLoading Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
 
-        Dim ii As Integer, jj As Integer, tmp As Single, pPrev As Single
+        Dim ii As Integer, jj As Integer, plateArea As Single, pPrev As Single
         ' Columns 0 and 1 hold each row's settlement (cm) and stress. Columns 2 and 3 hold the
         ' peak points only, packed from index 0 and counted by jj.
         Dim stress(dgTest.Rows.Count - 2, 3) As Object
@@ -91,19 +91,19 @@ Public Class frmPLT
 
         ' This is the plate area in cm², for example 30 cm diameter gives 706.86 cm². Dividing the
         ' load by it gives stress.
-        tmp = Math.PI / 4 * (ConvTo_cm(Val(txtPLTdia.Text))) ^ 2
+        plateArea = Math.PI / 4 * (ConvTo_cm(Val(txtPLTdia.Text))) ^ 2
 
         dgResults.Rows.Count = 1
 
         Try
-            Dim kk As Single, kkmod As Single, es As Single
+            Dim ks As Single, ksMod As Single, es As Single
             For ii = 1 To dgTest.Rows.Count - 2
                 'stress and settlement calculations
                 CalculateRow(ii)    'Calculate Avereage S
                 ' "s" holds inches in Imperial, so it is multiplied by 2.54 to keep all stress
                 ' rows in cm.
                 stress(ii - 1, 0) = IIf(Units.CurrentUnitSystem = enUnitSystems.Imperial, Val(dgTest.GetData(ii, "s")) * 2.54, Val(dgTest.GetData(ii, "s")))
-                stress(ii - 1, 1) = ConvTo_kgf(dgTest.GetData(ii, "f")) / tmp
+                stress(ii - 1, 1) = ConvTo_kgf(dgTest.GetData(ii, "f")) / plateArea
 
                 'Plotting data points
                 chPLT.ChartGroups(0).ChartData(0).X.Add(IIf(Units.CurrentUnitSystem = enUnitSystems.Imperial, stress(ii - 1, 0) / 2.54, stress(ii - 1, 0)))
@@ -139,16 +139,16 @@ Public Class frmPLT
             For ii = 0 To jj - 1
                 ' Ks is the secant slope between consecutive peaks, for example (2 - 0) / (0.4 -
                 ' 0) = 5 per cm.
-                kk = (stress(ii + 1, 3) - stress(ii, 3)) / (stress(ii + 1, 2) - stress(ii, 2))
-                kkmod = ModifyKs(kk) / ConvKgcm3_To(1, True)
+                ks = (stress(ii + 1, 3) - stress(ii, 3)) / (stress(ii + 1, 2) - stress(ii, 2))
+                ksMod = ModifyKs(ks) / ConvKgcm3_To(1, True)
 
                 ' With k = 5 and a 30 cm plate: 5 * 30 * 0.8775 * 0.85 = 111.88.
-                es = (IIf(chkModify.Checked, kkmod, kk) * ConvTo_cm(Val(txtPLTdia.Text))) * 0.8775000000000001 * 0.85
+                es = (IIf(chkModify.Checked, ksMod, ks) * ConvTo_cm(Val(txtPLTdia.Text))) * 0.8775000000000001 * 0.85
 
                 dgResults.SetData(ii + 1, "cyc", "#" & (ii + 1))
                 dgResults.SetData(ii + 1, "pt", Math.Round(ConvKgcm2_To(stress(ii + 1, 3), True), 3))
-                dgResults.SetData(ii + 1, "ks", Math.Round(ConvKgcm3_To(kk, True), 2))
-                dgResults.SetData(ii + 1, "ks_mod", Math.Round(ConvKgcm3_To(kkmod, True), 2))
+                dgResults.SetData(ii + 1, "ks", Math.Round(ConvKgcm3_To(ks, True), 2))
+                dgResults.SetData(ii + 1, "ks_mod", Math.Round(ConvKgcm3_To(ksMod, True), 2))
                 dgResults.SetData(ii + 1, "es", Math.Round(ConvKgcm2_To(es, True), 2))           'ES Terzaghi
             Next
 
@@ -229,7 +229,7 @@ Public Class frmPLT
                 str &= "',units=" & Units.CurrentUnitSystem
 
                 str &= ",Depth=" & Val(txtDepth.Text) & ",Diameter=" & Val(txtPLTdia.Text)
-                str &= ",Cond=" & Val(cmbCond.SelectedIndex) & ",GaugeFactor=" & Val(txtGaugeFactor.Text)
+                str &= ",Cond=" & cmbCond.SelectedIndex & ",GaugeFactor=" & Val(txtGaugeFactor.Text)
                 str &= ",PartsString='" & SqlText(strParts) & "',Ks=" & ks & ",KsModified=" & ksUsed & " WHERE ProjectID=" & ProjectID
             Else    'new project
                 rs.Close()
@@ -460,20 +460,20 @@ Public Class frmPLT
     Private Sub CalculateRow(ByVal ii As Integer)
         ' Row 0 is the header row.
         If ii = 0 Then Exit Sub
-        Dim cc As Short, tmp As Single
+        Dim count As Short, sum As Single
         ' Only filled gauges count towards the average. A blank cell lowers the divisor rather
         ' than adding a zero.
-        If dgTest.GetData(ii, "s1") IsNot Nothing Then cc += 1 : tmp += Val(dgTest.GetData(ii, "s1"))
-        If dgTest.GetData(ii, "s2") IsNot Nothing Then cc += 1 : tmp += Val(dgTest.GetData(ii, "s2"))
-        If dgTest.GetData(ii, "s3") IsNot Nothing Then cc += 1 : tmp += Val(dgTest.GetData(ii, "s3"))
+        If dgTest.GetData(ii, "s1") IsNot Nothing Then count += 1 : sum += Val(dgTest.GetData(ii, "s1"))
+        If dgTest.GetData(ii, "s2") IsNot Nothing Then count += 1 : sum += Val(dgTest.GetData(ii, "s2"))
+        If dgTest.GetData(ii, "s3") IsNot Nothing Then count += 1 : sum += Val(dgTest.GetData(ii, "s3"))
         ' If no gauge is filled, the previous "s" value is left as it is.
-        If cc > 0 Then
+        If count > 0 Then
             If Units.CurrentUnitSystem = enUnitSystems.Imperial Then
-                dgTest.SetData(ii, "s", tmp / cc * Val(txtGaugeFactor.Text))
+                dgTest.SetData(ii, "s", sum / count * Val(txtGaugeFactor.Text))
             Else
                 ' Metric readings are in mm and are divided by 10 for cm. For example, readings
                 ' 120, 130 and 140 at factor 0.01 average 1.3 mm, or 0.13 cm.
-                dgTest.SetData(ii, "s", tmp / cc * Val(txtGaugeFactor.Text) / 10)
+                dgTest.SetData(ii, "s", sum / count * Val(txtGaugeFactor.Text) / 10)
             End If
         End If
     End Sub
