@@ -184,11 +184,9 @@ Public Class frmPMT
             Return False
         End If
         '-----------------------------------------------------------------------------------
-        Dim isValidData As Boolean = True
         With dgPV
             ' Each grid needs at least two data rows besides the header and the add-new row.
             If .Rows.Count <= 3 Or dgCal.Rows.Count <= 3 Then
-                isValidData = False
                 Cursor = Cursors.Default
                 MsgBox(getResourceString("calibr_invalid"), MsgBoxStyle.Exclamation)
                 Return False
@@ -197,14 +195,12 @@ Public Class frmPMT
         '--------------------------------------------------------------
         If thisProject.Client.Length = 0 Or thisProject.JobCode.Length = 0 Or _
             thisProject.Address.Length = 0 Or thisProject.JobTitle.Length = 0 Then
-            isValidData = False
             Cursor = Cursors.Default
             MsgBox(getResourceString("jobinfo"), MsgBoxStyle.Exclamation)
             Return False
         End If
         '--------------------------------------------------------------
         If Val(txtDepth.Text) = 0.0# Then
-            isValidData = False
             Cursor = Cursors.Default
             MsgBox(getResourceString("testdepth"), MsgBoxStyle.Exclamation)
             Return False
@@ -423,16 +419,16 @@ L0:
             txtPoints.Text = kEnd - mstr + 1 'auto select # of points
 
             '--------------------------------------------------------------
-            Dim Pl, Vo, PoLim As Single
-            ' Vo is twice the sum of the probe volume and the volume at the start of the elastic
-            ' range; PoLim is the pressure the extended 1/V line reaches at that volume.
-            Vo = 2 * (Val(txtV0.Text) + V1)
-            ' Pl holds the slope of 1/V against corrected P over the last two test points, not the
-            ' limit pressure; PoLim extends that line to 1/Vo. Example: V0=535 and V1=100 give
-            ' Vo=1270; last points (9, 350) and (10, 400) give a slope of about -0.000357, so
+            Dim InvVSlope, VLimit, PoLim As Single
+            ' VLimit is twice the sum of the probe volume and the volume at the start of the
+            ' elastic range; PoLim is the pressure the extended 1/V line reaches at that volume.
+            VLimit = 2 * (Val(txtV0.Text) + V1)
+            ' InvVSlope is the slope of 1/V against corrected P over the last two test points;
+            ' PoLim extends that line to 1/VLimit. Example: V0=535 and V1=100 give VLimit=1270;
+            ' last points (9, 350) and (10, 400) give a slope of about -0.000357, so
             ' PoLim = 10 + (1/1270 - 1/400) / -0.000357 ≈ 14.80.
-            Pl = ((1 / arrData(maxPoints, 3)) - (1 / arrData(maxPoints - 1, 3))) / (arrData(maxPoints, 2) - arrData(maxPoints - 1, 2))
-            PoLim = Math.Round(arrData(maxPoints, 2) + ((1 / Vo - 1 / arrData(maxPoints, 3)) / Pl), 2)
+            InvVSlope = ((1 / arrData(maxPoints, 3)) - (1 / arrData(maxPoints - 1, 3))) / (arrData(maxPoints, 2) - arrData(maxPoints - 1, 2))
+            PoLim = Math.Round(arrData(maxPoints, 2) + ((1 / VLimit - 1 / arrData(maxPoints, 3)) / InvVSlope), 2)
 
             lblResult.Text = "Menard Modulus (Em) = " & Math.Round(Em, 2) _
                 & " " & getUnitStr_Stress(False)
@@ -471,7 +467,7 @@ L0:
                 strSQL = strSQL & "',chkBy='" & SqlText(thisProject.CheckedBy) & _
                     "',calcBy='" & SqlText(thisProject.CalculatedBy)
                 strSQL = strSQL & "',Remarks='" & SqlText(thisProject.Remarks)
-                strSQL = strSQL & "',units=" & CInt(Units.CurrentUnitSystem)
+                strSQL = strSQL & "',units=" & Units.CurrentUnitSystem
                 '---------------------------------------------- other info
                 strSQL = strSQL & ",ProbeType=" & cmbProbeType.SelectedIndex & ",ProbeV0=" & Val(txtV0.Text)
                 strSQL = strSQL & ",Depth=" & Val(txtDepth.Text) & ",SoilMu=" & Val(txtMu.Text) & _
