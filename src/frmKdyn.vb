@@ -14,8 +14,7 @@ Public Class frmKdyn
     ''' disabled there.
     ''' </summary>
     Private Sub frmKdyn_Activated(sender As Object, e As EventArgs) Handles Me.Activated
-        Dim mfMain As frmMain = frmMain
-        With mfMain
+        With frmMain
             .grpActions.Enabled = True
             .tbCommands.Selected = True
             .btnDelete.Enabled = False
@@ -28,13 +27,11 @@ Public Class frmKdyn
             .btnJobInfo.Enabled = True
             .btnExit.Enabled = True
         End With
-        mfMain = Nothing
     End Sub
 
     Private Sub frmKdyn_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
         If frmMain.ActiveMdiChild IsNot Nothing AndAlso frmMain.ActiveMdiChild IsNot Me Then Exit Sub
-        Dim mfMain As frmMain = frmMain
-        With mfMain
+        With frmMain
             .btnDelete.Enabled = False
             .btnDetail.Enabled = False
             .btnExport.Enabled = False
@@ -46,7 +43,6 @@ Public Class frmKdyn
             .btnExit.Enabled = False
             .tbProjects.Selected = True
         End With
-        mfMain = Nothing
     End Sub
 
     Private Sub Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load

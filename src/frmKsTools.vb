@@ -158,7 +158,7 @@ Public Class frmKsTools
 			Ks = Ks30_kgcm3 * 0.3048 / B
 		End If
 
-		If Units.CurrentUnitSystem <> 0 Then
+		If Units.CurrentUnitSystem <> enUnitSystems.Metric_Asia Then
 			Ks = ConvKgcm3_To(Ks, True)
 		End If
 
@@ -257,9 +257,7 @@ Public Class frmKsTools
 		On Error Resume Next
 
 		' Late-bound; if sender has no Group, the tooltip keeps its default text.
-		Dim theSeries = sender.Group
-
-		If theSeries.CoordToDataCoord(mousePos.X, mousePos.Y, dataX, dataY) Then
+		If sender.Group.CoordToDataCoord(mousePos.X, mousePos.Y, dataX, dataY) Then
 			e.TooltipText = sender.label & vbCrLf & "X=" & Math.Round(dataX, 2) & vbCrLf & "Y=" & Math.Round(dataY, 2)
 		End If
 
