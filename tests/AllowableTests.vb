@@ -12,8 +12,8 @@ Public Class AllowableTests
         With CP
             .FoundationMinWidth = 200 : .FoundationMaxWidth = 200 : .FoundationStep = 30.48
             .SpreadMinStress = 0 : .SpreadMaxStress = 5 : .SpreadStressStep = 0.05 : .StripStressStep = 0.025
-            .StressRatioForDeltaP = 0.15 : .PercentOfTarget = 1 : .DeltaP_for_H = 1 : .DeltaP_for_Se = 1 : .DeltaP_for_Sc = 2
-            .Settl_Elastic = 103 : .Settl_Consol = 105 : .Bearing_SingleLayer = 201 : .Bearing_MultiLayer = 201
+            .StressRatioForDeltaP = 0.15 : .PercentOfTarget = 1 : .DeltaP_for_H = calcMethods.Dp_Uniform : .DeltaP_for_Se = calcMethods.Dp_Uniform : .DeltaP_for_Sc = calcMethods.Dp_2_1
+            .Settl_Elastic = calcMethods.S_Stein : .Settl_Consol = calcMethods.S_Consol_DAS : .Bearing_SingleLayer = calcMethods.B_Hansen : .Bearing_MultiLayer = calcMethods.B_Hansen
         End With
         Dim f As New frmAllowable
         f.Show()
@@ -101,8 +101,8 @@ Public Class AllowableTests
         Next
         g.txtDf.Text = "2"
         Assert.True(g.DoSave())
-        Assert.Equal("1", DB_GetScalar("SELECT COUNT(*) FROM Allowable WHERE Df=2 AND ProjectID=" & f.ProjectID).ToString)
-        Assert.Equal("2", DB_GetScalar("SELECT COUNT(*) FROM Soil WHERE ProjectID=" & f.ProjectID).ToString)
+        Assert.Equal("1", DB_GetScalar("SELECT COUNT(*) FROM Allowable WHERE Df=2 AND ProjectID=" & f.ProjectID))
+        Assert.Equal("2", DB_GetScalar("SELECT COUNT(*) FROM Soil WHERE ProjectID=" & f.ProjectID))
         Peysanj4_CNN.Close()
         f.Dispose()
         g.Dispose()

@@ -43,15 +43,15 @@ Public Class ChartTests
         Next
         SetChartAppearance(c)
         Using bmp = CType(c.GetImage(Imaging.ImageFormat.Png, c.Size), Bitmap)
-            Dim back = bmp.GetPixel(1, bmp.Height \ 2), lineColor = 0
+            Dim back = bmp.GetPixel(1, bmp.Height \ 2), seriesPixels = 0
             For x = 0 To bmp.Width - 1
                 For y = 0 To bmp.Height - 1
                     Dim p = bmp.GetPixel(x, y)
-                    If p <> back AndAlso p.B > 150 AndAlso p.R < 120 AndAlso p.G < 120 Then lineColor += 1
+                    If p <> back AndAlso p.B > 150 AndAlso p.R < 120 AndAlso p.G < 120 Then seriesPixels += 1
                 Next
             Next
             ' The curve crosses most of the plot: a few hundred pixels in the series' own colour.
-            Assert.True(lineColor > 300, "series pixels: " & lineColor)
+            Assert.True(seriesPixels > 300, "series pixels: " & seriesPixels)
         End Using
     End Sub
 End Class

@@ -106,7 +106,7 @@ Public Class LiquefactionTests
         Assert.True(saved)
         Assert.Equal("2", DB_GetScalar("SELECT COUNT(*) FROM LiquefactionDetails WHERE ProjectID=" & f.ProjectID))
         Dim first As Long = f.ProjectID, layers As String = "SELECT group_concat(Z) FROM LiquefactionDetails WHERE ProjectID="
-        f.dgSoilLayers.SetData(1, 4, 19)
+        f.dgSoilLayers.SetData(1, frmLiquefaction.enmSoilLayers.gama, 19)
         CloseDialogs(Sub() saved = f.DoSave(True))
         Assert.True(saved)
         Assert.Equal({"18.0,18.0", "19.0,18.0"}, {DB_GetScalar(layers & first), DB_GetScalar(layers & f.ProjectID)})
