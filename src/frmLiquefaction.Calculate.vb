@@ -3,7 +3,7 @@ Partial Public Class frmLiquefaction
 
     Private Function getCRR(ByVal Nspt As Single, ByVal Z As Single) As Single
         Dim Dm As Single = getD50(Z)
-        Dim Temp As Single
+        Dim sngCRR As Single
         Dim sngEffectiveSigma As Single = SoilStress(ConvTo_cm(Val(txtGWL.Text)), MySoil, Z * 100, True)
         Dim Crm As Single = getSPTCorrectionFactor(Z)
 
@@ -25,45 +25,45 @@ Partial Public Class frmLiquefaction
 
         If cmbMethod.SelectedIndex = 0 Then
             If Dm <= 0.6 Then
-                Temp = 0.0882 * Math.Sqrt(Nspt / (sngEffectiveSigma + 0.7)) + 0.255 * _
+                sngCRR = 0.0882 * Math.Sqrt(Nspt / (sngEffectiveSigma + 0.7)) + 0.255 * _
                        Math.Log10(0.35 / Dm)
             ElseIf Dm >= 0.6 Then
-                Temp = 0.0882 * Math.Sqrt(Nspt / (sngEffectiveSigma + 0.7)) - 0.05
+                sngCRR = 0.0882 * Math.Sqrt(Nspt / (sngEffectiveSigma + 0.7)) - 0.05
             End If
         ElseIf cmbMethod.SelectedIndex = 1 Then
-            Temp = 0.00000009619303493 * Nspt ^ 6 - _
+            sngCRR = 0.00000009619303493 * Nspt ^ 6 - _
                    0.000008218286939 * Nspt ^ 5 + _
                    0.0002826988176 * Nspt ^ 4 - _
                    0.004984351311 * Nspt ^ 3 + _
                    0.04759895118 * Nspt ^ 2 - _
                    0.2161392891 * Nspt + 0.4378914058
         ElseIf cmbMethod.SelectedIndex = 2 Then 'B&P
-            Temp = 0.000002507977382 * Nspt ^ 4 - _
+            sngCRR = 0.000002507977382 * Nspt ^ 4 - _
                    0.0001398707579 * Nspt ^ 3 + _
                    0.003271542546 * Nspt ^ 2 - _
                    0.01976976001 * Nspt + 0.1829599321
         ElseIf cmbMethod.SelectedIndex = 3 Then 'Robert-Abrahamson
-            Temp = 0.00000002463202262 * Nspt ^ 6 - _
+            sngCRR = 0.00000002463202262 * Nspt ^ 6 - _
                    0.000001608804766 * Nspt ^ 5 + _
                    0.00003875002332 * Nspt ^ 4 - _
                    0.0004189434883 * Nspt ^ 3 + _
                    0.00227919749 * Nspt ^ 2 + _
                    0.001891501386 * Nspt + 0.1111806644
         ElseIf cmbMethod.SelectedIndex = 4 Then 'Youd et al (2001)
-            Temp = 0.0000002792987455 * Nspt ^ 5 - _
+            sngCRR = 0.0000002792987455 * Nspt ^ 5 - _
                    0.00001622501162 * Nspt ^ 4 + _
                    0.0003384352106 * Nspt ^ 3 - _
                    0.002604726029 * Nspt ^ 2 + _
                    0.008420603458 * Nspt + 0.1999123982
         ElseIf cmbMethod.SelectedIndex = 5 Then 'Seed and Idriss (2003)
-            Temp = 0.00000004124187273 * Nspt ^ 5 - _
+            sngCRR = 0.00000004124187273 * Nspt ^ 5 - _
                    0.000003225232773 * Nspt ^ 4 + _
                    0.00008392175229 * Nspt ^ 3 - _
                    0.000562495648 * Nspt ^ 2 + _
                    0.006994559463 * Nspt + 0.1304873048
 
         ElseIf cmbMethod.SelectedIndex >= 6 Then
-            Temp = getCRR_ByFineContent(Z, Nspt)
+            sngCRR = getCRR_ByFineContent(Z, Nspt)
             If cmbMethod.SelectedIndex = 6 Then
                 sngK = 1.220666667 - 0.2813678322 * sngEffectiveSigma + 0.07152680653 * sngEffectiveSigma ^ 2 - _
                        0.01128671329 * sngEffectiveSigma ^ 3 + 0.0009393939394 * sngEffectiveSigma ^ 4 - _
@@ -80,10 +80,10 @@ Partial Public Class frmLiquefaction
         dgDetails.SetData(dgDetails.Rows.Count - 1, 7, Math.Round(sngK, 2))
         ' Column 8 shows "NA" when the raw CRR exceeds 0.7. The value returned is then held to
         ' 0.05..0.7, so a negative polynomial result becomes 0.05.
-        dgDetails.SetData(dgDetails.Rows.Count - 1, 8, IIf(Temp > 0.7, "NA", Math.Round(Temp, 2)))
-        Temp = Math.Min(Temp, 0.7)
-        Temp = Math.Max(Temp, 0.05)
-        getCRR = Temp
+        dgDetails.SetData(dgDetails.Rows.Count - 1, 8, IIf(sngCRR > 0.7, "NA", Math.Round(sngCRR, 2)))
+        sngCRR = Math.Min(sngCRR, 0.7)
+        sngCRR = Math.Max(sngCRR, 0.05)
+        getCRR = sngCRR
     End Function
     Private Function getCSR(ByVal Z As Single) As Single
         Dim sngSigma As Single = SoilStress(ConvTo_cm(Val(txtGWL.Text)), MySoil, Z * 100, False)
@@ -139,20 +139,20 @@ Partial Public Class frmLiquefaction
             End If
         Next
         Try
-            Dim i_max As Integer
+            Dim detailRow As Integer
             For j = 1 To dgSPT.Rows.Count - 2
                 sngZ = ConvTo_cm(CSng(dgSPT.GetData(j, "N(Field)"))) / 100
                 ' Only points at or below the groundwater level are evaluated or charted.
                 If sngZ >= ConvTo_cm(Val(txtGWL.Text)) / 100 Then
-                    i_max += 1
+                    detailRow += 1
                     sngSPT = Math.Round(dgSPT.GetData(j, "Unit"), 1)
                     sngEffectiveSigma = SoilStress(ConvTo_cm(Val(txtGWL.Text)), MySoil, sngZ * 100, True)
                     ' getCRR writes columns 3 to 8 into the last grid row, so this row must be
                     ' added before the CRR call below.
                     dgDetails.Rows.Count += 1
-                    dgDetails.SetData(i_max, 0, Math.Round(dgSPT.GetData(j, "N(Field)"), 2))
-                    dgDetails.SetData(i_max, 1, Math.Round(ConvKgcm2_To(SoilStress(ConvTo_cm(Val(txtGWL.Text)), MySoil, sngZ * 100, False)), 2))
-                    dgDetails.SetData(i_max, 2, Math.Round(ConvKgcm2_To(sngEffectiveSigma), 2))
+                    dgDetails.SetData(detailRow, 0, Math.Round(dgSPT.GetData(j, "N(Field)"), 2))
+                    dgDetails.SetData(detailRow, 1, Math.Round(ConvKgcm2_To(SoilStress(ConvTo_cm(Val(txtGWL.Text)), MySoil, sngZ * 100, False)), 2))
+                    dgDetails.SetData(detailRow, 2, Math.Round(ConvKgcm2_To(sngEffectiveSigma), 2))
                     If optSPT.Checked Then
                         ' getCRR also sets the fields SPT_cor and sngK as a side effect. The
                         ' safety factor, strain and residual strength below read them, so they
@@ -168,8 +168,8 @@ Partial Public Class frmLiquefaction
                     ' For example, CRR 0.25 with CSR 0.318, MSF 1 and K 1 gives an SF of about
                     ' 0.79.
                     sngSF = sngCRR / sngCSR * sngMsf * sngK
-                    dgDetails.SetData(i_max, 9, Math.Round(sngCSR, 3))
-                    dgDetails.SetData(i_max, 10, Math.Round(sngSF, 2))
+                    dgDetails.SetData(detailRow, 9, Math.Round(sngCSR, 3))
+                    dgDetails.SetData(detailRow, 10, Math.Round(sngSF, 2))
 
                     'Charts
 
@@ -232,11 +232,11 @@ Partial Public Class frmLiquefaction
                     C1ChartSr.ChartGroups(0).ChartData(1).X.Add(Math.Round(ConvKgcm2_To(sngSRMinus100), 2))
                     C1ChartSr.ChartGroups(0).ChartData(1).Y.Add(dgSPT.GetData(j, "N(Field)"))
 
-                    dgDetails.SetData(i_max, 11, Math.Round(sngGammaMax, 2))
-                    dgDetails.SetData(i_max, 12, Math.Round(sngLD, 2))
-                    dgDetails.SetData(i_max, 13, Math.Round(sngVertStrain, 2))
-                    dgDetails.SetData(i_max, 14, Math.Round(sngSRMinus100, 2))
-                    dgDetails.SetData(i_max, 15, Math.Round(sngSRMinus75, 2))
+                    dgDetails.SetData(detailRow, 11, Math.Round(sngGammaMax, 2))
+                    dgDetails.SetData(detailRow, 12, Math.Round(sngLD, 2))
+                    dgDetails.SetData(detailRow, 13, Math.Round(sngVertStrain, 2))
+                    dgDetails.SetData(detailRow, 14, Math.Round(sngSRMinus100, 2))
+                    dgDetails.SetData(detailRow, 15, Math.Round(sngSRMinus75, 2))
 
                     sngPrevZ = sngZ
                 End If

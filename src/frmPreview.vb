@@ -53,19 +53,19 @@ Public Class frmPreview
             .Style.Font = New Font(strFontName, 10)
 
             'title page
-            Dim strP As New C1.C1Preview.RenderParagraph
+            Dim rndTitle As New C1.C1Preview.RenderParagraph
 
             ' Font sizes here are in pixels, not points.
-            strP.Content.AddText(strTitle & vbCrLf, New Font(strFontName, 20, FontStyle.Bold, GraphicsUnit.Pixel), Color.Blue)
+            rndTitle.Content.AddText(strTitle & vbCrLf, New Font(strFontName, 20, FontStyle.Bold, GraphicsUnit.Pixel), Color.Blue)
 
-            strP.Content.AddText(vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & strSoftwareName & vbCrLf & "Geotechnical Engineering Software", New Font("Verdana", 15, FontStyle.Bold, GraphicsUnit.Pixel), Color.Brown)
-            strP.Style.TextAlignHorz = C1.C1Preview.AlignHorzEnum.Center
-            strP.Style.Borders.Bottom = New C1.C1Preview.LineDef(New C1.C1Preview.Unit("2mm"), Color.DarkBlue)
-            strP.Y = New C1.C1Preview.Unit(7)
+            rndTitle.Content.AddText(vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & vbCrLf & strSoftwareName & vbCrLf & "Geotechnical Engineering Software", New Font("Verdana", 15, FontStyle.Bold, GraphicsUnit.Pixel), Color.Brown)
+            rndTitle.Style.TextAlignHorz = C1.C1Preview.AlignHorzEnum.Center
+            rndTitle.Style.Borders.Bottom = New C1.C1Preview.LineDef(New C1.C1Preview.Unit("2mm"), Color.DarkBlue)
+            rndTitle.Y = New C1.C1Preview.Unit(7)
             ' The page break keeps the title paragraph alone on the first page.
-            strP.BreakAfter = C1.C1Preview.BreakEnum.Page
+            rndTitle.BreakAfter = C1.C1Preview.BreakEnum.Page
 
-            .Body.Children.Add(strP)
+            .Body.Children.Add(rndTitle)
 
             'layouts
             Dim pgLay As New C1.C1Preview.PageLayout, firstLay As New C1.C1Preview.PageLayout

@@ -906,24 +906,24 @@ Public Module mdlFuncs
 		s1 = AveSoil.C * Nc * Sc * dc * Ic * bc * gc
 		s2 = ts * Nq * Sq * dq * Iq * bq * gq
 
-		Dim TBe As Single = SNGinfluH_Bearing
+		Dim wedgeH As Single = SNGinfluH_Bearing
 
 		' When GWL equals -Df, the unit weight in the Ng term is reduced by 0.001.
 		If F.GWL = -F.Df Then
 			s3 = 0.5 * (AveSoil.Density - 0.001) * BB * Ng * Sg * dg * Ig * bg * gg
 		Else
 			Dim twd As Single
-			If F.GWL < TBe Then
+			If F.GWL < wedgeH Then
 				Dim twd_sat As Single
 				Dim portion_emptyVoids As Single = IIf(AveSoil.e <> 0, AveSoil.e, 0.5)
 				Dim Gs As Single = 2.67
 				twd_sat = (Gs + portion_emptyVoids) / (1 + portion_emptyVoids) * 0.0009807
-				' With the water level inside the wedge depth TBe, dry and submerged unit weights
+				' With the water level inside the wedge depth wedgeH, dry and submerged unit weights
 				' are blended by depth. At GWL=0 the result is only the submerged weight, and at
-				' GWL=TBe only Density.
-				twd = (2 * TBe - F.GWL) * F.GWL / TBe ^ 2 * AveSoil.Density + (twd_sat - 0.0009807) / TBe ^ 2 * (TBe - F.GWL) ^ 2
+				' GWL=wedgeH only Density.
+				twd = (2 * wedgeH - F.GWL) * F.GWL / wedgeH ^ 2 * AveSoil.Density + (twd_sat - 0.0009807) / wedgeH ^ 2 * (wedgeH - F.GWL) ^ 2
 				ProcessText = ProcessText & "    Water effect : Water Level=" & Math.Round(F.GWL, 2) & " cm" & "|"
-				ProcessText = ProcessText & "                H=" & Math.Round(TBe, 2) & " cm  ,  GWL<H" & "|"
+				ProcessText = ProcessText & "                H=" & Math.Round(wedgeH, 2) & " cm  ,  GWL<H" & "|"
 				ProcessText = ProcessText & "                Gs~2.67 , e=" & Math.Round(portion_emptyVoids, 3) & "|"
 				ProcessText = ProcessText & "                sat. density=gw*(Gs+e)/(1+e)=" & Math.Round(twd_sat * 1000, 3) & " gr/cm3" & "|"
 				ProcessText = ProcessText & "                effective density=" & Math.Round(twd * 1000, 3) & " gr/cm3" & "|"
@@ -1010,18 +1010,18 @@ Public Module mdlFuncs
 		Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator = "."
 	End Sub
 	Public Sub ShowChartTool(ByVal ch As C1.Win.C1Chart.C1Chart)
-		Dim TB_Size As New Size
-		Dim TB_TopLeft As New Point
-		TB_Size = ch.Size
-		TB_TopLeft = ch.Location
+		Dim OldSize As New Size
+		Dim OldLocation As New Point
+		OldSize = ch.Size
+		OldLocation = ch.Location
 
 		' The chart's parent, location and size are saved before ShowChart and restored after it,
 		' so the chart returns to its place on its own form.
 		Dim OldParent As Object = ch.Parent
 		myProject.ShowChart(ch, True)
 		ch.Parent = OldParent
-		ch.Location = TB_TopLeft
-		ch.Size = TB_Size
+		ch.Location = OldLocation
+		ch.Size = OldSize
 	End Sub
 	Public Sub VerifyCP()
 		Try
